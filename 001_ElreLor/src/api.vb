@@ -8,7 +8,7 @@ Imports System.IO
 Public Module api
 
     Private API_ACCESS_TOKEN As String
-    Private URI_API_SERVER As String = "http://api.lb-service.example"
+    Private URI_API_SERVER As String = If(Environment.GetEnvironmentVariable("PCP_API_SERVER"), "http://api.lb-service.example")
     Private URI_API_PCP_USERS As String = URI_API_SERVER & "/api_pcp/users"
 
     Public Function getApiKey() As String
@@ -135,7 +135,7 @@ Public Module api
 
         sqlquery = sqlquery.Replace(vbLf, String.Empty)
         sqlquery = sqlquery.Replace(vbCr, String.Empty)
-        sqlquery = sqlquery.Replace(vbTab, String.Empty)
+        sqlquery = sqlquery.Replace(vbTab, " ")
         sqlquery = sqlquery.Replace(Chr(34), "''")
         Return sqlquery
 

@@ -1,0 +1,47 @@
+#!/usr/bin/env bash
+# Builds the solution, starts PostgreSQL (with the schema), the data API stand-in, and then either
+# runs the tests (./run.sh test) or the program (./run.sh start). See README.md.
+set -euo pipefail
+cd "$(dirname "$0")"
+export MONO_IOMAP=all
+PORT=${PCP_API_PORT:-5080}
+DB=${PCP_DB:-pcp}
+PGPASS=${PCP_PG_PASSWORD:-postgres}
+
+psql_su() { su postgres -c "psql -v ON_ERROR_STOP=1 -qtA $*"; }
+
+database() { # $1 = database name, $2 = "fresh" to create it anew
+    local ver
+    ver=$(ls /etc/postgresql | sort -n | tail -1)
+    pg_ctlcluster "$ver" main start 2>/dev/null || true
+    for _ in $(seq 30); do psql_su "-c 'select 1'" >/dev/null 2>&1 && break; sleep 1; done
+    psql_su "-c \"alter user postgres password '$PGPASS'\"" >/dev/null
+    [ "${2:-}" = fresh ] && psql_su "-c 'drop database if exists $1'" >/dev/null
+    if [ -z "$(psql_su "-c \"select 1 from pg_database where datname='$1'\"")" ]; then
+        psql_su "-c 'create database $1'" >/dev/null
+        psql_su "-d $1 -f 001_ElreLor/db/schema.sql" >/dev/null
+        psql_su "-d $1 -f 001_ElreLor/db/seed.sql" >/dev/null
+    fi
+}
+
+api() { # starts the API stand-in on 127.0.0.1:$PORT for database $1
+    export PCP_API_PORT=$PORT PCP_PG="Host=127.0.0.1;Username=postgres;Password=$PGPASS;Database=$1"
+    export PCP_API_SERVER="http://127.0.0.1:$PORT"
+    dotnet stubs/ApiServer/bin/Debug/net10.0/ApiServer.dll > "/tmp/pcp-api-$PORT.log" 2>&1 &
+    API_PID=$!
+    trap 'kill $API_PID 2>/dev/null || true' EXIT
+    for _ in $(seq 60); do
+        curl -s -o /dev/null -X POST "$PCP_API_SERVER/oauth" && return 0
+        sleep 0.5
+    done
+    echo "API stand-in did not start; see /tmp/pcp-api-$PORT.log" >&2; return 1
+}
+
+gui() { if [ -n "${DISPLAY:-}" ]; then "$@"; else xvfb-run -a -s "-screen 0 1600x1000x24" "$@"; fi; }
+
+dotnet build IxdaZo.sln -nologo -v q
+case "${1:-}" in
+    test)  database "${DB}_test" fresh; api "${DB}_test"; gui dotnet test IxdaZo.sln --no-build -nologo ;;
+    start) database "$DB"; api "$DB"; gui mono 002_IxdaZo/src/bin/Debug/net48/IxdaZo.exe ;;
+    *) echo "usage: ./run.sh test|start" >&2; exit 2 ;;
+esac
