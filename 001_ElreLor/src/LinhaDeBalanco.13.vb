@@ -479,4 +479,67 @@ Partial Public Module LinhaDeBalanco
         End Try
     End Function
 
+    ''' <summary>
+    ''' Copies the production lines of one location group, with their packages, onto another group
+    ''' that has as many sections: the group goes to the group and each section to the section in
+    ''' the same place (ID order). The copies take codes above the destination version's highest;
+    ''' mothers and predecessors inside the copy follow the new codes, and the realized values start
+    ''' at 0. Returns the number of rows copied, or -1 when the groups are the same, the numbers of
+    ''' sections differ or an error occurs.
+    ''' </summary>
+    Public Function CopiaGrupo(ByVal lcEmpresa As String, ByVal lcGrupoOrigem As String, ByVal lcGrupoDestino As String, ByVal lcObraOrigem As String,
+                               ByVal lcObraDestino As String, ByVal lcVersaoOrigem As String, ByVal lcVersaoDestino As String) As Integer
+        Try
+            Dim lnEmpresa As Integer = CInt(lcEmpresa)
+            Dim loSecoesOrigem As DataTable = GetDataLOCAIS(lnEmpresa, lcObraOrigem, -1, CInt(lcGrupoOrigem), -1, False, False)
+            Dim loSecoesDestino As DataTable = GetDataLOCAIS(lnEmpresa, lcObraDestino, -1, CInt(lcGrupoDestino), -1, False, False)
+            If lcGrupoOrigem = lcGrupoDestino And lcObraOrigem = lcObraDestino And lcVersaoOrigem = lcVersaoDestino Then
+                TratamentoDeErros("Grupo Origem não pode ser igual ao grupo destino.")
+                Return -1
+            End If
+            If loSecoesOrigem.Rows.Count <> loSecoesDestino.Rows.Count Then
+                TratamentoDeErros("A quantidade de seções do destino é diferente da origem.")
+                Return -1
+            End If
+
+            Dim lcLocais As String = CInt(lcGrupoOrigem).ToString
+            Dim lcLocal As String = "CASE LOCAL WHEN " & CInt(lcGrupoOrigem) & " THEN " & CInt(lcGrupoDestino)
+            For i As Integer = 0 To loSecoesOrigem.Rows.Count - 1
+                lcLocais &= "," & CInt(loSecoesOrigem.Rows(i)("UNIQUEIDLOCAL"))
+                lcLocal &= " WHEN " & CInt(loSecoesOrigem.Rows(i)("UNIQUEIDLOCAL")) & " THEN " & CInt(loSecoesDestino.Rows(i)("UNIQUEIDLOCAL"))
+            Next
+            Dim lcOrigem As String = " FROM LINHASDEPRODUCAO WHERE EMPRESA = " & lnEmpresa & " AND OBRA = '" & TextoSql(lcObraOrigem) & "'" &
+                                     " AND CODVERSAO = " & CInt(lcVersaoOrigem) & " AND LOCAL IN (" & lcLocais & ")"
+            Dim loPacotes As DataTable = api_soldelix_query("SELECT CODIGO, PREDECESSORES" & lcOrigem)
+            If loPacotes.Rows.Count = 0 Then Return 0
+
+            Dim lnDesvio As Integer = NovoCodigoPacote(lnEmpresa, lcObraDestino, CInt(lcVersaoDestino)) - 1
+            Dim loCodigos As New List(Of String)
+            For Each loRw As DataRow In loPacotes.Rows
+                loCodigos.Add(CInt(loRw("CODIGO")).ToString)
+            Next
+            ' Links to packages of the copy take their new codes, and every link a new Key.
+            Dim lcPredecessores As String = ""
+            For Each loRw As DataRow In loPacotes.Rows
+                If IsDBNull(loRw("PREDECESSORES")) Then Continue For
+                Dim lcXml As String = System.Text.RegularExpressions.Regex.Replace(loRw("PREDECESSORES").ToString, "<Task>(\d+)</Task>",
+                    Function(m) If(loCodigos.Contains(m.Groups(1).Value), "<Task>" & (CInt(m.Groups(1).Value) + lnDesvio) & "</Task>", m.Value))
+                lcXml = System.Text.RegularExpressions.Regex.Replace(lcXml, "Key=(['""])\w*\1", Function(m) "Key=" & m.Groups(1).Value & GenerateRandomString(36) & m.Groups(1).Value)
+                lcPredecessores &= " WHEN " & CInt(loRw("CODIGO")) & " THEN '" & TextoSql(lcXml) & "'"
+            Next
+
+            Const lcColunas As String = "USUARIO, ANOTACOES, DATA_INCLUSAO, COR, FONTCOLOR, DATA_INICIAL, DATA_FINAL, POSICAO, DURACAO_PACOTE, DURACAOPADRAO, " &
+                                        "PESO_ORCAMENTO, LINHADEPRODUCAO, FATOR_DIFICULDADE, PONTO_DE_PEDIDO, QTD_EQUIPES, ATRASO_ENTRE_SEQUENCIA, ATRASO_ENTRE_EQUIPES, " &
+                                        "CUSTO, ASAP, GRUPO, NIVEL, DATA_PEDIDO, DATA_CONTRATO, DATA_CHEGADA_MATERIAL, SEQUENCIA_EQUIPE, ORDEM_EXECUCAO, VALORPREVISTO"
+            api_soldelix_executequery("INSERT INTO LINHASDEPRODUCAO (EMPRESA, OBRA, CODVERSAO, CODIGO, CODPACOTEMAE, LOCAL, PREDECESSORES, PERCENTUAL_REALIZADO, VALORREALIZADO, " &
+                                      lcColunas & ") SELECT " & lnEmpresa & ", '" & TextoSql(lcObraDestino) & "', " & CInt(lcVersaoDestino) & ", CODIGO + " & lnDesvio &
+                                      ", CASE WHEN CODPACOTEMAE IN (" & String.Join(",", loCodigos) & ") THEN CODPACOTEMAE + " & lnDesvio & " ELSE CODPACOTEMAE END, " &
+                                      lcLocal & " END, " & If(lcPredecessores = "", "PREDECESSORES", "CASE CODIGO" & lcPredecessores & " ELSE PREDECESSORES END") & ", 0, 0, " & lcColunas & lcOrigem)
+            Return loPacotes.Rows.Count
+        Catch ex As Exception
+            TratamentoDeErros("Erro : " & vbCrLf & ex.Message)
+            Return -1
+        End Try
+    End Function
+
 End Module

@@ -115,6 +115,76 @@ Partial Public Module LinhaDeBalanco
     End Function
 
     ''' <summary>
+    ''' Saves the settings of an existing version (the row EMPRESA, OBRA, CODIGO) with the same
+    ''' fields InsertLinhaDeBalanco writes; DATA_INCLUSAO and USUARIO stay as inserted. The baseline
+    ''' flag is forced off when another version of the site is already the baseline.
+    ''' </summary>
+    Function UpdateLinhaDeBalanco(ByVal lnEMPRESA As Integer _
+                                  , ByVal lcOBRA As String _
+                                  , ByVal lnCODVERSAO As Integer _
+                                  , ByVal lcANOTACOES As String _
+                                  , ByVal lcVersaoDescricao As String _
+                                  , ByVal lbLINHA_DE_BASE As Boolean _
+                                  , ByVal lnQTD_LINHASPORSECAO As Integer _
+                                  , ByVal lnDATA_INICIOGRAFICO As DateTime _
+                                  , ByVal lbMARCAR_PACOTES_CONCLUIDOS As Boolean _
+                                  , ByVal lbAUTO_POSICAO As Boolean _
+                                  , ByVal lbOCULTAR_PACOTES_CONCLUIDOS As Boolean _
+                                  , ByVal lbEXIBIR_PERCENTUAL_REALIZADO As Boolean _
+                                  , ByVal lbEXIBIR_DESCPACOTE As Boolean _
+                                  , ByVal lbEXIBIR_PERCENTDIA As Boolean _
+                                  , ByVal lbEXIBIR_PESO_FF As Boolean _
+                                  , ByVal lnCOR_SABDOMFER As Integer _
+                                  , ByVal lnPOSICAO_DESCPACOTE As Integer _
+                                  , ByVal lnTabelaPrecoServico As Double,
+                                  ByVal lnAlturaDaLinha As Integer,
+                                  ByVal lnAlturaDaBarra As Integer,
+                                  ByVal lnEspessuraLinhaSecao As Integer,
+                                  ByVal lnNivelLB As Integer,
+                                  ByVal lbDUASCOLUNASPORDIA As Boolean) As Boolean
+
+        Try
+            Dim lnCodBase As Integer = GetCodigoLinhaBase(lnEMPRESA, lcOBRA)
+            If lnCodBase <> -1 And lnCodBase <> lnCODVERSAO Then
+                lbLINHA_DE_BASE = False
+            End If
+            Dim lcQuery As String = "SET DATEFORMAT yMd " _
+            & "UPDATE LINHASDEBALANCO SET " _
+            & "       [ANOTACOES] = '" & lcANOTACOES.Replace("'", "''") & "' " _
+            & "      ,[VERSAO] = '" & lcVersaoDescricao.Replace("'", "''") & "' " _
+            & "      ,[LINHA_DE_BASE] = " & Convert.ToInt32(lbLINHA_DE_BASE) _
+            & "      ,[QTD_LINHASPORSECAO] = " & lnQTD_LINHASPORSECAO _
+            & "      ,[DATA_INICIOGRAFICO] = '" & lnDATA_INICIOGRAFICO.ToString("yyyy-MM-dd HH:mm:ss") & "' " _
+            & "      ,[AUTO_POSICAO] = " & Convert.ToInt32(lbAUTO_POSICAO) _
+            & "      ,[MARCAR_PACOTES_CONCLUIDOS] = " & Convert.ToInt32(lbMARCAR_PACOTES_CONCLUIDOS) _
+            & "      ,[OCULTAR_PACOTES_CONCLUIDOS] = " & Convert.ToInt32(lbOCULTAR_PACOTES_CONCLUIDOS) _
+            & "      ,[EXIBIR_PERCENTUAL_REALIZADO] = " & Convert.ToInt32(lbEXIBIR_PERCENTUAL_REALIZADO) _
+            & "      ,[EXIBIR_DESCPACOTE] = " & Convert.ToInt32(lbEXIBIR_DESCPACOTE) _
+            & "      ,[EXIBIR_PERCENTDIA] = " & Convert.ToInt32(lbEXIBIR_PERCENTDIA) _
+            & "      ,[EXIBIR_PESO_FF] = " & Convert.ToInt32(lbEXIBIR_PESO_FF) _
+            & "      ,[COR_SABDOMFER] = " & lnCOR_SABDOMFER _
+            & "      ,[POSICAO_DESCPACOTE] = " & lnPOSICAO_DESCPACOTE _
+            & "      ,[UNIQUEIDTABPRECOSERVICO_PADRAO] = " & lnTabelaPrecoServico _
+            & "      ,[ALTURALINHA] = " & lnAlturaDaLinha _
+            & "      ,[ALTURABARRA] = " & lnAlturaDaBarra _
+            & "      ,[NIVELLB] = " & lnNivelLB _
+            & "      ,[DUASCOLUNASPORDIA] = " & Convert.ToInt32(lbDUASCOLUNASPORDIA) _
+            & "      ,[ESPESSURALINHASECAO] = " & lnEspessuraLinhaSecao _
+            & " WHERE EMPRESA = " & lnEMPRESA _
+            & "   AND OBRA = '" & lcOBRA.Replace("'", "''") & "' " _
+            & "   AND CODIGO = " & lnCODVERSAO
+
+            Dim I As Integer = api_soldelix_executequery(lcQuery)
+
+            Return True
+        Catch LcEx As Exception
+            TratamentoDeErros(LcEx.Message)
+            Return False
+        End Try
+
+    End Function
+
+    ''' <summary>
     ''' Returns the result of api_soldelix_executequery, or -1 after an error has been reported.
     ''' </summary>
     Function DeleteFeriado(lccODObra As String _
@@ -364,7 +434,7 @@ Partial Public Module LinhaDeBalanco
     ''' The site comes from Geral.gcCodObraSoldeLix. Clearing first keeps a reload from duplicating
     ''' dates. DateValue drops the time so dates compare by day, and null dates are skipped.
     ''' </summary>
-    Public Sub LoadFeriados(ByVal lnEmpresa As Integer)
+    Public Sub LoadFeriados(ByVal lcCodObra As String)
 
         Dim lcObra As String = Geral.gcCodObraSoldeLix
         loFeriados.Clear()
@@ -378,6 +448,12 @@ Partial Public Module LinhaDeBalanco
         Next
 
     End Sub
+    ''' <summary>
+    ''' True when the day of ldData is one of the holidays loaded by LoadFeriados.
+    ''' </summary>
+    Public Function Feriado(ByVal ldData As Date) As Boolean
+        Return loFeriados.Contains(ldData.Date)
+    End Function
     ''' <summary>
     ''' Rows come ordered by date. After an error has been reported the function returns Nothing.
     ''' </summary>

@@ -128,7 +128,7 @@ Partial Public Module LinhaDeBalanco
             MsgBox("Erro em AbrirLinhaDeBalanco : " & vbCrLf & ex.Message)
         End Try
     End Sub
-    Public Sub AlteraPropiedadePacotesSelecionados(ByVal loGantt As Gantt, ByVal lcPropiedade As String, ByVal lvValue As VariantType)
+    Public Sub AlteraPropiedadePacotesSelecionados(ByVal loGantt As Gantt, ByVal lcPropiedade As String, ByVal lvValue As Object)
         Try
             If loGantt.SelectedItems.Count = 0 Then
                 Exit Sub

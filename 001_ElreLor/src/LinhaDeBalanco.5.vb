@@ -376,7 +376,7 @@ Partial Public Module LinhaDeBalanco
                             ByVal lnLBCODVersao As Integer,
                             ByVal lnCodGrupoLB As Integer,
                             ByVal lnCodPacoteMae As Integer,
-                            ByVal lnArrayLocaias As Integer()) As DataTable
+                            ByVal ParamArray lnArrayLocaias As Integer()) As DataTable
 
 
         Dim ltDTResult As New DataTable

@@ -1,5 +1,4 @@
 Imports System.Data.SqlClient
-Imports TelerikData
 Imports System.Globalization
 Imports KS.Gantt
 Partial Public Module LinhaDeBalanco

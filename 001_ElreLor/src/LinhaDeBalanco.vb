@@ -517,4 +517,14 @@ Partial Public Module LinhaDeBalanco
         Return Replace(lcValor, "'", "''")
     End Function
 
+    ''' <summary>
+    ''' Opens the crews of the current company and site, as FrmProgramacao does.
+    ''' </summary>
+    Public Sub ShowTurmas()
+        Dim loTurmas As New frmTurmas
+        loTurmas.CodEmpresa = CInt(gcEmpresa)
+        loTurmas.CodObra = gcCodObraSoldeLix
+        loTurmas.Show()
+    End Sub
+
 End Module

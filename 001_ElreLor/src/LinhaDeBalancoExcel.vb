@@ -1,4 +1,3 @@
-Imports myGeneric
 Imports Microsoft.Office.Interop
 Imports Microsoft.Office.Interop.Excel
 Imports Microsoft.Office.Interop.Excel.XlBorderWeight

@@ -1,12 +1,9 @@
-Imports ElreLor.Geral
-
 Public Class frmLogin
 
     Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
 
         Try
-            If api.api_login(txtUsuario.Text, txtSenha.Text) Then
-                gcUsuario = gcCodUsuario
+            If ElreLor.api.api_login(txtUsuario.Text, txtSenha.Text) Then
                 Me.DialogResult = System.Windows.Forms.DialogResult.OK
             Else
                 txtSenha.Clear()

@@ -514,7 +514,7 @@ Partial Public Class frmPrincipal
             MsgBox("Selecione uma Obra")
             Return False
         End If
-        If Trim(gcCodLb) = "" Then
+        If Trim(gcLBCODVersao) = "" Then
             MsgBox("Selecione uma Linha de Balanço")
             Return False
         End If

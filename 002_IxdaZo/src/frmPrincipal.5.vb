@@ -40,7 +40,7 @@ Partial Public Class frmPrincipal
             If Gantt1.Tasks.Count = 0 Then
 
 
-                If lstGruposLocais.IndexOf(e.Page.TabIndex) > -1 Then
+                If e.Page.TabIndex < lstGruposLocais.Count Then
 
                     AbrirLinhaDeBalanco(Gantt1, lstGruposLocais(e.Page.TabIndex), lstviewSecoes)
 
@@ -491,8 +491,8 @@ Partial Public Class frmPrincipal
 
     Private Sub RadButtonElement42_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RadButtonElement42.Click
 
-        ' "-1" means no company is selected. Trim lets a padded "-1" match as well.
-        If Trim(gcEmpresa) = "-1" Then
+        ' "" means no company is selected.
+        If Trim(gcEmpresa) = "" Then
 
             MsgBox("Selecione uma Empresa")
 
