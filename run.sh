@@ -39,9 +39,9 @@ api() { # starts the API stand-in on 127.0.0.1:$PORT for database $1
 
 gui() { if [ -n "${DISPLAY:-}" ]; then "$@"; else xvfb-run -a -s "-screen 0 1600x1000x24" "$@"; fi; }
 
-dotnet build IxdaZo.sln -nologo -v q
+dotnet build IxdaZo.sln -nologo -v q -clp:ErrorsOnly
 case "${1:-}" in
-    test)  database "${DB}_test" fresh; api "${DB}_test"; gui dotnet test IxdaZo.sln --no-build -nologo ;;
+    test)  database "${DB}_test" fresh; api "${DB}_test"; gui dotnet test IxdaZo.sln --no-build -nologo ${PCP_TEST_ARGS:-} ;;
     start) database "$DB"; api "$DB"; gui mono 002_IxdaZo/src/bin/Debug/net48/IxdaZo.exe ;;
     *) echo "usage: ./run.sh test|start" >&2; exit 2 ;;
 esac

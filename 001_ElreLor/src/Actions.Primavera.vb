@@ -1,4 +1,4 @@
-Module Primavera
+Public Module Primavera
     '################################################### EXPORTAR DADOS PARA PLANILHA PRIMAVERA ###################################################
 
     Private Sub ExportaItensNaoPlanejados(ByVal lnContadorIDAtividade As Integer, ByVal lnContadorPrimavera As Integer)
@@ -8,9 +8,7 @@ Module Primavera
         ActiveWorkBook.Application.Calculation = ActiveWorkBook.xlCalculationAutomatic
         strSQL =
         "Select PEP,Descricao,Quantidade,Custo_Unitario,UnidadeDeMedicao,Fase,UDF_SETOR,ID From [Orçamento$] Where Check = 'x' ORDER BY Sequencia ASC"
-        Dim dbConexao As New SqlClient.SqlConnection(gcExcelStrConn)
-        Dim dbDataAdapter As New SqlClient.SqlDataAdapter(strSQL, dbConexao)
-        Dim dtTable As New DataTable
+        Dim rsPlanilha As ADODB.Recordset = AbrePlanilha(strSQL)
         Dim lcPEP As String
         Dim lcDesc As String
         Dim lcUnid As String
@@ -35,9 +33,7 @@ Module Primavera
         Dim lnPassoAtual As Integer
         Dim lnPercualPrimavera As Double
 
-        dbConexao.Open()
-        dbDataAdapter.Fill(dtTable)
-        lnUltimaLinhaOrc = dtTable.Rows.Count
+        lnUltimaLinhaOrc = rsPlanilha.RecordCount
         lcTipoRelacao = "II"
         lnFolhasQtd = 0
         lnInteraction = 1
@@ -46,15 +42,15 @@ Module Primavera
         lnI = 1
 
         If lnUltimaLinhaOrc > 0 Then
-            For Each row As DataRow In dtTable.Rows
-                lcPEP = row("PEP").Value
-                lcDesc = row("Descricao").Value
-                lnPassoAtual = row("Quantidade").Value
-                lnPercualPrimavera = row("Custo_Unitario").Value
-                lcUnid = row("UnidadeDeMedicao").Value
-                lcFase = row("Fase").Value
-                lcSetor = row("UDF_SETOR").Value
-                lcIDOrcamento = row("ID").Value
+            Do While Not rsPlanilha.EOF
+                lcPEP = rsPlanilha.Fields("PEP").Value
+                lcDesc = rsPlanilha.Fields("Descricao").Value
+                lnPassoAtual = rsPlanilha.Fields("Quantidade").Value
+                lnPercualPrimavera = rsPlanilha.Fields("Custo_Unitario").Value
+                lcUnid = rsPlanilha.Fields("UnidadeDeMedicao").Value
+                lcFase = rsPlanilha.Fields("Fase").Value
+                lcSetor = rsPlanilha.Fields("UDF_SETOR").Value
+                lcIDOrcamento = rsPlanilha.Fields("ID").Value
 
                 ActiveWorkBook.Application.ScreenUpdating = False
                 ' Str adds a leading space to positive numbers, and the inner Trim removes it.
@@ -98,7 +94,8 @@ Module Primavera
                 lnInteraction = lnInteraction + 1
                 lnPassoAtual = 0
                 lnPercualPrimavera = 0
-            Next
+                rsPlanilha.MoveNext()
+            Loop
         Else
             lcMsgNaoEncontrado = "Nenhum Registro Encontrado Para : Linha de Producao : " & lcLinhaDeProducao & _
             "   -   Local Orçamento : " & lcLocal & "    -    Local LB :" & lcLocalLB
@@ -121,26 +118,23 @@ Module Primavera
         '====================================================================> Criando Tabela de Locais X Pacotes
         strSQL = "Select Distinct Codigo,LinhaDeProducao from [LinhasDeProducao$] WHERE Codigo <> 0"
         '
-        Dim dbConexao As New SqlClient.SqlConnection(gcExcelStrConn)
-        Dim dbDataAdapter As New SqlClient.SqlDataAdapter(strSQL, dbConexao)
-        Dim dtTable As New DataTable
+        Dim rsPlanilha As ADODB.Recordset = AbrePlanilha(strSQL)
         Dim lcLBTalbeza, lcLBPrimavera As String
         Dim lnContadorTabelaLPsPrimavera As Integer
-        dbConexao.Open()
-        dbDataAdapter.Fill(dtTable)
-        lnContadorTabelaLPsPrimavera = dtTable.Rows.Count
+        lnContadorTabelaLPsPrimavera = rsPlanilha.RecordCount
         Dim lnLinhaPacote As Integer = 1
         If lnContadorTabelaLPsPrimavera > 0 Then
-            For Each row As DataRow In dtTable.Rows
-                lcLBTalbeza = row("Codigo").Value
-                lcLBPrimavera = row("LinhaDeProducao").Value
+            Do While Not rsPlanilha.EOF
+                lcLBTalbeza = rsPlanilha.Fields("Codigo").Value
+                lcLBPrimavera = rsPlanilha.Fields("LinhaDeProducao").Value
                 ActiveWorkBook.Worksheets(LcSheetRELACIONAMENTO_PACOTES).Cells((lnLinhaPacote) + 1, 4).Value = lcLBTalbeza
                 'Escreve LB de seu antecessor
                 ActiveWorkBook.Worksheets(LcSheetRELACIONAMENTO_PACOTES).Cells((lnLinhaPacote) + 1, 5).Value = lcLBPrimavera
 
                 lnLinhaPacote = lnLinhaPacote + 1
 
-            Next
+                rsPlanilha.MoveNext()
+            Loop
         Else
         End If
         '=====================================================>Final de Criação de Tabela X Pacotes
@@ -151,31 +145,28 @@ Module Primavera
         '############### STRING DE CONEXÃO COM TABELA
         strSQL = "Select Distinct Cod_Pacote from [Orçamento$]"
         '
-        dbDataAdapter = New SqlClient.SqlDataAdapter(strSQL, dbConexao)
-        dtTable = New DataTable
-        ' The connection opened for the first query is still open and is reused.
-        If dbConexao.State <> ConnectionState.Open Then dbConexao.Open()
-        dbDataAdapter.Fill(dtTable)
-        lnContadorTabelaLPsPrimavera = dtTable.Rows.Count
+        rsPlanilha = AbrePlanilha(strSQL)
+        lnContadorTabelaLPsPrimavera = rsPlanilha.RecordCount
         lnLinhaPacote = 1
         If lnContadorTabelaLPsPrimavera > 0 Then
-            For Each row As DataRow In dtTable.Rows
-                lcLBTalbeza = row("Cod_Pacote").Value
+            Do While Not rsPlanilha.EOF
+                lcLBTalbeza = rsPlanilha.Fields("Cod_Pacote").Value
                 'Escreve Numero Sequencial Das Linhas
                 ActiveWorkBook.Worksheets(LcSheetRELACIONAMENTO_PACOTES).Cells((lnLinhaPacote) + 1, 1).Value = lnLinhaPacote
                 'Escreve Pacotes
                 ActiveWorkBook.Worksheets(LcSheetRELACIONAMENTO_PACOTES).Cells((lnLinhaPacote) + 1, 2).Value = lcLBTalbeza
                 lnLinhaPacote = lnLinhaPacote + 1
 
-            Next
+                rsPlanilha.MoveNext()
+            Loop
             'Procura Seu Antecessor
             For lnLBLinhaAtual = 2 To 1000
                 ' Column A is filled without gaps from row 2 by the loop above, so the first empty
                 ' cell marks the end of the package list. The scan is capped at row 1000.
-                If ActiveWorkBook.Worksheets(LcSheetRELACIONAMENTO_PACOTES).Cells(lnLBLinhaAtual, 1) = "" Then
+                If CStr(ActiveWorkBook.Worksheets(LcSheetRELACIONAMENTO_PACOTES).Cells(lnLBLinhaAtual, 1).Value) = "" Then
                     Exit For
                 End If
-                If ActiveWorkBook.Worksheets(LcSheetRELACIONAMENTO_PACOTES).Cells(lnLBLinhaAtual, 2) <> "" Then
+                If CStr(ActiveWorkBook.Worksheets(LcSheetRELACIONAMENTO_PACOTES).Cells(lnLBLinhaAtual, 2).Value) <> "" Then
                     lcLBAlvo = ActiveWorkBook.Worksheets(LcSheetRELACIONAMENTO_PACOTES).Cells(lnLBLinhaAtual, 2)
                     Dim lnLBLinhaRetorno As Integer
                     Dim lcLBLinhaRetorno As String
@@ -192,7 +183,7 @@ Module Primavera
                             'Se Não achar Seguir Adiante
                         End If
                         ' The production-line pairs in D-E end at the first empty Codigo cell.
-                        If ActiveWorkBook.Worksheets(LcSheetRELACIONAMENTO_PACOTES).Cells(lnLBLinhaRetorno, 4) = "" Then
+                        If CStr(ActiveWorkBook.Worksheets(LcSheetRELACIONAMENTO_PACOTES).Cells(lnLBLinhaRetorno, 4).Value) = "" Then
                             Exit For
                         End If
                     Next
@@ -216,23 +207,20 @@ Module Primavera
         '
         strSQL = "Select LinhaDeProducao from [LinhasDeProducao$]"
         '
-        Dim dbConexao As New SqlClient.SqlConnection(gcExcelStrConn)
-        Dim dbDataAdapter As New SqlClient.SqlDataAdapter(strSQL, dbConexao)
-        Dim dtTable As New DataTable
+        Dim rsPlanilha As ADODB.Recordset = AbrePlanilha(strSQL)
         Dim lcUniqueIdLocal As String
         Dim lnContadorTabelaPavimentos As Integer
-        dbConexao.Open()
-        dbDataAdapter.Fill(dtTable)
         ActiveWorkBook.Application.Calculation = ActiveWorkBook.xlCalculationAutomatic
-        lnContadorTabelaPavimentos = dtTable.Rows.Count
+        lnContadorTabelaPavimentos = rsPlanilha.RecordCount
         Dim lnLinhaPacote As Integer = 1
         If lnContadorTabelaPavimentos > 0 Then
-            For Each row As DataRow In dtTable.Rows
-                lcUniqueIdLocal = row("LinhaDeProducao").Value
+            Do While Not rsPlanilha.EOF
+                lcUniqueIdLocal = rsPlanilha.Fields("LinhaDeProducao").Value
                 ActiveWorkBook.Worksheets("TESTEDEDADOS").Cells((lnLinhaPacote) + 1, 1).Value = lnLinhaPacote
                 ActiveWorkBook.Worksheets("TESTEDEDADOS").Cells((lnLinhaPacote) + 1, 2).Value = lcUniqueIdLocal
                 lnLinhaPacote = lnLinhaPacote + 1
-            Next
+                rsPlanilha.MoveNext()
+            Loop
             MsgBox("Tabela Criada em : TESTEDEDADOS ")
         Else
             MsgBox("Não foi possível encontrar nenhum registro", vbCritical)
@@ -242,24 +230,21 @@ Module Primavera
         ' Clears the previous listing before the distinct budget locations are written.
         ActiveWorkBook.Worksheets("TESTEDEDADOS").Range("A2:N10000") = ""
         strSQL = "Select Distinct Local From [Orçamento$] ORDER BY Local "
-        Dim dbConexao As New SqlClient.SqlConnection(gcExcelStrConn)
-        Dim dbDataAdapter As New SqlClient.SqlDataAdapter(strSQL, dbConexao)
-        Dim dtTable As New DataTable
+        Dim rsPlanilha As ADODB.Recordset = AbrePlanilha(strSQL)
         Dim lcUniqueIdLocal As String
         Dim lnContadorTabelaPavimentos As Integer
-        dbConexao.Open()
-        dbDataAdapter.Fill(dtTable)
         ActiveWorkBook.Application.Calculation = ActiveWorkBook.xlCalculationAutomatic
         '
-        lnContadorTabelaPavimentos = dtTable.Rows.Count
+        lnContadorTabelaPavimentos = rsPlanilha.RecordCount
         Dim lnLinhaPacote As Integer = 1
         If lnContadorTabelaPavimentos > 0 Then
-            For Each row As DataRow In dtTable.Rows
-                lcUniqueIdLocal = row("UNIQUEIDLOCAL").Value
+            Do While Not rsPlanilha.EOF
+                lcUniqueIdLocal = rsPlanilha.Fields("Local").Value
                 ActiveWorkBook.Worksheets("TESTEDEDADOS").Cells((lnLinhaPacote) + 1, 1).Value = lnLinhaPacote
                 ActiveWorkBook.Worksheets("TESTEDEDADOS").Cells((lnLinhaPacote) + 1, 2).Value = lcUniqueIdLocal
                 lnLinhaPacote = lnLinhaPacote + 1
-            Next
+                rsPlanilha.MoveNext()
+            Loop
             MsgBox("Tabela Criada em : TESTEDEDADOS ")
         Else
             MsgBox("Não foi possível encontrar nenhum registro", vbCritical)
@@ -269,43 +254,59 @@ Module Primavera
     Public Sub CancelarExportacaoPrimavera()
         gbPararCalculo = True
     End Sub
+    ''' <summary>
+    ''' Builds the budget-location and package tables, then the load sheets, and saves them as
+    ''' Primavera.xlsx unless the export was cancelled. The progress form is kept between exports.
+    ''' </summary>
     Public Sub IniciaExportacaoPrimavera()
+        If oFrmProgressoPrimavera Is Nothing OrElse oFrmProgressoPrimavera.IsDisposed Then oFrmProgressoPrimavera = New frmProgressoPrimavera
         oFrmProgressoPrimavera.Show()
+        GerarTabelaDeLocais()
+        GeraTabelaDeRalacionamentosDePacotes()
+        GerarPlanilhaDeCarga()
+        If Not gbPararCalculo Then SalvarPlanilhaDeCarga()
     End Sub
+
+    ' Opens a query on the workbook's sheets through ADODB, as CalculaLBExcel does.
+    Private Function AbrePlanilha(ByVal lcSQL As String) As ADODB.Recordset
+        Dim loConexao As New ADODB.Connection
+        loConexao.ConnectionString = gcExcelStrConn
+        loConexao.Open()
+        AbrePlanilha = New ADODB.Recordset
+        AbrePlanilha.CursorLocation = ADODB.CursorLocationEnum.adUseClient
+        AbrePlanilha.Open(lcSQL, loConexao)
+    End Function
 
     '################################################### FIM DE EXPORTAR DADOS PARA PLANILHA PRIMAVERA ###################################################
     Public Sub GerarTabelaDeLocais()
         'Escrever tabela de pavimentos
         ActiveWorkBook.Worksheets(LcSheetTABELA_LOCAIS_ORCAMENTO).Range("A3:C10000") = ""
         strSQL = "Select Distinct Local From [Orçamento$] ORDER BY Local "
-        Dim dbConexao As New SqlClient.SqlConnection(gcExcelStrConn)
-        Dim dbDataAdapter As New SqlClient.SqlDataAdapter(strSQL, dbConexao)
-        Dim dtTable As New DataTable
+        Dim rsPlanilha As ADODB.Recordset = AbrePlanilha(strSQL)
         Dim lcUniqueIdLocal As String
         Dim lnContadorTabelaPavimentos As Integer
-        dbConexao.Open()
-        dbDataAdapter.Fill(dtTable)
         ActiveWorkBook.Application.Calculation = ActiveWorkBook.xlCalculationAutomatic
         '
-        lnContadorTabelaPavimentos = dtTable.Rows.Count
+        lnContadorTabelaPavimentos = rsPlanilha.RecordCount
         Dim lnLinhaPacote As Integer = 1
         If lnContadorTabelaPavimentos > 0 Then
-            For Each row As DataRow In dtTable.Rows
-                lcUniqueIdLocal = row("UNIQUEIDLOCAL").Value
+            Do While Not rsPlanilha.EOF
+                lcUniqueIdLocal = rsPlanilha.Fields("Local").Value
                 ActiveWorkBook.Worksheets(LcSheetTABELA_LOCAIS_ORCAMENTO).Cells((lnLinhaPacote) + 1, 1).Value = lnLinhaPacote
                 ActiveWorkBook.Worksheets(LcSheetTABELA_LOCAIS_ORCAMENTO).Cells((lnLinhaPacote) + 1, 2).Value = lcUniqueIdLocal
                 lnLinhaPacote = lnLinhaPacote + 1
-            Next
+                rsPlanilha.MoveNext()
+            Loop
             '
             Dim lnLBLinhaAtual As Integer
             Dim lcLBAlvo As String
             Dim lcLBLinhaRetorno As String
             'Procura Seu Antecessor
             For lnLBLinhaAtual = 2 To 1000
-                If ActiveWorkBook.Worksheets(LcSheetTABELA_LOCAIS_ORCAMENTO).Cells(lnLBLinhaAtual, 1) = "" Then
+                If CStr(ActiveWorkBook.Worksheets(LcSheetTABELA_LOCAIS_ORCAMENTO).Cells(lnLBLinhaAtual, 1).Value) = "" Then
                     Exit For
                 End If
-                If ActiveWorkBook.Worksheets(LcSheetTABELA_LOCAIS_ORCAMENTO).Cells(lnLBLinhaAtual, 2) <> "" Then
+                If CStr(ActiveWorkBook.Worksheets(LcSheetTABELA_LOCAIS_ORCAMENTO).Cells(lnLBLinhaAtual, 2).Value) <> "" Then
                     lcLBAlvo = ActiveWorkBook.Worksheets(LcSheetTABELA_LOCAIS_ORCAMENTO).Cells(lnLBLinhaAtual, 2)
                     Dim lnLBLinhaRetorno As Integer
                     For lnLBLinhaRetorno = 2 To 1000
@@ -318,7 +319,7 @@ Module Primavera
                         Else
                             'Se Não achar Seguir Adiante
                         End If
-                        If ActiveWorkBook.Worksheets(LcSheetTABELA_LOCAIS_ORCAMENTO).Cells(lnLBLinhaRetorno, 4) = "" Then
+                        If CStr(ActiveWorkBook.Worksheets(LcSheetTABELA_LOCAIS_ORCAMENTO).Cells(lnLBLinhaRetorno, 4).Value) = "" Then
                             Exit For
                         End If
                     Next
@@ -380,7 +381,6 @@ Module Primavera
         Dim lnIDAtividade As Integer
         Dim lnPercentuaBarra As Single
         '
-        Dim bPararCalculo As Boolean
         Dim gbEhNovaTarefa As Boolean
         Dim bLinhaProducaoEhNova As Boolean
         Dim gbBarraLBAnteriorVazio As Boolean
@@ -463,7 +463,7 @@ Module Primavera
         lcFases = ActiveWorkBook.Worksheets("Configuração").Range("O10")
         '
         lnContadorPrimaveraPai = 3
-        bPararCalculo = False
+        gbPararCalculo = False
         'Inicializa variaveis de tempo de Pacotes
         ldDateCronogram = ActiveWorkBook.Worksheets("Configuração").Range("H4")
         lnTamanhoTarefaPrimavera = ActiveWorkBook.Worksheets("Configuração").Range("F4") 'Tamanho em percentual do passo de tempo de criação das linhas de serviço
@@ -484,37 +484,33 @@ Module Primavera
         '-----------------------------------------------> Abre Conexão Com a Planilha
         strSQL = "Select * From [LinhasDeProducao$] where Codigo <> Null And " & _
         "Duracao_Pacote <> 0 "
-        Dim dbConexao As New SqlClient.SqlConnection(gcExcelStrConn)
-        Dim dbDataAdapter As New SqlClient.SqlDataAdapter(strSQL, dbConexao)
-        Dim dtTable As New DataTable
-        dbConexao.Open()
-        dbDataAdapter.Fill(dtTable)
+        Dim rsPlanilha As ADODB.Recordset = AbrePlanilha(strSQL)
         ' Row count of the filtered production lines is the denominator of the progress bar.
-        lnMaxLBTasks = dtTable.Rows.Count
+        lnMaxLBTasks = rsPlanilha.RecordCount
         '==============================================================> Laço que varre o Banco de Dados de Linha de Serviço
-        For Each row As DataRow In dtTable.Rows
-            If bPararCalculo Then Exit Sub
+        Do While Not rsPlanilha.EOF
+            If gbPararCalculo Then Exit Sub
             '-----------------------------------------------> LENDO BANCO DE LINHA DE PRODUCAO
-            lcHEADLinhaDePProd = row("Codigo").Value
-            lcHEADCor = row("Cor").Value
-            lcHEADFontColor = row("FontColor").Value
-            lcHEADdataInicial = row("Data_Inicial").Value
-            lcHEADSecaoInicial = row("Secao_Inicial").Value
-            lcHEADSecaoFinal = row("Secao_Final").Value
-            lcHEADPosicao = row("Posicao").Value
-            lcHEADCronPavDuration = row("Duracao_Pacote").Value
-            lcHEADPesoLinhaProducaoPavimento = row("Peso_Orcamento").Value
+            lcHEADLinhaDePProd = rsPlanilha.Fields("Codigo").Value
+            lcHEADCor = rsPlanilha.Fields("Cor").Value
+            lcHEADFontColor = rsPlanilha.Fields("FontColor").Value
+            lcHEADdataInicial = rsPlanilha.Fields("Data_Inicial").Value
+            lcHEADSecaoInicial = rsPlanilha.Fields("Secao_Inicial").Value
+            lcHEADSecaoFinal = rsPlanilha.Fields("Secao_Final").Value
+            lcHEADPosicao = rsPlanilha.Fields("Posicao").Value
+            lcHEADCronPavDuration = rsPlanilha.Fields("Duracao_Pacote").Value
+            lcHEADPesoLinhaProducaoPavimento = rsPlanilha.Fields("Peso_Orcamento").Value
             ' Weight is spread over the sections inclusive of both ends, in either direction.
             ' Example: sections 2 to 5 with Peso_Orcamento 8 give 8 / (3 + 1) = 2 per section.
             lcPesoLinhaProducaoPavimentoSecao = lcHEADPesoLinhaProducaoPavimento / (Math.Abs(lcHEADSecaoFinal - lcHEADSecaoInicial) + 1)
-            lcHEADCronMultiplier = row("Fator_Difculdade").Value 'Fator Dificuldade
-            lcHEADUnidade = row("Qtd_Equipes").Value
-            lcHEADCronSlack = row("Salto").Value
-            lcHEADDelaysequence = row("Atraso_Entre_Sequencia").Value
-            lcLinhaDeProducaoDescritivo = row("LinhaDeProducao").Value
-            lcPerentuaConclusao = row("Percentual_Realizado").Value
+            lcHEADCronMultiplier = rsPlanilha.Fields("Fator_Dificuldade").Value 'Fator Dificuldade
+            lcHEADUnidade = rsPlanilha.Fields("Qtd_Equipes").Value
+            lcHEADCronSlack = rsPlanilha.Fields("Salto").Value
+            lcHEADDelaysequence = rsPlanilha.Fields("Atraso_Entre_Sequencia").Value
+            lcLinhaDeProducaoDescritivo = rsPlanilha.Fields("LinhaDeProducao").Value
+            lcPerentuaConclusao = rsPlanilha.Fields("Percentual_Realizado").Value
             lnCustoTarefa = 0
-            If Not ActiveWorkBook.IsNull(row("Custo").Value) Then lnCustoTarefa = row("Custo").Value
+            If Not ActiveWorkBook.IsNull(rsPlanilha.Fields("Custo").Value) Then lnCustoTarefa = rsPlanilha.Fields("Custo").Value
             '-----------------------------------------------> LENDO BANCO DE LINHA DE PRODUCAO
             '
             '-----------------------------------------------> CALCULA DATA DE TEMPO EM CRONOGRAMA
@@ -526,7 +522,7 @@ Module Primavera
             ' days over sections 1 to 4 is 9 days. WorkDay then counts that many working days from
             ' Data_Inicial, skipping the dates in Feriados!A2:A900.
             lnDurationCronogramSecao = lcHEADCronPavDuration * lnDiferencaSecoes
-            ldDateCronogramTemp = ActiveWorkBook.WorksheetFunction.WorkDay(lcHEADdataInicial, lnDurationCronogramSecao, ActiveWorkBook.Worksheets("Feriados").Range("A2:A900"))
+            ldDateCronogramTemp = Date.FromOADate(ActiveWorkBook.WorksheetFunction.WorkDay(lcHEADdataInicial, lnDurationCronogramSecao, ActiveWorkBook.Worksheets("Feriados").Range("A2:A900")))
             lcContadorArrayLimit = 100
             'Validando Dados que entram nulos
             If ActiveWorkBook.IsNull(lcHEADCronSlack) Then lcHEADCronSlack = 0
@@ -537,7 +533,7 @@ Module Primavera
             lnCardinalidadeEscala = lnDiferencaSecoes
             If lnCardinalidadeEscala = 0 Then lnCardinalidadeEscala = 1
             lnDurationCronogramSecao = lcHEADCronPavDuration * lnDiferencaSecoes
-            ldDateCronogramTemp = ActiveWorkBook.WorksheetFunction.WorkDay(lcHEADdataInicial, lnDurationCronogramSecao, ActiveWorkBook.Worksheets("Feriados").Range("A2:A900"))
+            ldDateCronogramTemp = Date.FromOADate(ActiveWorkBook.WorksheetFunction.WorkDay(lcHEADdataInicial, lnDurationCronogramSecao, ActiveWorkBook.Worksheets("Feriados").Range("A2:A900")))
             lcContadorArrayLimit = 100
             '-----------------------------------------------> CALCULA DATA DE TEMPO EM CRONOGRAMA
             gbEhNovaTarefa = True
@@ -562,9 +558,7 @@ Module Primavera
                     lnContadorTarefa = 1
                     lnCardinalidade = lcHEADUnidade
                     If lnCardinalidade < 0 Then lnCardinalidade = 1
-                    If lnCardinalidade = "" Then lnCardinalidade = 1
                     If lcHEADUnidade < 0 Then lcHEADUnidade = 1
-                    If lcHEADUnidade = "" Then lcHEADUnidade = 1
                     lnContadorEquipes = 0
                     lnSecaoOffset = 1
                     ' With more than one team, Salto (at least 1) is multiplied by the team count
@@ -588,7 +582,7 @@ Module Primavera
                         bLinhaProducaoEhNova = True
                         '===============================================================> Laço de secções
                         For lnSecaoAtual = lcHEADSecaoInicial + lnSecaoOffset - 1 To lnSecaoFinal Step lnPassoSecao
-                            If bPararCalculo Then
+                            If gbPararCalculo Then
                                 Exit For
                             End If
                             lnSecaoLocal = lnSecaoAtual
@@ -608,15 +602,9 @@ Module Primavera
                                 Genericas.AtualizaBarraPrimavera(lcLinhaDeProducaoDescritivo, lnInteraction, lnTamanhoDaLinhaDeProducao, lcDesc, lnItem, lnTotalItens, lcLocal, lcMsgNaoEncontrado)
                             End If
                             'Le os itens do orçamento deste pacote e local
-                            strSQL = "Select Check,PEP,Descricao,Quantidade,Custo_Unitario,UnidadeDeMedicao,Fase,UDF_SETOR,ID,Sequencia From [Orçamento$] Where Descricao <> Null And Cod_Pacote = @CodPacote And Local = @Local ORDER BY Sequencia ASC"
-                            Dim dbConexaoItens As New SqlClient.SqlConnection(gcExcelStrConn)
-                            Dim dbDataAdapterItens As New SqlClient.SqlDataAdapter(strSQL, dbConexao)
-                            dbDataAdapterItens.SelectCommand.Parameters.AddWithValue("@CodPacote", Trim(lcPacote))
-                            dbDataAdapterItens.SelectCommand.Parameters.AddWithValue("@Local", Trim(lcLocal))
-                            Dim dtTableItens As New DataTable
-                            dbConexaoItens.Open()
-                            dbDataAdapterItens.Fill(dtTableItens)
-                            lnTotalItens = dtTableItens.Rows.Count
+                            strSQL = "Select Check,PEP,Descricao,Quantidade,Custo_Unitario,UnidadeDeMedicao,Fase,UDF_SETOR,ID,Sequencia From [Orçamento$] Where Descricao <> Null And Cod_Pacote = '" & Replace(Trim(lcPacote), "'", "''") & "' And Local = '" & Replace(Trim(lcLocal), "'", "''") & "' ORDER BY Sequencia ASC"
+                            rsBDTarefas = AbrePlanilha(strSQL)
+                            lnTotalItens = rsBDTarefas.RecordCount
                             ' Package duration is split evenly over its items. Example: 10 days
                             ' and 4 items give 2.5 each. When there are no items, the placeholder
                             ' task below takes the whole package duration.
@@ -626,17 +614,17 @@ Module Primavera
                             lnIDAtividade = lnIDAtividade + 10
                             lnItem = 1
                             If lnTotalItens > 0 Then
-                                For Each rowItem As DataRow In dtTableItens.Rows
-                                    lcCheck = rowItem("Check").Value
-                                    lcPEP = rowItem("PEP").Value
-                                    lcDesc = rowItem("Descricao").Value
-                                    lnQuantidade = rowItem("Quantidade").Value
-                                    lnCustoUnitario = rowItem("Custo_Unitario").Value
-                                    lcUnid = rowItem("UnidadeDeMedicao").Value
-                                    lcFase = rowItem("Fase").Value
-                                    lcSetor = rowItem("UDF_SETOR").Value
-                                    lcIDOrcamento = rowItem("ID").Value
-                                    lcSequencia = rowItem("Sequencia").Value
+                                Do While Not rsBDTarefas.EOF
+                                    lcCheck = rsBDTarefas.Fields("Check").Value
+                                    lcPEP = rsBDTarefas.Fields("PEP").Value
+                                    lcDesc = rsBDTarefas.Fields("Descricao").Value
+                                    lnQuantidade = rsBDTarefas.Fields("Quantidade").Value
+                                    lnCustoUnitario = rsBDTarefas.Fields("Custo_Unitario").Value
+                                    lcUnid = rsBDTarefas.Fields("UnidadeDeMedicao").Value
+                                    lcFase = rsBDTarefas.Fields("Fase").Value
+                                    lcSetor = rsBDTarefas.Fields("UDF_SETOR").Value
+                                    lcIDOrcamento = rsBDTarefas.Fields("ID").Value
+                                    lcSequencia = rsBDTarefas.Fields("Sequencia").Value
                                     'Marca o item do orçamento como planejado
                                     If ActiveWorkBook.Worksheets(LcShetOrcamento).Cells(CDbl(lcIDOrcamento) + 1, 2).Value = "i" Then
                                         ActiveWorkBook.Worksheets(LcShetOrcamento).Cells(CDbl(lcIDOrcamento) + 1, 2).Value = "x"
@@ -717,7 +705,8 @@ Module Primavera
                                     lnIDAtividade = lnIDAtividade + 10
                                     lnItem = lnItem + 1
                                     gbEhNovaTarefa = False
-                                Next
+                                    rsBDTarefas.MoveNext()
+                                Loop
                             Else
                                 lcMsgNaoEncontrado = "Nenhum Registro Encontrado Para : Linha de Producao : " & lcLinhaDeProducaoDescritivo & "   -   Local Orçamento : " & lcLocal & "    -    Local LB :" & lcLBPavimentDescricao
                                 Genericas.AtualizaBarraPrimavera(lcLinhaDeProducaoDescritivo, lnInteraction, lnTamanhoDaLinhaDeProducao, lcDesc, lnItem, lnTotalItens, lcLocal, lcMsgNaoEncontrado)
@@ -805,35 +794,32 @@ Module Primavera
             ' no lines the loop never runs, so this never divides by zero.
             lnPercentuaBarra = lnLinhaAtual / lnMaxLBTasks
             Genericas.AtualizaBarra(lnPercentuaBarra)
-            If bPararCalculo Then Exit Sub
-        Next
+            If gbPararCalculo Then Exit Sub
+            rsPlanilha.MoveNext()
+        Loop
         '
         lcLinhaDeProducaoDescritivo = ""
         '=======================> Rotina para Exportar os itens não planejados
         If gbExistePacoteNaoOrcado Then
             strSQL = "Select PEP,Descricao,Quantidade,Custo_Unitario,UnidadeDeMedicao,Fase,UDF_SETOR,ID,Cod_Pacote,Local From [Orçamento$] Where Check = 'i' And PEP > 0"
-            dbConexao = New SqlClient.SqlConnection(gcExcelStrConn)
-            dbDataAdapter = New SqlClient.SqlDataAdapter(strSQL, dbConexao)
-            dtTable = New DataTable
-            dbConexao.Open()
-            dbDataAdapter.Fill(dtTable)
-            lnTotalItens = dtTable.Rows.Count
+            rsPlanilha = AbrePlanilha(strSQL)
+            lnTotalItens = rsPlanilha.RecordCount
             lcTipoRelacao = "II"
             lnLag = 0
             lnInteraction = 1
             lnItem = 1
             If lnTotalItens > 0 Then
-                For Each rowOrcamento As DataRow In dtTable.Rows
-                    lcPEP = rowOrcamento("PEP").Value
-                    lcDesc = rowOrcamento("Descricao").Value
-                    lnQuantidade = rowOrcamento("Quantidade").Value
-                    lnCustoUnitario = rowOrcamento("Custo_Unitario").Value
-                    lcUnid = rowOrcamento("UnidadeDeMedicao").Value
-                    lcFase = rowOrcamento("Fase").Value
-                    lcSetor = rowOrcamento("UDF_SETOR").Value
-                    lcIDOrcamento = rowOrcamento("ID").Value
-                    lcPacote = rowOrcamento("Cod_Pacote").Value
-                    lcLocal = rowOrcamento("UNIQUEIDLOCAL").Value
+                Do While Not rsPlanilha.EOF
+                    lcPEP = rsPlanilha.Fields("PEP").Value
+                    lcDesc = rsPlanilha.Fields("Descricao").Value
+                    lnQuantidade = rsPlanilha.Fields("Quantidade").Value
+                    lnCustoUnitario = rsPlanilha.Fields("Custo_Unitario").Value
+                    lcUnid = rsPlanilha.Fields("UnidadeDeMedicao").Value
+                    lcFase = rsPlanilha.Fields("Fase").Value
+                    lcSetor = rsPlanilha.Fields("UDF_SETOR").Value
+                    lcIDOrcamento = rsPlanilha.Fields("ID").Value
+                    lcPacote = rsPlanilha.Fields("Cod_Pacote").Value
+                    lcLocal = rsPlanilha.Fields("Local").Value
                     ActiveWorkBook.Application.ScreenUpdating = False
                     lcPctPrimavera = Trim(lcSetores & Trim(Str(lnIDAtividade)))
                     ActiveWorkBook.Worksheets("TASK").Cells(lnContadorPrimavera, 1).Value = lcPctPrimavera
@@ -862,7 +848,8 @@ Module Primavera
                     lnIDAtividade = lnIDAtividade + 10
                     lnItem = lnItem + 1
                     lnInteraction = lnInteraction + 1
-                Next
+                    rsPlanilha.MoveNext()
+                Loop
             Else
                 lcMsgNaoEncontrado = "Nenhum Registro Encontrado Para : Linha de Producao : " & lcLinhaDeProducaoDescritivo & "   -   Local Orçamento : " & lcLocal & "    -    Local LB :" & lcLBPavimentDescricao
                 Genericas.AtualizaBarraPrimavera(lcLinhaDeProducaoDescritivo, lnInteraction, lnTotalItens, lcDesc, lnItem, lnTotalItens, lcLocal, lcMsgNaoEncontrado)

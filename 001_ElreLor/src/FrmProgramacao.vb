@@ -646,7 +646,7 @@ Public Class FrmProgramacao
 
     End Sub
 
-    Private Sub ToolStripButton2_Click_1(sender As Object, e As EventArgs) Handles ToolStripButton2.Click
+    Private Sub ToolStripButton2_Click_1(sender As Object, e As EventArgs) Handles ToolStripButton2.Click, ToolStripButton26.Click
         Turmas_Click()
     End Sub
     ''' <summary>
@@ -762,11 +762,20 @@ Public Class FrmProgramacao
         _lnUNIQUEIDTABPRCSERV = cbxTabelaDePreco.SelectedItem.Value
     End Sub
 
-    Private Sub ToolStripButton5_Click(sender As Object, e As EventArgs)
-        Dim oFrm As New frmFolhaProducao
-        oFrm.CodEmpresa = _lnCodEmpresa
-        oFrm.CodObra = _lnCodObra
-        oFrm.Show()
+    ''' <summary>
+    ''' "Criar OS": every OS of the group's locations goes into the programação (GeraProgramacao). The
+    ''' pay sheet this handler used to open stays on Extras "Folha Produção".
+    ''' </summary>
+    Private Sub ToolStripButton5_Click(sender As Object, e As EventArgs) Handles ToolStripButton5.Click
+        If _lnCodProgramacao = "" Then
+            MsgBox("Selecione uma Programação")
+            Exit Sub
+        End If
+        If _lnUNIQUEIDTABPRCSERV = "" Then
+            MsgBox("Selecione uma Tabela de Preço")
+            Exit Sub
+        End If
+        If GeraProgramacao(_lnCodProgramacao) Then LoadProgramacao(_lnCodProgramacao)
     End Sub
 
     Private Sub ToolStripButton6_Click(sender As Object, e As EventArgs)

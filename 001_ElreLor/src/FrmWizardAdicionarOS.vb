@@ -293,11 +293,39 @@ Public Class FrmWizardAdicionarOS
                               ex.StackTrace)
         End Try
     End Sub
+    ''' <summary>
+    ''' Finish: for each package ticked on page 2, an OSI made as FrmOSIF makes it: the services from
+    ''' FrmSelecionaServicos, the crew from FrmSelecionaTurma2, NovoCodigoOSI and InsertOSI.
+    ''' </summary>
+    Private Sub RadWizard1_Finish(sender As Object, e As EventArgs) Handles RadWizard1.Finish
+        For i As Integer = 0 To loListaPacotesSelecionados.Count - 1
+            Dim lnPacote As Integer = loListaPacotesSelecionados(i), lnLocal As Integer = loListaLocaisPacotesSelecionados(i)
+            Dim loServicos As New FrmSelecionaServicos
+            loServicos.CodEmpresa = _lnCodEmpresa
+            loServicos.CodObra = _lnCodObra
+            loServicos.CodVersao = _lnCodVersao
+            loServicos.CodPacote = lnPacote
+            loServicos.CodLocal = lnLocal
+            If loServicos.ShowDialog() <> DialogResult.OK OrElse loServicos.pListServicos.Count = 0 Then Continue For
+            Dim loTurma As New FrmSelecionaTurma2
+            loTurma.CodEmpresa = _lnCodEmpresa
+            loTurma.CodObra = _lnCodObra
+            If loTurma.ShowDialog() <> DialogResult.OK Then Continue For
+            Dim lnNumeroOSI As Integer = LinhaDeBalanco.NovoCodigoOSI(_lnCodEmpresa, _lnCodObra, _lnCodVersao, lnPacote, lnLocal)
+            For Each loServico As Servico In loServicos.pListServicos
+                LinhaDeBalanco.InsertOSI(lnNumeroOSI, loTurma.pTurma, _lnCodEmpresa, _lnCodObra, _lnCodVersao, lnPacote, lnLocal, loServico.CodServico,
+                                         loServico.Orcado, 0, loServico.Quantidade, loServico.ValorUnitario)
+            Next
+        Next
+        Me.Close()
+    End Sub
+
     Private Sub SetListPacotesSelecionados()
         Try
 
             'Limpar Lista Pacotes selecionados 
             loListaPacotesSelecionados.Clear()
+            loListaLocaisPacotesSelecionados.Clear()
 
             Dim Selecionado As Boolean
 

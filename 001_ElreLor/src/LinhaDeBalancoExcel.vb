@@ -7,9 +7,11 @@ Public Module LinhaDeBalancoExcel
     Dim gdDataInicioGrafico As Date
 
     Public Sub IniciaCalculo(ByVal lnEmpresa As Integer, ByVal lcCodObra As String, ByVal lnCodVersao As Integer, ByVal lnCodGrupoLBs As Integer, ByVal lnCodLinhaDeProducao As Integer, ByVal ldDataInicioGrafico As Date)
+        gbPararCalculo = False
         Call CalculaLB(lnEmpresa, lcCodObra, lnCodVersao, lnCodGrupoLBs, lnCodLinhaDeProducao, ldDataInicioGrafico)
     End Sub
     Public Sub IniciaCalculoExcel()
+        gbPararCalculo = False
         Call CalculaLBExcel("")
     End Sub
 
@@ -496,7 +498,7 @@ Public Module LinhaDeBalancoExcel
                 lnProgress = lnProgress + 1
                 y = lnProgress / lnNumTotPacote
                 Call AtualizaBarra(y)
-                If lbCancelar Then Exit Sub
+                If gbPararCalculo Then Exit Sub
 
             Next
 
@@ -1294,7 +1296,7 @@ Public Module LinhaDeBalancoExcel
                 lnProgress = lnProgress + 1
                 y = lnProgress / lnNumTotPacote
                 AtualizaBarra(y)
-                If lbCancelar Then Exit Sub
+                If gbPararCalculo Then Exit Sub
 
                 lcrsExcel.MoveNext()
             End While

@@ -113,6 +113,15 @@ Partial Public Class frmObras
 
     End Sub
 
+    ' Context "Serviços": the budget services of the selected work site.
+    Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem1.Click
+        If grdObras.SelectedRows.Count = 0 Then Exit Sub
+        Dim F As New frmServicosOrcamento
+        F.CodEmpresa = _lnCodEmpresa
+        F.CodObra = grdObras.SelectedRows(0).Cells("CODOBRA_SOLDELIX").Value.ToString
+        F.ShowDialog()
+    End Sub
+
     Private Sub ToolStripButton4_Click(sender As Object, e As EventArgs) Handles ToolStripButton4.Click
 
         If grdObras.SelectedRows.Count = 0 Then

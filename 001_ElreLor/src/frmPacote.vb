@@ -572,7 +572,7 @@ Public Class frmPacote
 
     End Sub
 
-    Private Sub cmbboxClr2_DrawItem(sender As Object, e As DrawItemEventArgs)
+    Private Sub cmbboxClr2_DrawItem(sender As Object, e As DrawItemEventArgs) Handles cmbboxClr.DrawItem, cmbboxClr2.DrawItem
         Dim loGraphics As Graphics = e.Graphics
         Dim lloBounds As Rectangle = e.Bounds
         If e.Index < 0 Then

@@ -75,7 +75,6 @@ Partial Class frmLogin
         '
         'frmLogin
         '
-        Me.AcceptButton = Me.btnOK
         Me.ClientSize = New System.Drawing.Size(275, 115)
         Me.Controls.Add(Me.lblUsuario)
         Me.Controls.Add(Me.lblSenha)

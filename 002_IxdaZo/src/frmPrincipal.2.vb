@@ -594,9 +594,7 @@ Partial Public Class frmPrincipal
                     SelectedGantt.Tasks.Remove(loTask)
                 End If
 
-            End If
-
-            If SelectedGantt.SelectedItems(0).ItemType = KS.Gantt.GanttItemType.Group Then
+            ElseIf SelectedGantt.SelectedItems(0).ItemType = KS.Gantt.GanttItemType.Group Then
 
                 loGrupo = DirectCast(SelectedGantt.SelectedItems(0), KS.Gantt.GroupItem)
                 lcCodigoTask = loGrupo.Properties("CODIGO")

@@ -138,11 +138,10 @@ Partial Public Class frmPrincipal
     End Sub
 
     Private Sub Gantt1_DeletingItem(ByVal sender As Object, ByVal e As KS.Gantt.GanttItemCancelEventArgs) Handles Gantt1.DeletingItem, Gantt2.DeletingItem
-        ' The dialog has Yes, No and Cancel. Any answer but Yes, including closing the box,
-        ' cancels the delete.
-        If (MessageBox.Show(Me, "Do you really want to delete " + SelectedGantt.SelectedItems.Count.ToString + " selected items ?", "Si LB", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) <> DialogResult.Yes) Then
-            e.Cancel = True
-        End If
+        ' The Delete key hands the deletion to ExcluirGridTask, which asks, deletes the package (or
+        ' the production line) and only then removes its bar.
+        e.Cancel = True
+        ExcluirGridTask()
 
     End Sub
 

@@ -226,8 +226,7 @@ Partial Public Class frmPrincipal
     End Sub
 
     Private Sub EquipeToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EquipeToolStripMenuItem.Click
-
-
+        RadButtonElement29_Click(sender, e)
     End Sub
 
     Private Sub Login_Click()
@@ -430,7 +429,52 @@ Partial Public Class frmPrincipal
     End Sub
 
     Private Sub RadButtonElement39_Click(sender As Object, e As EventArgs) Handles RadButtonElement39.Click
+        RadButtonElement29_Click(sender, e)
+    End Sub
 
+    Private Sub RadButtonElement40_Click(sender As Object, e As EventArgs) Handles RadButtonElement40.Click
+        If gcCodObraSoldeLix = "" Then Return
+        Dim ofrmLocais As New frmLocais
+        ofrmLocais.CodEmpresa = CInt(gcEmpresa)
+        ofrmLocais.CodObra = gcCodObraSoldeLix
+        ofrmLocais.ShowDialog()
+    End Sub
+
+    ' "Recalcular LB Excel", "Importar LB Excel" and "Exportar Primavera" work on the workbook that
+    ' "Ativar LB Excel" opened; "Cancelar Cálculo Excel" stops its calculation.
+    Private Sub RadButtonElement7_Click(sender As Object, e As EventArgs) Handles RadButtonElement7.Click
+        If IsNothing(ActiveWorkBook) Then MsgBox("Ative a LB Excel primeiro") : Exit Sub
+        LinhaDeBalancoExcel.IniciaCalculoExcel()
+    End Sub
+
+    Private Sub RadButtonElement22_Click(sender As Object, e As EventArgs) Handles RadButtonElement22.Click
+        LinhaDeBalancoExcel.CancelarCalculaLB()
+    End Sub
+
+    Private Sub RadButtonElement21_Click(sender As Object, e As EventArgs) Handles RadButtonElement21.Click
+        If TestaSelecaoLB() = False Then Exit Sub
+        If IsNothing(ActiveWorkBook) Then MsgBox("Ative a LB Excel primeiro") : Exit Sub
+        ' ImportaLBExcel looks up each sheet section (SECAO) among the group's locations, numbered by ID.
+        Dim loLocais As DataTable = GetDataLOCAIS(CInt(gcEmpresa), gcCodObraSoldeLix, -1, CInt(SelectedGantt.CodigoGrupoLB), gcNivelLB + 1, True, False)
+        loLocais.Columns.Add("SECAO", GetType(Integer), "ID")
+        If LinhaDeBalanco.ImportaLBExcel(CInt(gcEmpresa), gcCodObraSoldeLix, CInt(SelectedGantt.CodigoGrupoLB), CInt(gcLBCODVersao), "", "", loLocais) Then
+            LinhaDeBalanco.AbrirLinhaDeBalanco(SelectedGantt, SelectedGantt.CodigoGrupoLB, lstviewSecoes)
+        End If
+    End Sub
+
+    Private Sub RadButtonElement2_Click(sender As Object, e As EventArgs) Handles RadButtonElement2.Click
+        If IsNothing(ActiveWorkBook) Then MsgBox("Ative a LB Excel primeiro") : Exit Sub
+        Primavera.IniciaExportacaoPrimavera()
+    End Sub
+
+    ' Moves of the first selected package on the Excel LB.
+    Private Sub MoverPacote_Click(sender As Object, e As EventArgs) Handles RadButtonElement23.Click, RadButtonElement30.Click, RadButtonElement31.Click, RadButtonElement32.Click
+        If TestaSelecaoLB() = False OrElse SelectedGantt.SelectedItems.Count = 0 Then Exit Sub
+        Dim lnCodPacote As Integer = SelectedGantt.SelectedItems(0).Properties("CODIGO")
+        If sender Is RadButtonElement23 Then LinhaDeBalancoExcel.MoverPacoteSubir(lnCodPacote)
+        If sender Is RadButtonElement30 Then LinhaDeBalancoExcel.MoverPacoteDescer(lnCodPacote)
+        If sender Is RadButtonElement31 Then LinhaDeBalancoExcel.MoverPacoteEsquerda(lnCodPacote)
+        If sender Is RadButtonElement32 Then LinhaDeBalancoExcel.MoverPacoteDireita(lnCodPacote)
     End Sub
 
 

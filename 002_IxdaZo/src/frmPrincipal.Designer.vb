@@ -575,7 +575,7 @@ Partial Class frmPrincipal
         '
         resources.ApplyResources(Me.RadRibbonBarButtonGroup6, "RadRibbonBarButtonGroup6")
         Me.RadRibbonBarButtonGroup6.AutoSizeMode = Telerik.WinControls.RadAutoSizeMode.WrapAroundChildren
-        Me.RadRibbonBarButtonGroup6.Items.AddRange(New Telerik.WinControls.RadItem() {Me.RadButtonElement42, Me.RadButtonElement12, Me.RadButtonElement20, Me.RadButtonElement24, Me.RadDropDownRelatorios, Me.RadButtonElement25, Me.RadButtonElement36})
+        Me.RadRibbonBarButtonGroup6.Items.AddRange(New Telerik.WinControls.RadItem() {Me.RadButtonElement42, Me.RadButtonElement12, Me.RadButtonElement7, Me.RadButtonElement22, Me.RadButtonElement21, Me.RadButtonElement23, Me.RadButtonElement30, Me.RadButtonElement31, Me.RadButtonElement32, Me.RadButtonElement2, Me.RadButtonElement20, Me.RadButtonElement24, Me.RadDropDownRelatorios, Me.RadButtonElement25, Me.RadButtonElement36})
         Me.RadRibbonBarButtonGroup6.Name = "RadRibbonBarButtonGroup6"
         Me.RadRibbonBarButtonGroup6.Orientation = System.Windows.Forms.Orientation.Horizontal
         Me.RadRibbonBarButtonGroup6.StretchVertically = True
