@@ -41,7 +41,10 @@ gui() { if [ -n "${DISPLAY:-}" ]; then "$@"; else xvfb-run -a -s "-screen 0 1600
 
 dotnet build IxdaZo.sln -nologo -v q -clp:ErrorsOnly
 case "${1:-}" in
-    test)  database "${DB}_test" fresh; api "${DB}_test"; gui dotnet test IxdaZo.sln --no-build -nologo ${PCP_TEST_ARGS:-} ;;
+    test)  database "${DB}_test" fresh; api "${DB}_test"
+           set +e; gui dotnet test IxdaZo.sln --no-build -nologo ${PCP_TEST_ARGS:-} | tee "/tmp/pcp-test-$PORT.log"; rc=${PIPESTATUS[0]}; set -e
+           sed -nE 's/.*Failed: +([0-9]+), Passed: +([0-9]+),.*/\2 passed, \1 failed/p' "/tmp/pcp-test-$PORT.log"
+           exit "$rc" ;;
     start) database "$DB"; api "$DB"; gui mono 002_IxdaZo/src/bin/Debug/net48/IxdaZo.exe ;;
     *) echo "usage: ./run.sh test|start" >&2; exit 2 ;;
 esac
