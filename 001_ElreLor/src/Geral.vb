@@ -64,7 +64,7 @@ Public Module Geral
     ''' <summary>Shows the message and never throws, so callers can go on to return their failure value.</summary>
     Public Sub TratamentoDeErros(ByVal lcMensagem As String)
         Try
-            MsgBox(lcMensagem, MsgBoxStyle.Critical, "Si LB")
+            MsgBox(lcMensagem, MsgBoxStyle.Critical)
         Catch ex As Exception
             Console.Error.WriteLine(lcMensagem)
         End Try
