@@ -428,11 +428,11 @@ Public Class frmPacote
         ' parent code taken from the child rows.
         If lbPossuiHeader = True Then
             ' The percentage is entered as 0 to 100 and stored as a fraction: 45 becomes 0.45.
-            lbOK = LinhaDeBalanco.UpdatePacote(_lnCodEmpresa, _lnCodObra, _lnCodGrupoLB, _lnCodPacote, _lnCodVersao, lniColor, 0, DateTimePicker1.Value.ToString("yyyy-MM-dd hh:mm:ss"), Convert.ToInt32(Me.edtPosicao.Value), Convert.ToDouble(Me.edtDurcaoPacotes.Value), Convert.ToDouble(Me.edtDuracaoPacoteEst.Value), Convert.ToDouble(Me.edtPeso.Value), Convert.ToInt32(Me.edtFatorDificuldade.Value), Convert.ToInt32(Me.edtQtdEquipes.Value), Convert.ToInt32(Me.edtAtrasoEntreSsequencia.Value), Me.edtDescricao.Text, Convert.ToDouble(Me.edtPercentualRealizado.Value / 100), Convert.ToInt32(Me.edtPontoDePedido.Value), Convert.ToInt32(Me.edtAtrasoEntreEquipes.Value), Convert.ToDouble(Me.edtValorRealizado.Value), Me.edtObservacoes.Text)
+            lbOK = LinhaDeBalanco.UpdatePacote(_lnCodEmpresa, _lnCodObra, _lnCodGrupoLB, _lnCodPacote, _lnCodVersao, lniColor, 0, DateTimePicker1.Value.ToString("yyyy-MM-dd HH:mm:ss"), Convert.ToInt32(Me.edtPosicao.Value), Convert.ToDouble(Me.edtDurcaoPacotes.Value), Convert.ToDouble(Me.edtDuracaoPacoteEst.Value), Convert.ToDouble(Me.edtPeso.Value), Convert.ToInt32(Me.edtFatorDificuldade.Value), Convert.ToInt32(Me.edtQtdEquipes.Value), Convert.ToInt32(Me.edtAtrasoEntreSsequencia.Value), Me.edtDescricao.Text, Convert.ToDouble(Me.edtPercentualRealizado.Value / 100), Convert.ToInt32(Me.edtPontoDePedido.Value), Convert.ToInt32(Me.edtAtrasoEntreEquipes.Value), Convert.ToDouble(Me.edtValorRealizado.Value), Me.edtObservacoes.Text)
         Else
             Call LinhaDeBalanco.InsertLinhaDeProducao(_lnCodEmpresa, _lnCodObra, _lnCodGrupoLB, _lnCodVersao,
                                                        lcCODPACOTEMAE, lniColor, 0,
-                                                       DateTimePicker1.Value.ToString("yyyy-MM-dd hh:mm:ss"), Convert.ToInt32(Me.edtPosicao.Value),
+                                                       DateTimePicker1.Value.ToString("yyyy-MM-dd HH:mm:ss"), Convert.ToInt32(Me.edtPosicao.Value),
                                                        Convert.ToDouble(Me.edtDurcaoPacotes.Value), Convert.ToDouble(Me.edtDuracaoPacoteEst.Value),
                                                        Convert.ToDouble(Me.edtPeso.Value), Convert.ToInt32(Me.edtFatorDificuldade.Value), Convert.ToInt32(Me.edtQtdEquipes.Value),
                                                        Nothing,
@@ -453,7 +453,7 @@ Public Class frmPacote
             End If
             ' update dos demais pacotes
             lbOK = LinhaDeBalanco.UpdatePacotesLinhaDeProducao(loGantt, _lnCodEmpresa, _lnCodObra, _lnCodGrupoLB, _lnCodPacote, _lnCodVersao, lniColor, 0,
-                                               DateTimePicker1.Value.ToString("yyyy-MM-dd hh:mm:ss"), Convert.ToInt32(Me.edtPosicao.Value),
+                                               DateTimePicker1.Value.ToString("yyyy-MM-dd HH:mm:ss"), Convert.ToInt32(Me.edtPosicao.Value),
                                                Convert.ToDouble(Me.edtDurcaoPacotes.Value),
                                                Convert.ToDouble(Me.edtDuracaoPacoteEst.Value),
                                                Convert.ToDouble(Me.edtPeso.Value), Convert.ToInt32(Me.edtFatorDificuldade.Value),
@@ -515,7 +515,7 @@ Public Class frmPacote
             lcConstrains = "EndStart"
         End If
 
-        CodPacote = LinhaDeBalanco.InsertLinhaDeProducao(_lnCodEmpresa, _lnCodObra, _lnCodGrupoLB, _lnCodVersao, "-1", lniColor, 0, DateTimePicker1.Value.ToString("yyyy-MM-dd hh:mm:ss"), Convert.ToInt32(Me.edtPosicao.Value), Convert.ToDouble(Me.edtDurcaoPacotes.Value), Convert.ToDouble(Me.edtPeso.Value), Convert.ToDouble(Me.edtFatorDificuldade.Value), Convert.ToInt32(Me.edtDuracaoPacoteEst.Value), Convert.ToInt32(Me.edtQtdEquipes.Value), GetArrayLocais(), Convert.ToInt32(Me.edtAtrasoEntreSsequencia.Value), Me.edtDescricao.Text, Convert.ToDouble(Me.edtPercentualRealizado.Value / 100), Convert.ToInt32(Me.edtPontoDePedido.Value), Convert.ToInt32(Me.edtAtrasoEntreEquipes.Value), Convert.ToDouble(Me.edtValorRealizado.Value), Me.edtObservacoes.Text, Nothing, Nothing, Nothing, lnCodLinha, Convert.ToInt32(Me.edtBuffer.Value), lcConstrains)
+        CodPacote = LinhaDeBalanco.InsertLinhaDeProducao(_lnCodEmpresa, _lnCodObra, _lnCodGrupoLB, _lnCodVersao, "-1", lniColor, 0, DateTimePicker1.Value.ToString("yyyy-MM-dd HH:mm:ss"), Convert.ToInt32(Me.edtPosicao.Value), Convert.ToDouble(Me.edtDurcaoPacotes.Value), Convert.ToDouble(Me.edtPeso.Value), Convert.ToDouble(Me.edtFatorDificuldade.Value), Convert.ToInt32(Me.edtDuracaoPacoteEst.Value), Convert.ToInt32(Me.edtQtdEquipes.Value), GetArrayLocais(), Convert.ToInt32(Me.edtAtrasoEntreSsequencia.Value), Me.edtDescricao.Text, Convert.ToDouble(Me.edtPercentualRealizado.Value / 100), Convert.ToInt32(Me.edtPontoDePedido.Value), Convert.ToInt32(Me.edtAtrasoEntreEquipes.Value), Convert.ToDouble(Me.edtValorRealizado.Value), Me.edtObservacoes.Text, Nothing, Nothing, Nothing, lnCodLinha, Convert.ToInt32(Me.edtBuffer.Value), lcConstrains)
         Call LinhaDeBalanco.InsereLinhaDeProducaoGrid(loGantt, CodPacote, 0)
         If CodPacote < 0 Then
             Throw New Exception("Erro na inclusão da Linha de Produção. Função : InsertLinhaDeProducao")
