@@ -285,9 +285,9 @@ Public Module LinhaDeBalanco
 
                 Dim dtLocaisSequencia As DataTable = GetDataLocaisFromArray(lnCodEmpresa, lcCodObra, lnArrayLocais)
 
-                ' One is subtracted because the code is incremented before each use. If
-                ' NovoCodigoPacote returns 50, three locations get codes 50, 51 and 52.
-                lnCodigoPacote = NovoCodigoPacote(lnCodEmpresa, lcCodObra, lnCODVERSAO) - 1
+                ' The code is incremented before each use, and the main row of this batch is not saved yet. If
+                ' NovoCodigoPacote returns 50 and the main row takes 50, three locations get codes 51, 52 and 53.
+                lnCodigoPacote = Math.Max(NovoCodigoPacote(lnCodEmpresa, lcCodObra, lnCODVERSAO) - 1, CInt(lnCodigo))
                 ' The progress form is closed after the batch runs, or in the Catch.
                 oFrmProcesso = New frmProcesso
                 oFrmProcesso.Show()

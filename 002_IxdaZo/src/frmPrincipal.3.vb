@@ -46,9 +46,9 @@ Partial Public Class frmPrincipal
 
         Dim i As Integer
 
-        ' The loop starts at 1 because index 0 (Gantt1) is already wired by its Handles clauses.
-        ' Adding handlers to it again would run each handler twice per event.
-        For i = 1 To lstGantts.Count - 1
+        ' The loop starts at 2 because Gantt1 and Gantt2 are already wired by their Handles clauses.
+        ' Adding handlers to them again would run each handler twice per event.
+        For i = 2 To lstGantts.Count - 1
 
             AddHandler lstGantts(i).AfterAddDependency, AddressOf Gantt1_AfterAddDependency
             AddHandler lstGantts(i).AfterRemoveDependency, AddressOf Gantt1_AfterRemoveDependency
@@ -103,7 +103,7 @@ Partial Public Class frmPrincipal
     Private Sub Gantt1_Layout(sender As Object, e As System.Windows.Forms.LayoutEventArgs) Handles Gantt1.Layout, Gantt2.Layout
         Call SincronisarGanttSecoes()
     End Sub
-    Private Sub Gantt1_ScrollChanged(sender As Object, e As EventArgs) Handles Gantt1.ScrollChanged
+    Private Sub Gantt1_ScrollChanged(sender As Object, e As EventArgs) Handles Gantt1.ScrollChanged, Gantt2.ScrollChanged
         ' The list view's scroll range is copied from the Gantt's vertical scrollbar so both can
         ' reach the same extent.
         lstviewSecoes.VerticalScroll.Minimum = SelectedGantt.vScrollBar.Minimum
