@@ -480,7 +480,7 @@ BEGIN
     nullif(trim(p_uniqueidtabprcserv), '')::float8);
 END $$;
 
--- P8: the schedule row of (obra, programacao, crew, service, location), inserted when missing (PROGRAMACAOIns never runs).
+-- P8: the schedule row of (obra, programacao, crew, service, location), inserted when missing.
 CREATE FUNCTION PROGRAMACAOUpd(p_obra text, p_programacao text, p_turma text, p_servico text, p_uniqueidlocal double precision,
   p_datainicio timestamp, p_datafim timestamp, p_quantidade double precision, p_predecessores text, p_uniqueidtabprcserv text)
 RETURNS void LANGUAGE plpgsql AS $$

@@ -332,12 +332,15 @@ Public Class FrmWizardAdicionarOS
             For lnContador As Integer = 0 To grdLinhasDeProducao.Rows.Count - 1
                 ' An empty cell converts to False, so unchecked rows and rows without a value are
                 ' both skipped.
-                Selecionado = grdLinhasDeProducao.Rows(lnContador).Cells("Seleciona").Value
+                Dim loPacotes = grdLinhasDeProducao.Rows(lnContador).ChildRows
+                For lnPacote As Integer = 0 To loPacotes.Count - 1
+                Selecionado = loPacotes(lnPacote).Cells("Selecionar").Value
 
                 If Selecionado Then
-                    loListaPacotesSelecionados.Add(grdLinhasDeProducao.Rows(lnContador).Cells("CODIGO").Value)
-                    loListaLocaisPacotesSelecionados.Add(grdLinhasDeProducao.Rows(lnContador).Cells("LOCAL").Value)
+                    loListaPacotesSelecionados.Add(loPacotes(lnPacote).Cells("CODIGO").Value)
+                    loListaLocaisPacotesSelecionados.Add(loPacotes(lnPacote).Cells("LOCAL").Value)
                 End If
+                Next
             Next
 
 

@@ -129,7 +129,6 @@ Partial Public Module LinhaDeBalanco
                                     DECLARE @QUANTIDADE float = " & lnQuantidade.ToString(System.Globalization.CultureInfo.InvariantCulture) & "
                                     DECLARE @UNIQUEIDTABPRCSERV varchar(20) = '" & EscapaAspasLB(lnIDTabelaPrecoServico) & "' 
 
-                                    -- TODO: Defina valores de parâmetros aqui.
 
                                     EXECUTE @RC = [dbo].[PROGRAMACAOIns] 
                                        @OBRA

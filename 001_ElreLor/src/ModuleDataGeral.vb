@@ -656,11 +656,11 @@ Public Module ModuleDataGeral
 "                                                                    FROM  " & _
 "                                                                      ACONFIGURACAOTURMAS " & _
 "                                                     WHERE " & _
-"                                                               OBRA = '01'  " & _
+"                                                               OBRA = '" + TextoSql(lcObra) + "'  " & _
 "                                                                      AND " & _
 "                                                               ISNULL(FOLHA_FECHADA,0) = 0  " & _
 "                                                                          AND" & _
-"                                                              QTDE_MEDIDA > 0  ) SALDO_PROGRAMACAO " & _
+"                                                              QTDE_MEDIDA > 0  ) SALDO_PROGRAMACAO WHERE ACONFIGURACAOTURMAS.UNIQUEID = SALDO_PROGRAMACAO.UNIQUEID " & _
 "                        "
 
 

@@ -66,7 +66,7 @@ Public Module api
 
 
         Try
-            Dim byteArray() As Byte = System.Text.Encoding.ASCII.GetBytes(json_post_data)
+            Dim byteArray() As Byte = System.Text.Encoding.UTF8.GetBytes(json_post_data)
 
             Dim request As HttpWebRequest = WebRequest.Create(uri)
             request.Method = "POST"

@@ -46,8 +46,8 @@ Partial Public Class frmObras
         TasksTable = GetDataObras2(_lnCodEmpresa)
         Me.grdObras.DataSource = TasksTable
 
-        grdObras.Templates(0).AllowAddNewRow = False
-        grdObras.Templates(0).AllowSearchRow = True
+        grdObras.MasterTemplate.AllowAddNewRow = False
+        grdObras.MasterTemplate.AllowSearchRow = True
 
     End Sub
 

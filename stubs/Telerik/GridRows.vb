@@ -88,15 +88,19 @@ Namespace Telerik.WinControls.UI
             If Owner IsNot Nothing AndAlso Template.Grid IsNot Nothing Then Template.Grid.OnCellValueChanged(c, GetValue(c))
         End Sub
 
-        ' The rows of the child template under this row, asked for through RowSourceNeeded once.
-        Friend Function ChildRows(t As GridViewTemplate) As GridViewRowCollection
-            If Children Is Nothing OrElse Children.Template IsNot t Then
-                If t.HierarchyDataProvider Is Nothing Then Return Nothing
-                Children = New GridViewRowCollection(t, Me)
-                t.Grid.LoadChildren(Children)
-            End If
-            Return Children
-        End Function
+        ' The rows of the child template (the first one when none is named) under this row, asked for
+        ' through RowSourceNeeded once.
+        Public ReadOnly Property ChildRows(Optional t As GridViewTemplate = Nothing) As GridViewRowCollection
+            Get
+                If t Is Nothing AndAlso Template.Templates.Count > 0 Then t = Template.Templates(0)
+                If Children Is Nothing OrElse Children.Template IsNot t Then
+                    If t Is Nothing OrElse t.HierarchyDataProvider Is Nothing Then Return Nothing
+                    Children = New GridViewRowCollection(t, Me)
+                    t.Grid.LoadChildren(Children)
+                End If
+                Return Children
+            End Get
+        End Property
     End Class
 
     Public Class GridViewCellInfo
