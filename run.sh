@@ -21,6 +21,10 @@ database() { # $1 = database name, $2 = "fresh" to create it anew
         psql_su "-c 'create database $1'" >/dev/null
         psql_su "-d $1 -f 001_ElreLor/db/schema.sql" >/dev/null
         psql_su "-d $1 -f 001_ElreLor/db/seed.sql" >/dev/null
+        # The company's database settings (copied into each new site) name this database, so that the
+        # reports that read it themselves (FastReport's OS template) reach it.
+        echo "update dbo.empresas set servidor = '127.0.0.1', bancodedados = :'db', login = 'postgres', senha = :'pw'" |
+            su postgres -c "psql -qtA -v ON_ERROR_STOP=1 -d $1 -v db=$1 -v pw=$PGPASS" >/dev/null
     fi
 }
 
