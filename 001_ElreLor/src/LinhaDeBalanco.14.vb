@@ -401,7 +401,7 @@ Partial Public Module LinhaDeBalanco
             For Each LoRw As DataRow In loDT.Rows
                 If Not IsDBNull(LoRw("SCRIPT")) Then
                     If Not ExecutaScript(LoRw("CODIGO")) Then
-                        MsgBox("Erro ao executar script " + LoRw("CODIGO"))
+                        MsgBox("Erro ao executar script " & LoRw("CODIGO"))
                     End If
                 End If
                 I = I + 1
@@ -769,6 +769,7 @@ Partial Public Module LinhaDeBalanco
                 End If
 
                 darr = Nothing
+                lnCodSRV = loLocaisRelacionamento.Select("ID >= " & lnSecao & " AND ID <= " & lnSecaofInal).Select(Function(r) CInt(r("UNIQUEIDLOCAL"))).ToArray()
 
                 If loMsgRet = DialogResult.Yes Then
                     ' A -1 result from InsertLinhaDeProducao is turned into an exception, so the

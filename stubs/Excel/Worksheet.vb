@@ -25,10 +25,13 @@ Namespace Microsoft.Office.Interop.Excel
             Me.X = x
         End Sub
 
-        Public ReadOnly Property Name As String
+        Public Property Name As String
             Get
                 Return X.Name
             End Get
+            Set(value As String)
+                X.Name = value
+            End Set
         End Property
 
         ' Cells(row, column) gives the cell's Range; assigning to it sets the cell's value.

@@ -19,7 +19,8 @@ Public Class Dialogs
         _timer.Start()
     End Sub
 
-    ' What to do when a modal form of that type name shows (fill it, click its button...).
+    ' What to do when a modal form of that type name shows (fill it, click its button...), or when a message box with
+    ' that text shows, before it is answered.
     Public Function OnForm(typeName As String, action As Action(Of Form)) As Dialogs
         _forms(typeName) = action
         Return Me
@@ -30,7 +31,9 @@ Public Class Dialogs
             If Not f.Visible OrElse Not f.Modal Then Continue For
             Dim lcNome = f.GetType().Name
             If lcNome = "MessageBoxForm" Then
-                Messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                Dim lcTexto = CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f))
+                Messages.Add(lcTexto)
+                If _forms.ContainsKey(lcTexto) Then _forms(lcTexto)(f) : _forms.Remove(lcTexto)
                 f.DialogResult = If(_answers.Count > 0, _answers.Dequeue(), DialogResult.OK)
             ElseIf _forms.ContainsKey(lcNome) Then
                 Dim loAcao = _forms(lcNome)
