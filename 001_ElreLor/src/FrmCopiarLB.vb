@@ -129,6 +129,9 @@ Public Class FrmCopiarLB
 
     Private Sub FrmCopiarLB_Load(sender As Object, e As EventArgs) Handles Me.Load
         GetControls()
+        ' The groups shown at start count as chosen: their floors are read as for a new choice.
+        cbxOrigem_TextChanged(cbxOrigem, e)
+        cbxDestino_TextChanged(cbxDestino, e)
     End Sub
 
     Private Sub cbxOrigem_TextChanged(sender As Object, e As EventArgs) Handles cbxOrigem.TextChanged

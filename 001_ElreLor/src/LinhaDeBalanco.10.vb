@@ -251,8 +251,9 @@ Public Module LinhaDeBalanco
                             "
 
             ' Neste momento ja temos o pai, e ja temos sequencia de equipes, restrições de data, e tudo mais
+            If IsNothing(lnArrayLocais) OrElse lnArrayLocais.Length = 0 Then api_soldelix_executequery(lcSql)
             If IsNothing(lnArrayLocais) Then
-                ' Without locations the function returns the package code here, before the
+                ' Without locations the row is sent alone and its code returned here, before the
                 ' progress form is opened.
                 InsertLinhaDeProducao = CInt(lnCodigo)
                 Exit Function

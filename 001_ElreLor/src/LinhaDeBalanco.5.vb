@@ -248,15 +248,6 @@ Partial Public Module LinhaDeBalanco
                                    ByVal lnCodigo As Integer,
                                     ByVal lcCodLinhaDeProducao As String) As DialogResult
 
-        If loGantt.SelectedItems.Count = 0 Then
-            AlterarPacote = DialogResult.None
-            Exit Function
-
-        End If
-
-        Dim lnRowIndex As Integer = loGantt.SelectedItems.Item(0).RowIndex
-        Dim loTarefa As KS.Gantt.TaskItem = loGantt.SelectedItems.Item(0)
-
         Dim lnRetorno As Integer
         Dim lnNivel As Integer
         Dim lnExitGrupo As Boolean = False
@@ -591,6 +582,8 @@ Partial Public Module LinhaDeBalanco
         If loValor Is Nothing Then
             Return False
         End If
+        If TypeOf loValor Is String Then loValor = "'" & Replace(loValor, "'", "''") & "'"
+        If TypeOf loValor Is Date Then loValor = "'" & CDate(loValor).ToString("yyyy-MM-dd HH:mm:ss") & "'"
 
         If loValor.GetType() Is Type.GetType("System.Double") Then
 

@@ -173,7 +173,7 @@ Public Class frmPacote
         For Each drlp As DataRow In loDT.Rows
             lbPossuiHeader = True
             edtDescricao.Text = drlp("LINHADEPRODUCAO")
-            edtPercentualRealizado.Value = drlp("Percentual_Realizado").ToString
+            edtPercentualRealizado.Value = drlp("Percentual_Realizado") * 100
             '*************************************************************
             ' Trata Valor Default
             '*************************************************************
@@ -235,7 +235,7 @@ Public Class frmPacote
                 If lbPossuiHeader = False Then
                     edtDescricao.Text = drlp("LINHADEPRODUCAO")
                     '===================================================
-                    edtPercentualRealizado.Value = drlp("Percentual_Realizado").ToString
+                    edtPercentualRealizado.Value = drlp("Percentual_Realizado") * 100
                     '*************************************************************
                     ' Trata Valor Default da posição
                     '*************************************************************
@@ -370,6 +370,7 @@ Public Class frmPacote
         Else
             Call Alterar()
         End If
+        Button2.Enabled = True
 
     End Sub
     Private Sub Alterar()
@@ -515,7 +516,7 @@ Public Class frmPacote
             lcConstrains = "EndStart"
         End If
 
-        CodPacote = LinhaDeBalanco.InsertLinhaDeProducao(_lnCodEmpresa, _lnCodObra, _lnCodGrupoLB, _lnCodVersao, "-1", lniColor, 0, DateTimePicker1.Value.ToString("yyyy-MM-dd HH:mm:ss"), Convert.ToInt32(Me.edtPosicao.Value), Convert.ToDouble(Me.edtDurcaoPacotes.Value), Convert.ToDouble(Me.edtPeso.Value), Convert.ToDouble(Me.edtFatorDificuldade.Value), Convert.ToInt32(Me.edtDuracaoPacoteEst.Value), Convert.ToInt32(Me.edtQtdEquipes.Value), GetArrayLocais(), Convert.ToInt32(Me.edtAtrasoEntreSsequencia.Value), Me.edtDescricao.Text, Convert.ToDouble(Me.edtPercentualRealizado.Value / 100), Convert.ToInt32(Me.edtPontoDePedido.Value), Convert.ToInt32(Me.edtAtrasoEntreEquipes.Value), Convert.ToDouble(Me.edtValorRealizado.Value), Me.edtObservacoes.Text, Nothing, Nothing, Nothing, lnCodLinha, Convert.ToInt32(Me.edtBuffer.Value), lcConstrains)
+        CodPacote = LinhaDeBalanco.InsertLinhaDeProducao(_lnCodEmpresa, _lnCodObra, _lnCodGrupoLB, _lnCodVersao, "-1", lniColor, 0, DateTimePicker1.Value.ToString("yyyy-MM-dd HH:mm:ss"), Convert.ToInt32(Me.edtPosicao.Value), Convert.ToDouble(Me.edtDurcaoPacotes.Value), Convert.ToDouble(Me.edtDuracaoPacoteEst.Value), Convert.ToDouble(Me.edtPeso.Value), Convert.ToInt32(Me.edtFatorDificuldade.Value), Convert.ToInt32(Me.edtQtdEquipes.Value), GetArrayLocais(), Convert.ToInt32(Me.edtAtrasoEntreSsequencia.Value), Me.edtDescricao.Text, Convert.ToDouble(Me.edtPercentualRealizado.Value / 100), Convert.ToInt32(Me.edtPontoDePedido.Value), Convert.ToInt32(Me.edtAtrasoEntreEquipes.Value), Convert.ToDouble(Me.edtValorRealizado.Value), Me.edtObservacoes.Text, Nothing, Nothing, Nothing, lnCodLinha, Convert.ToInt32(Me.edtBuffer.Value), lcConstrains)
         Call LinhaDeBalanco.InsereLinhaDeProducaoGrid(loGantt, CodPacote, 0)
         If CodPacote < 0 Then
             Throw New Exception("Erro na inclusão da Linha de Produção. Função : InsertLinhaDeProducao")
