@@ -315,7 +315,6 @@ Proximo:
                                  "                                    DECLARE @UNIQUEIDLOCAL int = " & lnCodLocal & vbCrLf &
                                  "                                    DECLARE @SERVICO varchar(20) = '" & Replace(lcSERVICO, "'", "''") & "'" & vbCrLf &
                                  vbCrLf &
-                                 "                                    -- TODO: Defina valores de parâmetros aqui." & vbCrLf &
                                  vbCrLf &
                                  "                                    EXECUTE @RC = [dbo].[LINHADEPRODUCAOSERVICODel] " & vbCrLf &
                                  "                                       @EMPRESA" & vbCrLf &

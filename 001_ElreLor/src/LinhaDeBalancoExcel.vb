@@ -119,6 +119,8 @@ Public Module LinhaDeBalancoExcel
                     .Multiselect = False
                     If .ShowDialog() = DialogResult.OK Then
                         lcFile = .FileName
+                    Else
+                        Exit Sub
                     End If
                 End With
 
