@@ -475,9 +475,10 @@ CREATE FUNCTION PROGRAMACAOIns(p_obra text, p_programacao text, p_turma text, p_
   p_datainicio timestamp, p_datafim timestamp, p_quantidade double precision, p_uniqueidtabprcserv text)
 RETURNS void LANGUAGE plpgsql AS $$
 BEGIN
-  INSERT INTO ACONFIGURACAOTURMAS (OBRA, NOME, TURMA, SERVICO, UNIQUEIDLOCAL, DATAINICIO, DATAFIM, QUANTIDADE, UNIQUEIDTABPRCSERV)
+  INSERT INTO ACONFIGURACAOTURMAS (OBRA, NOME, TURMA, SERVICO, UNIQUEIDLOCAL, DATAINICIO, DATAFIM, QUANTIDADE, UNIQUEIDTABPRCSERV,
+    QTDE_MEDIDA, FOLHA_FECHADA)
   VALUES (p_obra, p_programacao, p_turma, p_servico, p_uniqueidlocal, p_datainicio, p_datafim, p_quantidade,
-    nullif(trim(p_uniqueidtabprcserv), '')::float8);
+    nullif(trim(p_uniqueidtabprcserv), '')::float8, 0, 0);
 END $$;
 
 -- P8: the schedule row of (obra, programacao, crew, service, location), inserted when missing.

@@ -183,7 +183,7 @@ Partial Class FrmMedicaoOS
         GridViewDecimalColumn1.ReadOnly = True
         GridViewDecimalColumn1.TextAlignment = System.Drawing.ContentAlignment.MiddleLeft
         GridViewDecimalColumn1.Width = 110
-        GridViewDecimalColumn2.FieldName = "QUANTIDADE"
+        GridViewDecimalColumn2.FieldName = "QTDE_MEDIDA"
         GridViewDecimalColumn2.HeaderText = "Quantidade Medida"
         GridViewDecimalColumn2.MaxWidth = 115
         GridViewDecimalColumn2.MinWidth = 115

@@ -299,8 +299,6 @@ Public Class FrmMedicaoOS
             For ln As Integer = 0 To RadGridServicos.Rows.Count - 1
 
                 lnQuantidadePrevista = CType(RadGridServicos.Rows(ln).Cells("QUANTIDADE").Value, Double)
-                ' QUANTIDADE_MEDIDA is bound to the same QUANTIDADE field as the programmed
-                ' column, so a row nobody edited sends the full programmed quantity.
                 lnQuantidadeMedida = CType(RadGridServicos.Rows(ln).Cells("QUANTIDADE_MEDIDA").Value, Double)
                 lcCodServico = CType(RadGridServicos.Rows(ln).Cells("SERVICO").Value, String)
                 ldDataInicioRealizada = edtDataInicioRealizada.Value

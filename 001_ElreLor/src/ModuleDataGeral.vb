@@ -384,7 +384,7 @@ Public Module ModuleDataGeral
 "                          AFUNCIONARIOPORTURMA.FUNCIONARIO = AFUNCIONARIOS.FUNCIONARIO " & _
 "     AND " & _
 "  " & _
-"                           AFUNCIONARIOPORTURMA.TURMA = ATURMA.TURMA  " & _
+"                           AFUNCIONARIOPORTURMA.TURMA = ATURMA.TURMA AND AFUNCIONARIOS.OBRA = AFUNCIONARIOPORTURMA.OBRA AND ATURMA.OBRA = AFUNCIONARIOPORTURMA.OBRA " & _
 "                         AND   " & _
 "                           AFUNCIONARIOPORTURMA.OBRA = '" + TextoSql(lcObra) + "' " & _
 "                      AND  " & _

@@ -9,16 +9,16 @@ Imports Telerik.WinControls.UI
 Public Class ObrasProgramacaoTests
 
     ' A control a form keeps private (toolbar buttons, grids), as the user sees it.
-    Private Shared Function Ctl(Of T)(f As Object, lcNome As String) As T
+    Friend Shared Function Ctl(Of T)(f As Object, lcNome As String) As T
         Return CType(f.GetType().GetProperty(lcNome, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(f), T)
     End Function
 
-    Private Shared Sub Botao(f As Object, lcNome As String)
+    Friend Shared Sub Botao(f As Object, lcNome As String)
         Ctl(Of ToolStripItem)(f, lcNome).PerformClick()
     End Sub
 
     ' The user's click on the grid row whose column holds that value; False when none.
-    Private Shared Function Linha(loGrid As RadGridView, lcColuna As String, loValor As Object) As Boolean
+    Friend Shared Function Linha(loGrid As RadGridView, lcColuna As String, loValor As Object) As Boolean
         Dim loHost = DirectCast(loGrid.Controls(0), DataGridView)
         For i = 0 To loGrid.Rows.Count - 1
             If loGrid.Rows(i).Cells(lcColuna).Value.ToString.Trim = loValor.ToString.Trim Then
@@ -31,11 +31,11 @@ Public Class ObrasProgramacaoTests
 
     ' Acts on the modal form of that type once it shows. The action runs after the dialog helper's
     ' tick, since Mono does not tick a timer again inside its own handler (nested windows).
-    Private Shared Sub Em(d As Dialogs, lcTipo As String, loAcao As Action(Of Form))
+    Friend Shared Sub Em(d As Dialogs, lcTipo As String, loAcao As Action(Of Form))
         d.OnForm(lcTipo, Sub(f) f.BeginInvoke(Sub() loAcao(f)))
     End Sub
 
-    Private Shared Function Unico(lcPrefixo As String) As String
+    Friend Shared Function Unico(lcPrefixo As String) As String
         Return lcPrefixo & " " & Guid.NewGuid.ToString("N").Substring(0, 6)
     End Function
 
@@ -66,7 +66,7 @@ Public Class ObrasProgramacaoTests
 
     ' The program started, a new site added in frmObras and chosen, and a new version created
     ' ("Criar LB") and chosen, so its first location-group tab is open.
-    Private Shared Function ObraComVersao(d As Dialogs, Optional ByRef lcObra As String = Nothing) As IxdaZo.frmPrincipal
+    Friend Shared Function ObraComVersao(d As Dialogs, Optional ByRef lcObra As String = Nothing) As IxdaZo.frmPrincipal
         Dim f = Inicia(d)
         lcObra = Unico("Obra")
         Dim lcNome = lcObra
@@ -86,22 +86,22 @@ Public Class ObrasProgramacaoTests
     End Function
 
     ' Mono's InputBox is a plain Form with a text box: the user types the text and presses OK.
-    Private Shared Sub Digita(d As Dialogs, lcTexto As String)
+    Friend Shared Sub Digita(d As Dialogs, lcTexto As String)
         Em(d, "Form", Sub(i)
                           i.Controls.OfType(Of TextBox)().First().Text = lcTexto
                           i.DialogResult = DialogResult.OK
                       End Sub)
     End Sub
 
-    Private Shared Function Todos(c As Control) As IEnumerable(Of Control)
+    Friend Shared Function Todos(c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(Todos(x)))
     End Function
 
-    Private Shared Function Aberto(Of T As Form)() As T
+    Friend Shared Function Aberto(Of T As Form)() As T
         Return Application.OpenForms.OfType(Of T)().Last()
     End Function
 
-    Private Shared Function Indice(loCombo As ComboBox, lcTexto As String) As Integer
+    Friend Shared Function Indice(loCombo As ComboBox, lcTexto As String) As Integer
         For i = 0 To loCombo.Items.Count - 1
             If loCombo.Items(i).ToString.Trim = lcTexto Then Return i
         Next
@@ -109,7 +109,7 @@ Public Class ObrasProgramacaoTests
     End Function
 
     ' FrmProgramacao from the ribbon ("Programação Semanal") with a new programação, chosen.
-    Private Shared Function Programacao(d As Dialogs, f As IxdaZo.frmPrincipal, lcNome As String) As FrmProgramacao
+    Friend Shared Function Programacao(d As Dialogs, f As IxdaZo.frmPrincipal, lcNome As String) As FrmProgramacao
         f.RadButtonElement27.PerformClick()
         Dim p = Aberto(Of FrmProgramacao)()
         Digita(d, lcNome)
@@ -396,7 +396,7 @@ Public Class ObrasProgramacaoTests
                           "Tabela de preço da programação : SemTabela não foi encontrada."}, d.Messages.Skip(2).Take(5))
             Assert.StartsWith("Sem registros para a OS selecionada.", d.Messages(7))
             Assert.Equal("Informe a Data de Inicio Relizada", d.Messages(8))
-            Assert.All(GetDataProgramacao(lcObra, "ComTabela").Rows.Cast(Of DataRow), Sub(r) Assert.True(IsDBNull(r("QTDE_MEDIDA"))))
+            Assert.All(GetDataProgramacao(lcObra, "ComTabela").Rows.Cast(Of DataRow), Sub(r) Assert.Equal(0.0, CDbl(r("QTDE_MEDIDA"))))
             f.Close()
         End Using
     End Sub
