@@ -56,10 +56,9 @@ Partial Public Class frmObras
     End Sub
 
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
-        ' Clears the shared reference here as FormClosed does, because this button disposes the
-        ' form.
+        ' Clears the shared reference here as FormClosed does.
         ofrmObras = Nothing
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub ToolStripButton5_Click(sender As Object, e As EventArgs) Handles ToolStripButton5.Click

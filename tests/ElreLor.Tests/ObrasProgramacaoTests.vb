@@ -39,12 +39,11 @@ Public Class ObrasProgramacaoTests
         Return lcPrefixo & " " & Guid.NewGuid.ToString("N").Substring(0, 6)
     End Function
 
-    ' frmObras from the ribbon, with lcAcao run on it, then closed by its window button ("Sair" disposes
-    ' the modal form, which Mono refuses).
+    ' frmObras from the ribbon, with lcAcao run on it, then closed by its "Sair".
     Private Shared Sub Obras(d As Dialogs, f As IxdaZo.frmPrincipal, lcAcao As Action(Of frmObras))
         Em(d, "frmObras", Sub(o)
                                  lcAcao(DirectCast(o, frmObras))
-                                 o.Close()
+                                 Botao(o, "ToolStripButton1")
                              End Sub)
         f.RadButtonElement42.PerformClick()
     End Sub
