@@ -50,7 +50,11 @@ Public Module LinhaDeBalancoExcel
 
     Public Function GetColConf(ByVal lcCol As String) As Integer
 
-        Return -1 '<Esta função está depreciada e não deve mais ser utilizada chame a funçãon GetColNum com o Range como parametro >
+        ' The column of the production-lines sheet whose header (row 3, the header its query reads; data from row 4) is lcCol; -1 when none.
+        For lnCol As Integer = 1 To 256
+            If CStr(ActiveWorkBook.Worksheets(gcSheetLinhasDeProducao).Cells(3, lnCol).Value) = lcCol Then Return lnCol
+        Next
+        Return -1
 
     End Function
 

@@ -1,5 +1,5 @@
 ' Stand-in for ADODB over the Excel ODBC/OLE DB driver: a Connection names a workbook file, a Recordset runs
-' "Select <* | columns> From [Sheet$] [Where ...] [Order By ...]" on one of its sheets (first row = field names).
+' "Select <* | columns> From [Sheet$] [Where ...] [Order By ...]" on one of its sheets (first used row = field names).
 Namespace ADODB
 
     Public Enum CursorLocationEnum
@@ -92,11 +92,11 @@ Namespace ADODB
             _pos = 0
         End Sub
 
-        ' The sheet's used rows below the first; a column whose filled cells are all numbers (or all dates) is numeric
+        ' The sheet's used rows below the first used one (its field names); a column whose filled cells are all numbers (or all dates) is numeric
         ' (a date column), any other is text, as the Excel driver types them.
         Private Shared Function ReadSheet(ws As Microsoft.Office.Interop.Excel.Worksheet) As DataTable
             Dim table As New DataTable(ws.Name)
-            Dim lastRow = If(ws.X.LastRowUsed()?.RowNumber(), 0), lastCol = If(ws.X.LastColumnUsed()?.ColumnNumber(), 0)
+            Dim firstRow = If(ws.X.FirstRowUsed()?.RowNumber(), 1), lastRow = If(ws.X.LastRowUsed()?.RowNumber(), 0), lastCol = If(ws.X.LastColumnUsed()?.ColumnNumber(), 0)
             Dim values(lastRow, lastCol) As Object
             For r = 1 To lastRow
                 For c = 1 To lastCol
@@ -105,12 +105,12 @@ Namespace ADODB
             Next
             For c = 1 To lastCol
                 Dim col = c
-                Dim filled = Enumerable.Range(2, Math.Max(lastRow - 1, 0)).Select(Function(r) values(r, col)).Where(Function(v) v IsNot Nothing).ToList()
+                Dim filled = Enumerable.Range(firstRow + 1, Math.Max(lastRow - firstRow, 0)).Select(Function(r) values(r, col)).Where(Function(v) v IsNot Nothing).ToList()
                 Dim type = If(filled.Count > 0 AndAlso filled.All(Function(v) TypeOf v Is Double), GetType(Double),
                            If(filled.Count > 0 AndAlso filled.All(Function(v) TypeOf v Is Date), GetType(Date), GetType(String)))
-                table.Columns.Add(If(values(1, c) Is Nothing, "F" & c, CStr(values(1, c))), type)
+                table.Columns.Add(If(values(firstRow, c) Is Nothing, "F" & c, CStr(values(firstRow, c))), type)
             Next
-            For r = 2 To lastRow
+            For r = firstRow + 1 To lastRow
                 Dim row = table.NewRow()
                 For c = 1 To lastCol
                     If values(r, c) IsNot Nothing Then row(c - 1) = If(table.Columns(c - 1).DataType Is GetType(String), CStr(values(r, c)), values(r, c))

@@ -335,4 +335,41 @@ Public Class LigacoesTests
         End Using
     End Sub
 
+    ' "Recalcular LB Excel" (RadButtonElement7 → IniciaCalculoExcel) on the workbook "Ativar LB Excel" opened, laid out
+    ' as the program reads it: each production line's end goes into its Data_Final. "Cancelar Cálculo Excel"
+    ' (RadButtonElement22) clicked while it runs stops it after the first line, with no message.
+    <Fact>
+    Public Sub J_RecalculaLBExcel()
+        Using d As New Dialogs()
+            Dim lcArquivo As String = ""
+            Dim f = AtivaLBExcel(d, lcArquivo)
+            ' The user's workbook: the chart's days from column D (names on row 5, dates on row 6 from the chart's first
+            ' day, names again on row 40 under the chart); the lines' field names on row 3 and two lines from row 4,
+            ' starting on Mondays two weeks apart, each two sections of five days.
+            Dim ldInicio = CDate(GetType(LinhaDeBalancoExcel).GetField("gdDataInicioGrafico", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing))
+            Dim lb = ActiveWorkBook.Worksheets("LinhaDeBalanco"), lp = ActiveWorkBook.Worksheets("LinhasDeProducao")
+            For i = 0 To 69
+                lb.Cells(6, 4 + i) = ldInicio.AddDays(i)
+                lb.Cells(5, 4 + i) = {"DOM", "SEG", "TER", "QUA", "QUI", "SEX", "SÁB"}(ldInicio.AddDays(i).DayOfWeek)
+                lb.Cells(40, 4 + i) = lb.Cells(5, 4 + i).Value
+            Next
+            Dim ldSegunda = ldInicio.AddDays(7 + (8 - ldInicio.DayOfWeek) Mod 7)
+            For c = 1 To 16
+                lp.Cells(3, c) = lp.Cells(1, c).Value : lp.Cells(4, c) = lp.Cells(2, c).Value : lp.Cells(5, c) = lp.Cells(2, c).Value
+                lp.Cells(1, c) = Nothing : lp.Cells(2, c) = Nothing
+            Next
+            lp.Cells(3, 17) = "Data_Final" : lp.Cells(4, 4) = ldSegunda : lp.Cells(5, 1) = 2 : lp.Cells(5, 4) = ldSegunda.AddDays(14)
+            ActiveWorkBook.SaveAs(lcArquivo)
+            f.BeginInvoke(Sub() f.RadButtonElement22.PerformClick())
+            f.RadButtonElement7.PerformClick()
+            oFrmProcesso.Close()
+            Assert.Equal(ldSegunda.AddDays(11), CDate(lp.Cells(4, 17).Value))
+            Assert.Null(lp.Cells(5, 17).Value)
+            f.RadButtonElement7.PerformClick()
+            Assert.Equal(ldSegunda.AddDays(25), CDate(lp.Cells(5, 17).Value))
+            Assert.Equal({"Linha de Balanço Excel Concluida", "Cálculo Concluido"}, d.Messages)
+            f.Close()
+        End Using
+    End Sub
+
 End Class
