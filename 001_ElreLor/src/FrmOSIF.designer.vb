@@ -482,7 +482,6 @@ Partial Class FrmOSIF
         'chkTrocaGrupo
         '
         Me.chkTrocaGrupo.AutoSize = True
-        Me.chkTrocaGrupo.Enabled = False
         Me.chkTrocaGrupo.Location = New System.Drawing.Point(16, 16)
         Me.chkTrocaGrupo.Name = "chkTrocaGrupo"
         Me.chkTrocaGrupo.Size = New System.Drawing.Size(93, 17)

@@ -175,6 +175,7 @@ Public Class FrmOSIF
     Private Sub chkTrocaGrupo_CheckStateChanged(sender As Object, e As EventArgs) Handles chkTrocaGrupo.CheckStateChanged
         ' The group list can only be used while the check box is ticked.
         cbxGrupos.Enabled = chkTrocaGrupo.Checked
+        RadButton1.Enabled = chkTrocaGrupo.Checked
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click

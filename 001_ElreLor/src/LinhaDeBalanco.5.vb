@@ -498,6 +498,7 @@ Partial Public Module LinhaDeBalanco
                                           ,@CODVERSAO
                                           ,@CODPACOTE
                                         "
+            api_soldelix_executequery(lcQuery)
             UpdateValoresPacote = True
         Catch ex As Exception
             TratamentoDeErros(ex.Message)

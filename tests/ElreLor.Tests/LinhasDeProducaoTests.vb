@@ -389,32 +389,56 @@ Public Class LinhasDeProducaoTests
         End Using
     End Sub
 
-    ' J17: the labour tab of one package loads its estimate and "Aplicar para todos" runs the cursor batch over the
-    ' line's packages. No screen or function of the program registers a trade (FUNCOESOBRA), so no quantity is typed.
+    ' J17: on one package's labour tab a quantity typed for a trade (FUNCOESOBRA, written by the budget system) is saved
+    ' and the open histogram refreshed; "Aplicar para todos" runs the cursor batch that copies it to the line's other
+    ' package; the trade removed (confirmed) leaves the tab without it.
     <Fact>
     Public Sub J17_EstimativaDeMaoDeObra()
-        Using d As New Dialogs()
+        Using d As New Dialogs(DialogResult.OK, DialogResult.Yes)
             Dim f = Inicia(d)
             NovaObra(f, d)
             Dim lnLinha = AdicionaLinha(f, d, "Gesso", 2)
-            f.Gantt1.SelectedItems.Add(Barras(f.Gantt1, lnLinha)(0))
+            Dim lcFuncao = "F" & Guid.NewGuid().ToString("N").Substring(0, 8)
+            api.api_soldelix_executequery("INSERT INTO FUNCOESOBRA (CODIGO, DESCRICAO) VALUES ('" & lcFuncao & "', 'Gesseiro')")
+            f.RadButtonElement24.PerformClick()
+            Dim loBarra = Barras(f.Gantt1, lnLinha)(0)
+            Dim lnOutro = Linhas(lnLinha).Rows.Cast(Of DataRow).Select(Function(r) CInt(r("CODIGO"))).First(Function(c) c <> CInt(loBarra.Properties("CODIGO")))
+            Dim Qtd = Function(lnPacote As Integer) GetDataEquipePacote(CInt(gcEmpresa), gcCodObraSoldeLix, CInt(gcLBCODVersao), lnPacote).
+                Rows.Cast(Of DataRow).Where(Function(r) r("CODIGO").ToString = lcFuncao).Select(Function(r) CDbl(r("QUANTIDADE"))).ToArray()
+            f.Gantt1.SelectedItems.Add(loBarra)
             Dim lbMO As Boolean
-            Dim lnLinhasMO As Integer = -1
+            Dim lnSalvo, lnOutroDepois, lnHisto As Double(), lnRestantes As Integer = -1
             d.OnForm("frmPacote", Sub(x)
                                       Dim p = DirectCast(x, frmPacote)
                                       p.BeginInvoke(Sub()
                                                         lbMO = p.tpEstimativaMO.Enabled
                                                         p.TabControl1.SelectedTab = p.tpEstimativaMO
                                                         Entra(p.tpEstimativaMO)
-                                                        lnLinhasMO = DirectCast(Controle(p, "RadGridEquipe"), Telerik.WinControls.UI.RadGridView).Rows.Count
+                                                        Dim g = DirectCast(Controle(p, "RadGridEquipe"), Telerik.WinControls.UI.RadGridView)
+                                                        Dim t = DirectCast(g.Controls(0), DataGridView)
+                                                        Dim i = Enumerable.Range(0, g.Rows.Count).First(Function(k) g.Rows(k).Cells("CODIGO").Value.ToString = lcFuncao)
+                                                        t.CurrentCell = t.Rows(i).Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+                                                        g.Rows(i).Cells("QUANTIDADE").Value = 3.0
+                                                        lnSalvo = Qtd(CInt(loBarra.Properties("CODIGO")))
+                                                        lnHisto = {CType(ofrmGraficoHistoMO.RadChartView1.Series(0).DataSource, DataTable).Rows.Cast(Of DataRow).Sum(Function(r) CDbl(r("QUANTIDADE")))}
                                                         Dialogs.Clica(p.btnAplicarParaTodos)
+                                                        lnOutroDepois = Qtd(lnOutro)
+                                                        Dialogs.Clica(p.RadButton2)
+                                                        lnRestantes = Enumerable.Range(0, g.Rows.Count).Count(Function(k) g.Rows(k).Cells("CODIGO").Value.ToString = lcFuncao)
                                                         Dialogs.Clica(p.Button1)
                                                     End Sub)
                                   End Sub)
             f.ToolStripMenuItem1.PerformClick()
             Assert.True(lbMO)
-            Assert.Equal(0, lnLinhasMO)
-            Assert.Equal({"Processo Concluído"}, d.Messages)
+            Assert.Equal({3.0}, lnSalvo)
+            Assert.Equal({3.0}, lnHisto)
+            Assert.Equal({3.0}, lnOutroDepois)
+            Assert.Equal(0, lnRestantes)
+            Assert.Empty(Qtd(lnOutro))
+            Assert.Equal(2, d.Messages.Count)
+            Assert.Equal("Processo Concluído", d.Messages(0))
+            Assert.StartsWith("Você Realmente Deseja Remover a função selecionada", d.Messages(1))
+            ofrmGraficoHistoMO.Close()
             f.Close()
         End Using
     End Sub

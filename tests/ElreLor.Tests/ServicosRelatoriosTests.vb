@@ -57,37 +57,132 @@ Public Class ServicosRelatoriosTests
         Return s
     End Function
 
-    ' J22: FrmServicos from the ribbon: the package's location in the tree, the budget panel, a service added (as
-    ' "Adicionar" adds it: the program has no screen that enters budget rows) is listed after reopening, and gone
-    ' after it is removed (DeleteServicoPacote, as "Excluir"); "Adic. Não Orçado" opens the budget services.
+    ' The user's click on the row of a grid whose column holds that value.
+    Private Shared Sub VaiPara(g As Telerik.WinControls.UI.RadGridView, lcColuna As String, lcValor As String)
+        Dim t = DirectCast(g.Controls(0), DataGridView)
+        Dim i = Enumerable.Range(0, g.Rows.Count).First(Function(k) g.Rows(k).Cells(lcColuna).Value.ToString.Trim = lcValor)
+        t.CurrentCell = t.Rows(i).Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+    End Sub
+
+    Private Shared Function Coluna(g As Telerik.WinControls.UI.RadGridView, lcColuna As String) As String()
+        Return Enumerable.Range(0, g.Rows.Count).Select(Function(i) g.Rows(i).Cells(lcColuna).Value.ToString.Trim).ToArray
+    End Function
+
+    ' J22: FrmServicos from the ribbon on a package whose location has the budget services S1 and S2 (rows of the
+    ' budget system): "Exibir Orçamento" lists them; S1 added with "Adicionar", S2 with a double-click, S2 removed with
+    ' "Excluir"; on close the package's budget value is S1's; reopened it lists S1; "Adic. Não Orçado" lists the
+    ' site's budget services.
     <Fact>
     Public Sub J22_ServicosDoPacote()
         Using d As New Dialogs()
             Dim f = Cenario(d)
             Dim t = SelecionaPacote(f)
+            Dim lcInsumo = "I" & GenerateRandomString(8)
+            Orcamento(gcCodObraSoldeLix, 1, "S1", lcInsumo, CInt(t.Properties("LOCAL")), 10, 500)
+            Orcamento(gcCodObraSoldeLix, 2, "S2", lcInsumo & "B", CInt(t.Properties("LOCAL")), 4, 80)
             Dim s = AbreServicos(f)
             Dim lnLocal As Integer = s.trvLocais.Nodes(0).Tag
             Assert.Equal(CInt(t.Properties("LOCAL")), lnLocal)
             Dim loGrid As Telerik.WinControls.UI.RadGridView = Ctl(s, "RadGridServicosPacote")
+            Dim loOrcamento As Telerik.WinControls.UI.RadGridView = Ctl(s, "radGridView_Orcamento")
             Assert.Equal(0, loGrid.Rows.Count)
-            Dim lbVisivel = s.pnlServicos.Visible
             CType(Ctl(s, "ToolStripButton5"), ToolStripButton).PerformClick()
-            Assert.NotEqual(lbVisivel, s.pnlServicos.Visible)
-            Assert.NotNull(CType(Ctl(s, "radGridView_Orcamento"), Telerik.WinControls.UI.RadGridView).DataSource)
+            Assert.True(s.pnlServicos.Visible)
+            Assert.Equal({"S1", "S2"}, Coluna(loOrcamento, "SERVICO"))
+            VaiPara(loOrcamento, "SERVICO", "S1")
+            CType(Ctl(s, "ToolStripButton3"), ToolStripButton).PerformClick()
+            Assert.Equal({"S1"}, Coluna(loGrid, "SERVICO"))
+            Assert.Equal({"S2"}, Coluna(loOrcamento, "SERVICO"))
+            VaiPara(loOrcamento, "SERVICO", "S2")
+            GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(loOrcamento, {EventArgs.Empty})
+            Assert.Equal({"S1", "S2"}, Coluna(loGrid, "SERVICO"))
+            VaiPara(loGrid, "SERVICO", "S2")
+            CType(Ctl(s, "ToolStripButton6"), ToolStripButton).PerformClick()
+            Assert.Equal({"S1"}, Coluna(loGrid, "SERVICO"))
+            s.Close()
+            Dim loPacote = GetDataLinhasDeProducao(gcEmpresa, gcCodObraSoldeLix, gcLBCODVersao, t.Properties("CODIGO"), -1, -1, -1, "").Rows(0)
+            Assert.Equal(500D, CDec(loPacote("VALORPREVISTO")))
+
+            s = AbreServicos(f)
+            Assert.Equal({"S1"}, Coluna(Ctl(s, "RadGridServicosPacote"), "SERVICO"))
             CType(Ctl(s, "ToolStripButton8"), ToolStripButton).PerformClick()
-            Assert.NotNull(ofrmServicosOrcamento)
+            Assert.Equal({"S1", "S2"}, Coluna(Ctl(ofrmServicosOrcamento, "GridServicos"), "SERVICO").OrderBy(Function(x) x))
             ofrmServicosOrcamento.Close()
             s.Close()
+            Assert.Empty(d.Messages)
+            f.Close()
+        End Using
+    End Sub
 
-            Assert.True(InsertServicoOrcadoPacote(gcEmpresa, gcCodObraSoldeLix, gcLBCODVersao, t.Properties("CODIGO"), lnLocal, 7, "SRV07", 0, True, ""))
-            s = AbreServicos(f)
-            loGrid = Ctl(s, "RadGridServicosPacote")
-            Assert.Equal(1, loGrid.Rows.Count)
-            s.Close()
-            ' Removed as "Excluir" removes it (DeleteServicoPacote), then gone from the reopened form.
-            Assert.True(DeleteServicoPacote(gcEmpresa, gcCodObraSoldeLix, gcLBCODVersao, t.Properties("CODIGO"), lnLocal, 7, "SRV07"))
-            s = AbreServicos(f)
-            Assert.Equal(0, CType(Ctl(s, "RadGridServicosPacote"), Telerik.WinControls.UI.RadGridView).Rows.Count)
+    ' The user's click on a cell of the row of a grid whose column holds that value.
+    Private Shared Sub ClicaLinha(g As Telerik.WinControls.UI.RadGridView, lcColuna As String, lcValor As String)
+        VaiPara(g, lcColuna, lcValor)
+        Dim t = DirectCast(g.Controls(0), DataGridView)
+        GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(t, {New DataGridViewCellEventArgs(t.CurrentCell.ColumnIndex, t.CurrentCell.RowIndex)})
+    End Sub
+
+    ' J23: from FrmServicos' "OS" on a package with the budget services S1 and S2: "Adicionar OS" (both ticked in
+    ' FrmSelecionaServicos, crew T1 in FrmSelecionaTurma2) lists OS 1; clicked, it shows its services, each with its
+    ' input as composition; "Trocar Grupo Insumo" puts S1's input in another group (groups of the budget system);
+    ' "Excluir" removes the OS.
+    <Fact>
+    Public Sub J23_OrdensDeServicoIntencao()
+        Using d As New Dialogs()
+            Dim f = Cenario(d)
+            Dim t = SelecionaPacote(f)
+            Dim lnLocal = CInt(t.Properties("LOCAL"))
+            Dim lcInsumo = "I" & GenerateRandomString(8)
+            Orcamento(gcCodObraSoldeLix, 1, "S1", lcInsumo, lnLocal, 10, 500)
+            Orcamento(gcCodObraSoldeLix, 2, "S2", lcInsumo & "B", lnLocal, 4, 80)
+            Dim lnGrupo = 100000 + New Random().Next(800000)
+            api.api_soldelix_executequery("INSERT INTO AENGAGRUPDEINSUMOS (AGRUPAMENTOINSUMOS, UNIQUEIDGRPINSUMOS, UNIQUEIDTPAGRUP) VALUES ('Grupo " & lnGrupo & "', " & lnGrupo & ", 1)")
+            InsertTurma(gcCodObraSoldeLix, "T1", "Pedreiros", 0, "", "S")
+            Dim s = AbreServicos(f)
+            Dim loOrcamento As Telerik.WinControls.UI.RadGridView = Ctl(s, "radGridView_Orcamento")
+            CType(Ctl(s, "ToolStripButton5"), ToolStripButton).PerformClick()
+            For Each lcServico In {"S1", "S2"}
+                VaiPara(loOrcamento, "SERVICO", lcServico)
+                CType(Ctl(s, "ToolStripButton3"), ToolStripButton).PerformClick()
+            Next
+            VaiPara(Ctl(s, "RadGridServicosPacote"), "SERVICO", "S1")
+            CType(Ctl(s, "ToolStripButton2"), ToolStripButton).PerformClick()
+            Dim o = ofrmOSIF
+            Dim loOS As Telerik.WinControls.UI.RadGridView = Ctl(o, "grdOS")
+            Dim loServicos As Telerik.WinControls.UI.RadGridView = Ctl(o, "grdServicos")
+            Assert.Equal(0, loOS.Rows.Count)
+
+            d.OnForm("FrmSelecionaServicos", Sub(x)
+                                                 Dim g As Telerik.WinControls.UI.RadGridView = Ctl(x, "RadGridServicosPacote")
+                                                 For i = 0 To g.Rows.Count - 1
+                                                     g.Rows(i).Cells("Seleciona").Value = True
+                                                 Next
+                                                 CType(Ctl(x, "ToolStripButton4"), ToolStripButton).PerformClick()
+                                             End Sub)
+            d.OnForm("FrmSelecionaTurma2", Sub(x)
+                                               VaiPara(Ctl(x, "GridSelect"), "TURMA", "T1")
+                                               CType(Ctl(x, "ToolStripButton4"), ToolStripButton).PerformClick()
+                                           End Sub)
+            CType(Ctl(o, "ToolStripButton8"), ToolStripButton).PerformClick()
+            Assert.Equal({"1"}, Coluna(loOS, "CODIGO"))
+            ClicaLinha(loOS, "CODIGO", "1")
+            Assert.Equal({"S1", "S2"}, Coluna(loServicos, "SERVICO").OrderBy(Function(x) x))
+            Assert.Equal({"T1", "T1"}, Coluna(loServicos, "TURMA"))
+            Dim loComposicao = loServicos.Rows(Array.IndexOf(Coluna(loServicos, "SERVICO"), "S1")).ChildRows
+            Assert.Equal(lcInsumo, loComposicao(0).Cells("INSUMO").Value.ToString.Trim)
+
+            Assert.True(o.chkTrocaGrupo.Enabled)
+            Dialogs.Clica(o.chkTrocaGrupo)
+            Assert.True(o.RadButton1.Enabled)
+            o.cbxGrupos.SelectedIndex = Enumerable.Range(0, o.cbxGrupos.Items.Count).First(Function(k) CStr(o.cbxGrupos.Items(k).Value) = CStr(lnGrupo))
+            VaiPara(loServicos, "SERVICO", "S1")
+            Dialogs.Clica(o.RadButton1)
+            Assert.Equal("Grupo " & lnGrupo, GetDataComposicaoServicoLocal(1, gcCodObraSoldeLix, "S1", lnLocal).Rows(0)("GRUPO").ToString)
+
+            VaiPara(loOS, "CODIGO", "1")
+            CType(Ctl(o, "ToolStripButton6"), ToolStripButton).PerformClick()
+            Assert.Equal(0, loOS.Rows.Count)
+            Assert.Equal(0, GetDataCodigosOSI(gcEmpresa, gcCodObraSoldeLix, gcLBCODVersao, t.Properties("CODIGO"), lnLocal).Rows.Count)
+            CType(Ctl(o, "ToolStripButton1"), ToolStripButton).PerformClick()
             s.Close()
             Assert.Empty(d.Messages)
             f.Close()
