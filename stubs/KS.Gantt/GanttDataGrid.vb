@@ -8,6 +8,7 @@ Namespace KS.Gantt
     Public Class Printing
         Private ReadOnly _gantt As Gantt
         Private ReadOnly _documento As New PrintDocument
+        Private _paisagem As Boolean ' the orientation chosen without a printer (Mono's PageSettings then throws)
 
         Friend Sub New(gantt As Gantt)
             _gantt = gantt
@@ -19,15 +20,31 @@ Namespace KS.Gantt
             e.HasMorePages = False
         End Sub
 
+        ' Without an installed printer the page is drawn on an A4-sized image shown in a plain window.
         Public Sub PrintPreview()
             If Not String.IsNullOrEmpty(Environment.GetEnvironmentVariable("PCP_AUTO_ANSWER")) Then Return
-            Using d As New PrintPreviewDialog With {.Document = _documento}
-                d.ShowDialog(_gantt)
+            If PrinterSettings.InstalledPrinters.Count > 0 Then
+                Using d As New PrintPreviewDialog With {.Document = _documento}
+                    d.ShowDialog(_gantt)
+                End Using
+                Return
+            End If
+            Dim w = If(_paisagem, 1169, 827), h = 1996 - w
+            Using bmp As New Bitmap(w, h), g = Graphics.FromImage(bmp),
+                  frm As New Form With {.Text = "Print preview", .Size = New Size(900, 700), .AutoScroll = True, .BackColor = Color.Gray}
+                g.Clear(Color.White)
+                Imprimir(_documento, New PrintPageEventArgs(g, New Rectangle(60, 60, w - 120, h - 120), New Rectangle(0, 0, w, h), Nothing))
+                frm.Controls.Add(New PictureBox With {.Image = bmp, .Size = bmp.Size, .Location = New Point(10, 10)})
+                frm.ShowDialog(_gantt)
             End Using
         End Sub
 
+        ' Without an installed printer only the orientation is asked.
         Public Sub PrintPageSetup()
-            If Not String.IsNullOrEmpty(Environment.GetEnvironmentVariable("PCP_AUTO_ANSWER")) Then Return
+            If PrinterSettings.InstalledPrinters.Count = 0 Then
+                _paisagem = MessageBox.Show(_gantt, "Landscape orientation? (No: portrait)", "Page setup", MessageBoxButtons.YesNo) = DialogResult.Yes
+                Return
+            End If
             Using d As New PageSetupDialog With {.Document = _documento}
                 d.ShowDialog(_gantt)
             End Using

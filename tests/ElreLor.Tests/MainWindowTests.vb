@@ -282,24 +282,26 @@ Public Class MainWindowTests
         End Using
     End Sub
 
-    ' J08: print preview and page setup stop at TestaSelecaoLB before a site is chosen, and reach the chart's printing
-    ' once a version is open (under PCP_AUTO_ANSWER: Mono here has no printer, and its print dialogs block on that).
+    ' J08: print preview and page setup stop at TestaSelecaoLB before a site is chosen; once a version is open, page
+    ' setup (here without a printer: the orientation) turns the page and the preview shows the chart on it.
     <Fact>
     Public Sub J08_VisualizarImpressaoEConfigurarPagina()
-        Using d As New Dialogs()
+        Using d As New Dialogs(DialogResult.OK, DialogResult.OK, DialogResult.Yes)
             Dim f = Inicia(d)
             f.RadMenuItem1.PerformClick()
             f.RadMenuItem2.PerformClick()
             f.Close()
             f = AbreVersao(d)
-            Environment.SetEnvironmentVariable("PCP_AUTO_ANSWER", "OK")
-            Try
-                f.RadMenuItem1.PerformClick()
-                f.RadMenuItem2.PerformClick()
-            Finally
-                Environment.SetEnvironmentVariable("PCP_AUTO_ANSWER", Nothing)
-            End Try
-            Assert.Equal({"Selecione uma Obra", "Selecione uma Obra"}, d.Messages)
+            f.RadMenuItem2.PerformClick()
+            Dim loPagina As Image = Nothing
+            d.OnForm("Form", Sub(x)
+                                 loPagina = CType(x.Controls.OfType(Of PictureBox).Single().Image.Clone(), Image)
+                                 x.Close()
+                             End Sub)
+            f.RadMenuItem1.PerformClick()
+            Assert.True(loPagina.Width > loPagina.Height)
+            Assert.NotEqual(Color.White.ToArgb(), CType(loPagina, Bitmap).GetPixel(65, 65).ToArgb())
+            Assert.Equal({"Selecione uma Obra", "Selecione uma Obra", "Landscape orientation? (No: portrait)"}, d.Messages)
             f.Close()
         End Using
     End Sub
