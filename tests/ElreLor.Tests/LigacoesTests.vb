@@ -4,44 +4,6 @@ Imports ElreLor.Geral
 ' The parts issue 11 joined to the program: each is reached from the main window as a user reaches it.
 Public Class LigacoesTests
 
-    Private Shared Function Unico(lcPrefixo As String) As String
-        Return lcPrefixo & " " & Guid.NewGuid().ToString("N").Substring(0, 8)
-    End Function
-
-    ' A control of a form that keeps it private, by its name.
-    Private Shared Function Ctl(f As Form, lcNome As String) As Object
-        Return f.GetType().GetProperty(lcNome, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(f)
-    End Function
-
-    Private Shared Sub Botao(f As Form, lcNome As String)
-        CType(Ctl(f, lcNome), ToolStripItem).PerformClick()
-    End Sub
-
-    ' A user's click on the grid row whose column holds that value.
-    Private Shared Sub Escolhe(g As Telerik.WinControls.UI.RadGridView, lcColuna As String, lcValor As String)
-        Dim h = g.Controls.OfType(Of DataGridView).First()
-        For i = 0 To g.Rows.Count - 1
-            If g.Rows(i).Cells(lcColuna).Value.ToString.Trim() = lcValor Then h.CurrentCell = h.Rows(i).Cells(h.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.Visible).Index)
-        Next
-    End Sub
-
-    ' Ribbon "Obras" → "Adicionar" → name → OK; then the new site is chosen in the ribbon.
-    Private Shared Function NovaObra(d As Dialogs, f As IxdaZo.frmPrincipal) As String
-        Dim lcNome = Unico("Obra")
-        d.OnForm("frmObras", Sub(fo) fo.BeginInvoke(Sub()
-                                 d.OnForm("frmObra", Sub(fr)
-                                                         CType(fr, frmObra).edtDescricao.Text = lcNome
-                                                         Dialogs.Clica(CType(fr, frmObra).btnForm)
-                                                     End Sub)
-                                 Botao(fo, "ToolStripButton3")
-                                 fo.DialogResult = DialogResult.Cancel
-                             End Sub))
-        f.RadButtonElement42.PerformClick()
-        ' The list shows the names padded by their column; the user picks the new one.
-        f.cbxObras.SelectedIndex = f.cbxObras.Items.ToList().FindIndex(Function(i) i.Text.Trim() = lcNome)
-        Return lcNome
-    End Function
-
     ' The next InputBox (a plain Form with a text box and OK) gets that answer.
     Private Shared Sub Responde(d As Dialogs, lcTexto As String)
         d.OnForm("Form", Sub(fi)
@@ -49,22 +11,6 @@ Public Class LigacoesTests
                              Dialogs.Clica(fi.Controls.OfType(Of Button).First(Function(b) b.Text = "OK"))
                          End Sub)
     End Sub
-
-    ' A site (whose first choice gives it the default group "Torre A" and its floors) and a version ("Criar LB"),
-    ' both chosen in the ribbon.
-    Private Shared Function NovaVersao(d As Dialogs, f As IxdaZo.frmPrincipal) As Integer
-        NovaObra(d, f)
-        Dim lnVersao As Integer
-        d.OnForm("frmLinhasDeBalanco", Sub(fl)
-                                           Dim loLB = DirectCast(fl, frmLinhasDeBalanco)
-                                           loLB.edtVersao.Text = "Versão 1"
-                                           Dialogs.Clica(loLB.btnSalvar)
-                                           lnVersao = loLB.CodVersao
-                                       End Sub)
-        f.RadButtonElement11.PerformClick()
-        f.cbxLinhasDeBalanco2.Text = "Versão 1"
-        Return lnVersao
-    End Function
 
     ' frmLocais from the ribbon (RadButtonElement40): a group and floors added, the group renamed, floors moved
     ' up, down, right and left, one deleted, the tree saved on "Sair"; an empty name adds nothing.

@@ -10,7 +10,7 @@ Public Class LinhasDeProducaoTests
     ' adds them), then a version made by "Criar LB" and chosen in the version list. Returns the group codes, the
     ' site's own first; its chart is open.
     Private Function NovaObra(f As IxdaZo.frmPrincipal, d As Dialogs, ParamArray lnPavimentos() As Integer) As List(Of Integer)
-        Dim lcNome = "Obra " & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim lcNome = Unico("Obra")
         Dim o As New frmObra With {.pcModo = "Incluir", .CodEmpresa = CInt(gcEmpresa)}
         o.Show()
         o.edtDescricao.Text = lcNome
@@ -20,7 +20,7 @@ Public Class LinhasDeProducaoTests
         Dialogs.Clica(o.btnForm)
         f.cbxEmpresas.SelectedIndex = -1
         f.cbxEmpresas.SelectedIndex = 0
-        f.cbxObras.SelectedIndex = f.cbxObras.Items.ToList().FindIndex(Function(i) i.Text.Trim = lcNome)
+        EscolheObra(f, lcNome)
         For g = 0 To lnPavimentos.Length - 1
             Dim lnGrupo = InsertLocal(gcEmpresa, gcCodObraSoldeLix, "Torre " & (g + 1), 0, 1, g, "", gcCodUsuario, Now, "")
             For p = 1 To lnPavimentos(g)

@@ -9,10 +9,6 @@ Public Class MainWindowTests
     Private _lcObra As String
     Private _lnVersao As Integer
 
-    Private Shared Function Membro(o As Object, lcNome As String) As Object
-        Return o.GetType().GetProperty(lcNome, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(o)
-    End Function
-
     ' A user's mouse on the chart: lcEvento is OnMouseDown, OnMouseMove, OnMouseUp or OnMouseDoubleClick.
     Private Shared Sub Mouse(g As KS.Gantt.Gantt, lcEvento As String, b As MouseButtons, p As Point)
         GetType(Control).GetMethod(lcEvento, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g, {New MouseEventArgs(b, 1, p.X, p.Y, 0)})
@@ -61,32 +57,13 @@ Public Class MainWindowTests
         f.cbxLinhasDeBalanco2.Text = "Versão 1"
     End Sub
 
-    ' The user picks the site in the ribbon (InsertObra stores the name followed by blanks).
-    Private Sub EscolheObra(f As IxdaZo.frmPrincipal)
-        f.cbxObras.SelectedIndex = f.cbxObras.Items.ToList().FindIndex(Function(i) i.Text.Trim = _lcObra)
-    End Sub
-
     ' Start, login, a new site (Obras → Incluir, which comes with the tower "Torre" and its five floors), a second
     ' tower "Torre B" with two floors (as frmLocais adds them), a version (Criar LB, its code in _lnVersao); the
     ' site and the version are chosen in the ribbon. Before that, lnLinhas production lines ("Linha 1" ...) are
     ' made on the first tower's floors as frmPacote makes them, and "Linha B" on the second.
     Private Function AbreVersao(d As Dialogs, Optional lnLinhas As Integer = 1, Optional lbLinhaDeBase As Boolean = False) As IxdaZo.frmPrincipal
-        _lcObra = "Obra " & Guid.NewGuid.ToString("N").Substring(0, 8)
         Dim f = Inicia(d)
-        d.OnForm("frmObras", Sub(fo)
-                                 d.OnForm("frmObra", Sub(fb)
-                                                         Dim loObra = DirectCast(fb, frmObra)
-                                                         loObra.edtDescricao.Text = _lcObra
-                                                         Dialogs.Clica(loObra.btnForm)
-                                                     End Sub)
-                                 ' Posted, so that frmObra opens from frmObras' own loop and not inside the timer.
-                                 fo.BeginInvoke(Sub()
-                                                    DirectCast(Membro(fo, "ToolStripButton3"), ToolStripButton).PerformClick()
-                                                    fo.Close()
-                                                End Sub)
-                             End Sub)
-        f.RadButtonElement42.PerformClick()
-        EscolheObra(f)
+        _lcObra = NovaObra(d, f)
         Dim lnTorre = CInt(GetDataLOCAIS(CInt(gcEmpresa), gcCodObraSoldeLix, -1, -1, 1, False, False).Rows(0)("UNIQUEIDLOCAL"))
         Dim lnTorreB = LinhaDeBalanco.InsertLocal(gcEmpresa, gcCodObraSoldeLix, "Torre B", 0, 1, 1, "", CInt(gcCodUsuario), Now, "")
         For i = 1 To 2
@@ -210,7 +187,7 @@ Public Class MainWindowTests
             Assert.Equal(CInt(t.Properties("MAXROWINDEX")), t.RowIndex)
 
             Mouse(g, "OnMouseMove", MouseButtons.None, Centro(g, t))
-            Assert.Equal(t.Text, DirectCast(Membro(f, "toolStripStatusLabelTaskName"), ToolStripStatusLabel).Text)
+            Assert.Equal(t.Text, DirectCast(Ctl(f, "toolStripStatusLabelTaskName"), ToolStripStatusLabel).Text)
 
             Dim lnCodigo = CInt(t.Properties("CODIGO"))
             Dim ldNovo = t.StartDate.Date.AddDays(14)
@@ -318,7 +295,7 @@ Public Class MainWindowTests
             f.RadMenuItem4.PerformClick()
             Assert.True(f.IsDisposed OrElse Not f.Visible)
             Dim f2 = Inicia(d)
-            EscolheObra(f2)
+            EscolheObra(f2, _lcObra)
             f2.cbxLinhasDeBalanco2.Text = "Versão 1"
             Assert.Equal(ldInicio.AddDays(4), Pacote(f2.Gantt1, lnCodigo).StartDate)
             Assert.Empty(d.Messages)
@@ -460,7 +437,7 @@ Public Class MainWindowTests
             f.Close()
             f = AbreVersao(d)
             f.cbxObras.Text = ""
-            EscolheObra(f)
+            EscolheObra(f, _lcObra)
             f.RadButtonElement13.PerformClick()
             f.cbxLinhasDeBalanco2.Text = "Versão 1"
             f.cbxLinhasDeBalanco2.Text = ""

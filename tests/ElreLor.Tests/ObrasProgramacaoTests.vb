@@ -8,36 +8,11 @@ Imports Telerik.WinControls.UI
 ' employees, price tables and the OS wizard, each run from the main window.
 Public Class ObrasProgramacaoTests
 
-    ' A control a form keeps private (toolbar buttons, grids), as the user sees it.
-    Friend Shared Function Ctl(Of T)(f As Object, lcNome As String) As T
-        Return CType(f.GetType().GetProperty(lcNome, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(f), T)
-    End Function
-
-    Friend Shared Sub Botao(f As Object, lcNome As String)
-        Ctl(Of ToolStripItem)(f, lcNome).PerformClick()
-    End Sub
-
-    ' The user's click on the grid row whose column holds that value; False when none.
-    Friend Shared Function Linha(loGrid As RadGridView, lcColuna As String, loValor As Object) As Boolean
-        Dim loHost = DirectCast(loGrid.Controls(0), DataGridView)
-        For i = 0 To loGrid.Rows.Count - 1
-            If loGrid.Rows(i).Cells(lcColuna).Value.ToString.Trim = loValor.ToString.Trim Then
-                loHost.CurrentCell = loHost.Rows(i).Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
-                Return True
-            End If
-        Next
-        Return False
-    End Function
-
     ' Acts on the modal form of that type once it shows. The action runs after the dialog helper's
     ' tick, since Mono does not tick a timer again inside its own handler (nested windows).
     Friend Shared Sub Em(d As Dialogs, lcTipo As String, loAcao As Action(Of Form))
         d.OnForm(lcTipo, Sub(f) f.BeginInvoke(Sub() loAcao(f)))
     End Sub
-
-    Friend Shared Function Unico(lcPrefixo As String) As String
-        Return lcPrefixo & " " & Guid.NewGuid.ToString("N").Substring(0, 6)
-    End Function
 
     ' frmObras from the ribbon, with lcAcao run on it, then closed by its "Sair".
     Private Shared Sub Obras(d As Dialogs, f As IxdaZo.frmPrincipal, lcAcao As Action(Of frmObras))
@@ -56,30 +31,11 @@ Public Class ObrasProgramacaoTests
                             End Sub)
     End Sub
 
-    Private Shared Sub EscolheObra(f As IxdaZo.frmPrincipal, lcNome As String)
-        For i = 0 To f.cbxObras.Items.Count - 1
-            If f.cbxObras.Items(i).Text.Trim = lcNome Then f.cbxObras.SelectedIndex = i
-        Next
-        Application.DoEvents()
-    End Sub
-
     ' The program started, a new site added in frmObras and chosen, and a new version created
     ' ("Criar LB") and chosen, so its first location-group tab is open.
     Friend Shared Function ObraComVersao(d As Dialogs, Optional ByRef lcObra As String = Nothing) As IxdaZo.frmPrincipal
         Dim f = Inicia(d)
-        lcObra = Unico("Obra")
-        Dim lcNome = lcObra
-        Obras(d, f, Sub(o)
-                        NomeObra(d, lcNome)
-                        Botao(o, "ToolStripButton3")
-                    End Sub)
-        EscolheObra(f, lcObra)
-        Em(d, "frmLinhasDeBalanco", Sub(l)
-                                           DirectCast(l, frmLinhasDeBalanco).edtVersao.Text = "Versão 1"
-                                           Dialogs.Clica(DirectCast(l, frmLinhasDeBalanco).btnSalvar)
-                                       End Sub)
-        f.RadButtonElement11.PerformClick()
-        f.cbxLinhasDeBalanco2.SelectedIndex = 0
+        NovaVersao(d, f, lcObra)
         Application.DoEvents()
         Return f
     End Function
@@ -144,11 +100,12 @@ Public Class ObrasProgramacaoTests
                         End Sub)
             Assert.Single(GetDataOBRAS(gcUsuario, gcEmpresa, lcNome).Rows)
             EscolheObra(f, lcNome)
+            Application.DoEvents()
             Assert.True(gbConnSoldeLixConnected)
             Assert.Equal(6, GetDataLOCAIS(CInt(gcEmpresa), gcCodObraSoldeLix, -1, -1, -1, False, False).Rows.Count)
 
             Obras(d, f, Sub(o)
-                            lbAchou = Linha(Ctl(Of RadGridView)(o, "grdObras"), "DESCRICAO", lcNome)
+                            lbAchou = Escolhe(Ctl(Of RadGridView)(o, "grdObras"), "DESCRICAO", lcNome)
                             NomeObra(d, lcNovo)
                             Botao(o, "ToolStripButton2")
                         End Sub)
@@ -156,7 +113,7 @@ Public Class ObrasProgramacaoTests
             Assert.Single(GetDataOBRAS(gcUsuario, gcEmpresa, lcNovo).Rows)
 
             Obras(d, f, Sub(o)
-                            lbAchou = lbAchou And Linha(Ctl(Of RadGridView)(o, "grdObras"), "DESCRICAO", lcNovo)
+                            lbAchou = lbAchou And Escolhe(Ctl(Of RadGridView)(o, "grdObras"), "DESCRICAO", lcNovo)
                             Botao(o, "ToolStripButton4")
                         End Sub)
             Assert.True(lbAchou)
@@ -279,6 +236,7 @@ Public Class ObrasProgramacaoTests
                         End Sub)
             Dim lcObraB = ObrasDaEmpresa(lcOutra)(0)("CODOBRA_SOLDELIX").ToString.Trim
             EscolheObra(f, lcObraA)
+            Application.DoEvents()
             f.cbxLinhasDeBalanco2.SelectedIndex = 0
             For Each lcObra In {gcCodObraSoldeLix, lcObraB}
                 Assert.True(ProgramacaoIns(lcObra, "Semana F", "T1", "S1", "1", #1/5/2026#, #1/9/2026#, 5, "1"))
@@ -453,7 +411,7 @@ Public Class ObrasProgramacaoTests
                                                i.Close()
                                            End Sub)
             Em(d, "FrmSelecionaTabelaDePreco", Sub(o)
-                                                   Linha(Ctl(Of RadGridView)(o, "GridSelect"), "NOMETABELA", "Tabela J40")
+                                                   Escolhe(Ctl(Of RadGridView)(o, "GridSelect"), "NOMETABELA", "Tabela J40")
                                                    Botao(o, "ToolStripButton4")
                                                End Sub)
             f.RadButtonElement33.PerformClick()

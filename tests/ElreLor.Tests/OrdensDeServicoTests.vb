@@ -32,7 +32,7 @@ Public Class OrdensDeServicoTests
         InsertLinhaDeProducao(gcEmpresa, c.Obra, lnGrupo, gcLBCODVersao, "-1", 1000, 0, #1/5/2026#, 1, 10, 0, 1, 1, 1,
                               {c.Local}, 0, "Alvenaria", 0, 0, 0, 0, "", Nothing, Nothing, Nothing, 0, 0, "")
         c.Pacote = GetDataLinhasDeProducao(gcEmpresa, c.Obra, gcLBCODVersao, -1, -1, 0, lnGrupo, "").Rows(0)("Codigo")
-        c.Insumo = O.Unico("I").Replace(" ", "")
+        c.Insumo = Unico("I").Replace(" ", "")
         Orcamento(c.Obra, 1, "S1", c.Insumo, c.Local, 10, 500)
         Orcamento(c.Obra, 2, "S2", c.Insumo & "B", c.Local, 4, 80)
         c.Turma = "T1"
@@ -51,17 +51,13 @@ Public Class OrdensDeServicoTests
         c.p.cbxTabelaDePreco.SelectedIndex = O.Indice(c.p.cbxTabelaDePreco, "Tabela")
         If lbIncluir Then
             O.Em(d, "FrmSelecionaOS", Sub(s)
-                                          O.Ctl(Of RadGridView)(s, "grdOSs").Rows(0).Cells("Seleciona").Value = True
-                                          O.Botao(s, "ToolStripButton4")
+                                          Ctl(Of RadGridView)(s, "grdOSs").Rows(0).Cells("Seleciona").Value = True
+                                          Botao(s, "ToolStripButton4")
                                       End Sub)
-            O.Botao(c.p, "ToolStripButton10")
+            Botao(c.p, "ToolStripButton10")
             Application.DoEvents()
         End If
         Return c
-    End Function
-
-    Private Shared Function Coluna(g As RadGridView, lcColuna As String) As String()
-        Return Enumerable.Range(0, g.Rows.Count).Select(Function(i) g.Rows(i).Cells(lcColuna).Value.ToString.Trim).ToArray
     End Function
 
     Private Shared Function Linhas(c As Cena) As DataRow()
@@ -76,12 +72,12 @@ Public Class OrdensDeServicoTests
             Dim c = Cenario(d, False)
             Dim lcCodigo As String = Nothing
             O.Em(d, "FrmSelecionaOS", Sub(s)
-                                          Dim g = O.Ctl(Of RadGridView)(s, "grdOSs")
+                                          Dim g = Ctl(Of RadGridView)(s, "grdOSs")
                                           lcCodigo = g.Rows(0).Cells("CODOS").Value.ToString & "/" & g.Rows.Count
                                           g.Rows(0).Cells("Seleciona").Value = True
-                                          O.Botao(s, "ToolStripButton4")
+                                          Botao(s, "ToolStripButton4")
                                       End Sub)
-            O.Botao(c.p, "ToolStripButton10")
+            Botao(c.p, "ToolStripButton10")
             Application.DoEvents()
             Assert.Equal("1." & gcEmpresa & "." & c.Obra & "." & c.Pacote & "." & gcLBCODVersao & "." & c.Local & ".T1/1", lcCodigo)
             Dim r = Linhas(c)
@@ -113,12 +109,12 @@ Public Class OrdensDeServicoTests
             Dim laServicos As String() = Nothing, laFuncionarios As String() = Nothing
             O.Em(d, "FrmMedicaoOS", Sub(w)
                                         Dim m = DirectCast(w, FrmMedicaoOS)
-                                        Dim gs = O.Ctl(Of RadGridView)(m, "RadGridServicos")
+                                        Dim gs = Ctl(Of RadGridView)(m, "RadGridServicos")
                                         m.edtCodOS.Text = c.CodOS
                                         Dialogs.Clica(m.Button1)
                                         laServicos = Coluna(gs, "SERVICO")
-                                        laFuncionarios = Coluna(O.Ctl(Of RadGridView)(m, "grdFunionariosTurma"), "NOME")
-                                        O.Linha(gs, "SERVICO", "S1")
+                                        laFuncionarios = Coluna(Ctl(Of RadGridView)(m, "grdFunionariosTurma"), "NOME")
+                                        Escolhe(gs, "SERVICO", "S1")
                                         gs.Rows(0).Cells("QUANTIDADE_MEDIDA").Value = 20
                                         gs.Rows(0).Cells("QUANTIDADE_MEDIDA").Value = 4
                                         m.edtDataInicioRealizada.Value = #1/6/2026#
@@ -140,7 +136,7 @@ Public Class OrdensDeServicoTests
 
             c.f.RadButtonElement38.PerformClick()
             Dim fp = O.Aberto(Of frmFolhaProducao)()
-            Dim g = O.Ctl(Of RadGridView)(fp, "grdFolha")
+            Dim g = Ctl(Of RadGridView)(fp, "grdFolha")
             Assert.Equal(1, g.Rows.Count)
             Assert.Equal("Ana", g.Rows(0).Cells("NOME").Value.ToString)
             Assert.Equal(200.0, CDbl(g.Rows(0).Cells("VALOR_SALDO_PRODUCAO").Value))
@@ -159,20 +155,20 @@ Public Class OrdensDeServicoTests
             InsertTurma(c.Obra, "T2", "Serventes", 0, "", "S")
             Dim laServicos As String() = Nothing
             O.Em(d, "FrmAlterarOS", Sub(w)
-                                        Dim g = O.Ctl(Of RadGridView)(w, "RadGridServicos")
+                                        Dim g = Ctl(Of RadGridView)(w, "RadGridServicos")
                                         laServicos = Coluna(g, "SERVICO")
-                                        O.Linha(g, "SERVICO", "S1")
+                                        Escolhe(g, "SERVICO", "S1")
                                         g.Rows(0).Cells("VALORPROGRAMADO_NEGOCIADO").Value = 700
                                         g.Rows(0).Cells("VALORPROGRAMADO_NEGOCIADO").Value = 450
                                         O.Em(d, "FrmSelecionaTurma2", Sub(t)
-                                                                          O.Linha(O.Ctl(Of RadGridView)(t, "GridSelect"), "TURMA", "T2")
-                                                                          O.Botao(t, "ToolStripButton4")
+                                                                          Escolhe(Ctl(Of RadGridView)(t, "GridSelect"), "TURMA", "T2")
+                                                                          Botao(t, "ToolStripButton4")
                                                                       End Sub)
-                                        O.Botao(w, "ToolStripButton8")
+                                        Botao(w, "ToolStripButton8")
                                         w.Close()
                                     End Sub)
             c.p.Gantt1.SelectedItems.Add(c.p.Gantt1.Tasks(0))
-            O.Botao(c.p, "ToolStripButton8")
+            Botao(c.p, "ToolStripButton8")
             Assert.Equal({"S1", "S2"}, laServicos)
             Assert.Equal({"O valor negociado não pode ser maior que o valor de tabela."}, d.Messages)
             Dim r = Linhas(c)
@@ -191,7 +187,7 @@ Public Class OrdensDeServicoTests
             Dim c = Cenario(d)
             UpdateProgramacao(c.Obra, c.Programacao, c.Turma, "S1", 3, #1/6/2026#, #1/7/2026#, "F1", "F1")
             c.p.Gantt1.SelectedItems.Add(c.p.Gantt1.Tasks(1))
-            O.Botao(c.p, "ToolStripButton9")
+            Botao(c.p, "ToolStripButton9")
             Assert.Equal({"Deseja remover a OS selecionda da programação?"}, d.Messages)
             Assert.Equal({"S1"}, Linhas(c).Select(Function(x) x("SERVICO").ToString))
             Assert.Equal(1, c.p.Gantt1.Tasks.Count)
@@ -218,7 +214,7 @@ Public Class OrdensDeServicoTests
                                        lcTexto = b.ToString
                                        w.Close()
                                    End Sub)
-            O.Botao(c.p, "ToolStripButton3")
+            Botao(c.p, "ToolStripButton3")
             Assert.Empty(d.Messages)
             Assert.Contains(c.CodOS, lcTexto)
             Assert.Contains("Serviço S1", lcTexto)
@@ -244,30 +240,30 @@ Public Class OrdensDeServicoTests
                                                                                 i.cbxTipoSalario.SelectedIndex = 3
                                                                                 i.edtSalario.Value = 2000
                                                                                 O.Em(d, "FrmSelecionaInsumo", Sub(y)
-                                                                                                                  O.Linha(O.Ctl(Of RadGridView)(y, "GridSelect"), "INSUMO", c.Insumo)
-                                                                                                                  O.Botao(y, "ToolStripButton4")
+                                                                                                                  Escolhe(Ctl(Of RadGridView)(y, "GridSelect"), "INSUMO", c.Insumo)
+                                                                                                                  Botao(y, "ToolStripButton4")
                                                                                                               End Sub)
                                                                                 Dialogs.Clica(i.RadButton2)
                                                                                 O.Em(d, "FrmSelecionaTabelaDePreco", Sub(y)
-                                                                                                                         O.Linha(O.Ctl(Of RadGridView)(y, "GridSelect"), "NOMETABELA", "Tabela")
-                                                                                                                         O.Botao(y, "ToolStripButton4")
+                                                                                                                         Escolhe(Ctl(Of RadGridView)(y, "GridSelect"), "NOMETABELA", "Tabela")
+                                                                                                                         Botao(y, "ToolStripButton4")
                                                                                                                      End Sub)
                                                                                 Dialogs.Clica(i.RadButton1)
                                                                                 Dialogs.Clica(i.RadButton4)
                                                                                 i.Close()
                                                                             End Sub)
-                                           O.Botao(w, "ToolStripButton3")
+                                           Botao(w, "ToolStripButton3")
                                            loIncluido = Funcionario()
-                                           Dim g = O.Ctl(Of RadGridView)(w, "grdFuncionarios")
-                                           O.Linha(g, "FUNCIONARIO", "F9")
+                                           Dim g = Ctl(Of RadGridView)(w, "grdFuncionarios")
+                                           Escolhe(g, "FUNCIONARIO", "F9")
                                            O.Em(d, "FrmIncluirFuncionario", Sub(x)
                                                                                 DirectCast(x, FrmIncluirFuncionario).edtNome.Text = "Caio Lima"
                                                                                 Dialogs.Clica(DirectCast(x, FrmIncluirFuncionario).RadButton4)
                                                                             End Sub)
-                                           O.Botao(w, "ToolStripButton8")
+                                           Botao(w, "ToolStripButton8")
                                            loAlterado = Funcionario()
-                                           O.Linha(g, "FUNCIONARIO", "F9")
-                                           O.Botao(w, "ToolStripButton6")
+                                           Escolhe(g, "FUNCIONARIO", "F9")
+                                           Botao(w, "ToolStripButton6")
                                            lnDepois = Funcionario().Length
                                            w.Close()
                                        End Sub)
@@ -288,17 +284,17 @@ Public Class OrdensDeServicoTests
         Using d As New Dialogs()
             Dim c = Cenario(d, False)
             InsertFuncionario(gcEmpresa, c.Obra, c.Insumo, c.Tabela, "03", 1000, "F1", "Ana")
-            O.Botao(c.p, "ToolStripButton2")
+            Botao(c.p, "ToolStripButton2")
             Dim t = O.Aberto(Of frmTurmas)()
-            Dim trv = O.Ctl(Of TreeView)(t, "trvTurmas")
+            Dim trv = Ctl(Of TreeView)(t, "trvTurmas")
             trv.SelectedNode = GetNodeByTag(trv, c.UniqueTurma).Nodes(0)
             Dim Na = Function() GetDataFUNCIONARIOSTURMA(c.Obra, c.Programacao, c.UniqueTurma, "PROFISSIONAIS").Rows.Count
             Dim Sem = Function() GetDataFuncionariosSemTurma(c.Obra, c.Programacao).Rows.Count
-            Assert.True(O.Linha(O.Ctl(Of RadGridView)(t, "grdFuncionarios"), "FUNCIONARIO", "F1"))
-            O.Botao(t, "ToolStripButton7")
+            Assert.True(Escolhe(Ctl(Of RadGridView)(t, "grdFuncionarios"), "FUNCIONARIO", "F1"))
+            Botao(t, "ToolStripButton7")
             Assert.Equal({1, 0}, {Na(), Sem()})
-            Assert.True(O.Linha(O.Ctl(Of RadGridView)(t, "grdFunionariosTurma"), "FUNCIONARIO", "F1"))
-            O.Botao(t, "ToolStripButton11")
+            Assert.True(Escolhe(Ctl(Of RadGridView)(t, "grdFunionariosTurma"), "FUNCIONARIO", "F1"))
+            Botao(t, "ToolStripButton11")
             Assert.Equal({0, 1}, {Na(), Sem()})
             Assert.Empty(d.Messages)
             t.Close()
@@ -313,17 +309,17 @@ Public Class OrdensDeServicoTests
     Public Sub J41_PrecosEComposicoes()
         Using d As New Dialogs()
             Dim f = O.ObraComVersao(d)
-            Dim lcObra = gcCodObraSoldeLix, lcInsumo = O.Unico("I").Replace(" ", "")
+            Dim lcObra = gcCodObraSoldeLix, lcInsumo = Unico("I").Replace(" ", "")
             Orcamento(lcObra, 1, "S1", lcInsumo, CInt(GetDataLOCAIS(gcEmpresa, lcObra, -1, CInt(f.Gantt1.CodigoGrupoLB), -1, False, False).Rows(0)("UNIQUEIDLOCAL")), 10, 500)
             InsertTabelaDePreco(lcObra, "Tabela J41", "")
             Dim lcTabela = GetDataTabelasDePrecoServico(lcObra).Rows(0)("UNIQUEIDTABPRCSERV").ToString
             f.RadButtonElement37.PerformClick()
             Dim t = O.Aberto(Of frmTabelaDePrecos)()
             t.cbxTabelaDePreco.SelectedIndex = O.Indice(t.cbxTabelaDePreco, "Tabela J41")
-            Dim g = O.Ctl(Of RadGridView)(t, "grdServicos")
+            Dim g = Ctl(Of RadGridView)(t, "grdServicos")
             Assert.Equal({"S1"}, Coluna(g, "SERVICO"))
             Assert.Equal(50.0, CDbl(g.Rows(0).Cells("VLRUNIT_MO_ORCADO").Value))
-            O.Linha(g, "SERVICO", "S1")
+            Escolhe(g, "SERVICO", "S1")
             g.Rows(0).Cells("VLRUNIT_MO_TABELA").Value = 45.5
             Assert.Equal(45.5, CDbl(GetDataTabelaDePrecoServico(lcObra, lcTabela).Rows(0)("VLRUNIT_MO_TABELA")))
             Dim loComposicao = g.Rows(0).ChildRows

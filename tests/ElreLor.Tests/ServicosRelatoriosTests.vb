@@ -6,11 +6,6 @@ Imports ElreLor.LinhaDeBalanco
 ' J22-J29, J31: services of a package, service orders, charts, reports, the LB in Excel and the update scripts.
 Public Class ServicosRelatoriosTests
 
-    ' A control the form keeps Private.
-    Private Shared Function Ctl(o As Object, lcNome As String) As Object
-        Return o.GetType().GetProperty(lcNome, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(o)
-    End Function
-
     ' The program started, a new work site (frmObra), a new version ("Criar LB") and, unless lbSemPacote, one
     ' production line on the tower's floors (InsertLinhaDeProducao, as frmPacote adds it) shown on the chart.
     Private Shared Function Cenario(d As Dialogs, Optional lbSemPacote As Boolean = False) As IxdaZo.frmPrincipal
@@ -22,7 +17,7 @@ Public Class ServicosRelatoriosTests
         Dialogs.Clica(loObra.btnForm)
         f.cbxEmpresas.SelectedIndex = -1
         f.cbxEmpresas.SelectedIndex = 0
-        f.cbxObras.SelectedIndex = f.cbxObras.Items.IndexOf(f.cbxObras.Items.First(Function(i) i.Text.Trim = lcNome))
+        EscolheObra(f, lcNome)
         d.OnForm("frmLinhasDeBalanco", Sub(lb)
                                             Dim loLB = DirectCast(lb, frmLinhasDeBalanco)
                                             loLB.edtVersao.Text = "V1"
@@ -57,17 +52,6 @@ Public Class ServicosRelatoriosTests
         Return s
     End Function
 
-    ' The user's click on the row of a grid whose column holds that value.
-    Private Shared Sub VaiPara(g As Telerik.WinControls.UI.RadGridView, lcColuna As String, lcValor As String)
-        Dim t = DirectCast(g.Controls(0), DataGridView)
-        Dim i = Enumerable.Range(0, g.Rows.Count).First(Function(k) g.Rows(k).Cells(lcColuna).Value.ToString.Trim = lcValor)
-        t.CurrentCell = t.Rows(i).Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
-    End Sub
-
-    Private Shared Function Coluna(g As Telerik.WinControls.UI.RadGridView, lcColuna As String) As String()
-        Return Enumerable.Range(0, g.Rows.Count).Select(Function(i) g.Rows(i).Cells(lcColuna).Value.ToString.Trim).ToArray
-    End Function
-
     ' J22: FrmServicos from the ribbon on a package whose location has the budget services S1 and S2 (rows of the
     ' budget system): "Exibir Orçamento" lists them; S1 added with "Adicionar", S2 with a double-click, S2 removed with
     ' "Excluir"; on close the package's budget value is S1's; reopened it lists S1; "Adic. Não Orçado" lists the
@@ -89,14 +73,14 @@ Public Class ServicosRelatoriosTests
             CType(Ctl(s, "ToolStripButton5"), ToolStripButton).PerformClick()
             Assert.True(s.pnlServicos.Visible)
             Assert.Equal({"S1", "S2"}, Coluna(loOrcamento, "SERVICO"))
-            VaiPara(loOrcamento, "SERVICO", "S1")
+            Escolhe(loOrcamento, "SERVICO", "S1")
             CType(Ctl(s, "ToolStripButton3"), ToolStripButton).PerformClick()
             Assert.Equal({"S1"}, Coluna(loGrid, "SERVICO"))
             Assert.Equal({"S2"}, Coluna(loOrcamento, "SERVICO"))
-            VaiPara(loOrcamento, "SERVICO", "S2")
+            Escolhe(loOrcamento, "SERVICO", "S2")
             GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(loOrcamento, {EventArgs.Empty})
             Assert.Equal({"S1", "S2"}, Coluna(loGrid, "SERVICO"))
-            VaiPara(loGrid, "SERVICO", "S2")
+            Escolhe(loGrid, "SERVICO", "S2")
             CType(Ctl(s, "ToolStripButton6"), ToolStripButton).PerformClick()
             Assert.Equal({"S1"}, Coluna(loGrid, "SERVICO"))
             s.Close()
@@ -116,7 +100,7 @@ Public Class ServicosRelatoriosTests
 
     ' The user's click on a cell of the row of a grid whose column holds that value.
     Private Shared Sub ClicaLinha(g As Telerik.WinControls.UI.RadGridView, lcColuna As String, lcValor As String)
-        VaiPara(g, lcColuna, lcValor)
+        Escolhe(g, lcColuna, lcValor)
         Dim t = DirectCast(g.Controls(0), DataGridView)
         GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(t, {New DataGridViewCellEventArgs(t.CurrentCell.ColumnIndex, t.CurrentCell.RowIndex)})
     End Sub
@@ -141,10 +125,10 @@ Public Class ServicosRelatoriosTests
             Dim loOrcamento As Telerik.WinControls.UI.RadGridView = Ctl(s, "radGridView_Orcamento")
             CType(Ctl(s, "ToolStripButton5"), ToolStripButton).PerformClick()
             For Each lcServico In {"S1", "S2"}
-                VaiPara(loOrcamento, "SERVICO", lcServico)
+                Escolhe(loOrcamento, "SERVICO", lcServico)
                 CType(Ctl(s, "ToolStripButton3"), ToolStripButton).PerformClick()
             Next
-            VaiPara(Ctl(s, "RadGridServicosPacote"), "SERVICO", "S1")
+            Escolhe(Ctl(s, "RadGridServicosPacote"), "SERVICO", "S1")
             CType(Ctl(s, "ToolStripButton2"), ToolStripButton).PerformClick()
             Dim o = ofrmOSIF
             Dim loOS As Telerik.WinControls.UI.RadGridView = Ctl(o, "grdOS")
@@ -159,7 +143,7 @@ Public Class ServicosRelatoriosTests
                                                  CType(Ctl(x, "ToolStripButton4"), ToolStripButton).PerformClick()
                                              End Sub)
             d.OnForm("FrmSelecionaTurma2", Sub(x)
-                                               VaiPara(Ctl(x, "GridSelect"), "TURMA", "T1")
+                                               Escolhe(Ctl(x, "GridSelect"), "TURMA", "T1")
                                                CType(Ctl(x, "ToolStripButton4"), ToolStripButton).PerformClick()
                                            End Sub)
             CType(Ctl(o, "ToolStripButton8"), ToolStripButton).PerformClick()
@@ -174,11 +158,11 @@ Public Class ServicosRelatoriosTests
             Dialogs.Clica(o.chkTrocaGrupo)
             Assert.True(o.RadButton1.Enabled)
             o.cbxGrupos.SelectedIndex = Enumerable.Range(0, o.cbxGrupos.Items.Count).First(Function(k) CStr(o.cbxGrupos.Items(k).Value) = CStr(lnGrupo))
-            VaiPara(loServicos, "SERVICO", "S1")
+            Escolhe(loServicos, "SERVICO", "S1")
             Dialogs.Clica(o.RadButton1)
             Assert.Equal("Grupo " & lnGrupo, GetDataComposicaoServicoLocal(1, gcCodObraSoldeLix, "S1", lnLocal).Rows(0)("GRUPO").ToString)
 
-            VaiPara(loOS, "CODIGO", "1")
+            Escolhe(loOS, "CODIGO", "1")
             CType(Ctl(o, "ToolStripButton6"), ToolStripButton).PerformClick()
             Assert.Equal(0, loOS.Rows.Count)
             Assert.Equal(0, GetDataCodigosOSI(gcEmpresa, gcCodObraSoldeLix, gcLBCODVersao, t.Properties("CODIGO"), lnLocal).Rows.Count)
