@@ -46,7 +46,13 @@ gui() { if [ -n "${DISPLAY:-}" ]; then "$@"; else xvfb-run -a -s "-screen 0 1600
 dotnet build IxdaZo.sln -nologo -v q -clp:ErrorsOnly
 case "${1:-}" in
     test)  database "${DB}_test" fresh; api "${DB}_test"
-           set +e; gui dotnet test IxdaZo.sln --no-build -nologo ${PCP_TEST_ARGS:-} | tee "/tmp/pcp-test-$PORT.log"; rc=${PIPESTATUS[0]}; set -e
+           set +e; gui dotnet test IxdaZo.sln --no-build -nologo ${PCP_TEST_ARGS:-} | tee "/tmp/pcp-test-$PORT.log"; rc=${PIPESTATUS[0]}
+           # Mono's X client now and then dies of an Xlib queue error ("[xcb] Unknown sequence number"),
+           # taking the test host with it: such a run, and only such a run, is made once more.
+           if [ "$rc" != 0 ] && grep -q "Test host process crashed" "/tmp/pcp-test-$PORT.log"; then
+               gui dotnet test IxdaZo.sln --no-build -nologo ${PCP_TEST_ARGS:-} | tee "/tmp/pcp-test-$PORT.log"; rc=${PIPESTATUS[0]}
+           fi
+           set -e
            sed -nE 's/.*Failed: +([0-9]+), Passed: +([0-9]+),.*/\2 passed, \1 failed/p' "/tmp/pcp-test-$PORT.log"
            exit "$rc" ;;
     start) database "$DB"; api "$DB"; gui mono 002_IxdaZo/src/bin/Debug/net48/IxdaZo.exe ;;
