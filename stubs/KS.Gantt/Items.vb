@@ -230,9 +230,10 @@ Namespace KS.Gantt
         End Function
     End Class
 
-    Public Class TaskItemCollection
-        Private ReadOnly _gantt As Gantt
-        Friend ReadOnly Lista As New List(Of TaskItem)
+    ' The chart's tasks or groups: adding, removing or clearing one tells the chart to redraw.
+    Public MustInherit Class GanttItemCollection(Of T As GanttItem)
+        Protected ReadOnly _gantt As Gantt
+        Friend ReadOnly Lista As New List(Of T)
 
         Friend Sub New(gantt As Gantt)
             _gantt = gantt
@@ -244,30 +245,42 @@ Namespace KS.Gantt
             End Get
         End Property
 
-        Default Public ReadOnly Property Item(index As Integer) As TaskItem
+        Default Public ReadOnly Property Item(index As Integer) As T
             Get
                 Return Lista(index)
             End Get
         End Property
 
-        Friend Sub Add(t As TaskItem)
-            t.Owner = _gantt
-            Lista.Add(t)
+        Friend Sub Add(i As T)
+            i.Owner = _gantt
+            Lista.Add(i)
             _gantt.ItemChanged()
         End Sub
 
-        Public Sub Remove(t As TaskItem)
-            If Not Lista.Remove(t) Then Return
-            t.Owner = Nothing
-            _gantt.SelectedItems.Remover(t)
+        Public Sub Remove(i As T)
+            If Not Lista.Remove(i) Then Return
+            i.Owner = Nothing
+            _gantt.SelectedItems.Remover(i)
             _gantt.ItemChanged()
+        End Sub
+
+        Protected Sub Esvazia()
+            For Each i In Lista
+                i.Owner = Nothing
+            Next
+            Lista.Clear()
+        End Sub
+    End Class
+
+    Public Class TaskItemCollection
+        Inherits GanttItemCollection(Of TaskItem)
+
+        Friend Sub New(gantt As Gantt)
+            MyBase.New(gantt)
         End Sub
 
         Public Sub Clear()
-            For Each t In Lista
-                t.Owner = Nothing
-            Next
-            Lista.Clear()
+            Esvazia()
             _gantt.Esvaziado()
         End Sub
 
@@ -292,43 +305,14 @@ Namespace KS.Gantt
     End Class
 
     Public Class GroupItemCollection
-        Private ReadOnly _gantt As Gantt
-        Friend ReadOnly Lista As New List(Of GroupItem)
+        Inherits GanttItemCollection(Of GroupItem)
 
         Friend Sub New(gantt As Gantt)
-            _gantt = gantt
-        End Sub
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return Lista.Count
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(index As Integer) As GroupItem
-            Get
-                Return Lista(index)
-            End Get
-        End Property
-
-        Friend Sub Add(g As GroupItem)
-            g.Owner = _gantt
-            Lista.Add(g)
-            _gantt.ItemChanged()
-        End Sub
-
-        Public Sub Remove(g As GroupItem)
-            If Not Lista.Remove(g) Then Return
-            g.Owner = Nothing
-            _gantt.SelectedItems.Remover(g)
-            _gantt.ItemChanged()
+            MyBase.New(gantt)
         End Sub
 
         Public Sub Clear()
-            For Each g In Lista
-                g.Owner = Nothing
-            Next
-            Lista.Clear()
+            Esvazia()
             _gantt.SelectedItems.Clear()
             _gantt.ItemChanged()
         End Sub
