@@ -3,7 +3,7 @@
 # runs the tests (./run.sh test) or the program (./run.sh start). See README.md.
 set -euo pipefail
 cd "$(dirname "$0")"
-export MONO_IOMAP=all
+export MONO_IOMAP=all DOTNET_CLI_UI_LANGUAGE=en
 PORT=${PCP_API_PORT:-5080}
 DB=${PCP_DB:-pcp}
 PGPASS=${PCP_PG_PASSWORD:-postgres}
@@ -41,7 +41,8 @@ api() { # starts the API stand-in on 127.0.0.1:$PORT for database $1
     echo "API stand-in did not start; see /tmp/pcp-api-$PORT.log" >&2; return 1
 }
 
-gui() { if [ -n "${DISPLAY:-}" ]; then "$@"; else xvfb-run -a -s "-screen 0 1600x1000x24" "$@"; fi; }
+# The program and its tests run as its users run it: under pt-BR (day-first dates, R$).
+gui() { if [ -n "${DISPLAY:-}" ]; then LANG=pt_BR.UTF-8 "$@"; else LANG=pt_BR.UTF-8 xvfb-run -a -s "-screen 0 1600x1000x24" "$@"; fi; }
 
 dotnet build IxdaZo.sln -nologo -v q -clp:ErrorsOnly
 case "${1:-}" in

@@ -89,7 +89,7 @@ Public Class MainWindowTests
     End Function
 
     ' J02: company → site → version: one page per location group, the first chart filled with its floors and
-    ' packages, the budget totals in the status bar.
+    ' packages, the budget totals in the status bar (in R$, as its users run it).
     <Fact>
     Public Sub J02_EmpresaObraVersao()
         Using d As New Dialogs()
@@ -101,8 +101,8 @@ Public Class MainWindowTests
             Assert.Equal(5, f.lstviewSecoes.Items.Count)
             Assert.Equal(5, f.Gantt1.Tasks.Count)
             Assert.Equal(0, f.Gantt2.Tasks.Count)
-            Assert.StartsWith("Orçamento : ", f.ToolStripStatusValorOrcado.Text)
-            Assert.Contains("Total DD", f.ToolStripStatusValorOrcado.Text)
+            Assert.StartsWith("Orçamento : R$", f.ToolStripStatusValorOrcado.Text)
+            Assert.Contains("Total DD : R$", f.ToolStripStatusValorOrcado.Text)
             Assert.Empty(d.Messages)
             f.Close()
         End Using

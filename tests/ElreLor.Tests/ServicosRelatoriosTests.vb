@@ -21,7 +21,7 @@ Public Class ServicosRelatoriosTests
         d.OnForm("frmLinhasDeBalanco", Sub(lb)
                                             Dim loLB = DirectCast(lb, frmLinhasDeBalanco)
                                             loLB.edtVersao.Text = "V1"
-                                            loLB.dtpInicioGrafico.Value = #1/5/2026#
+                                            loLB.dtpInicioGrafico.Value = #3/2/2026#
                                             Dialogs.Clica(loLB.btnSalvar)
                                         End Sub)
         f.RadButtonElement11.PerformClick()
@@ -29,7 +29,7 @@ Public Class ServicosRelatoriosTests
         If lbSemPacote Then Return f
         Dim laLocais = GetDataLOCAIS(gcEmpresa, gcCodObraSoldeLix, -1, CInt(f.Gantt1.CodigoGrupoLB), -1, False, False).
             Rows.Cast(Of DataRow).Select(Function(r) CInt(r("UNIQUEIDLOCAL"))).Take(2).ToArray()
-        InsertLinhaDeProducao(gcEmpresa, gcCodObraSoldeLix, f.Gantt1.CodigoGrupoLB, gcLBCODVersao, "-1", 1000, 0, #1/5/2026#, 1, 10, 0, 1, 1, 1,
+        InsertLinhaDeProducao(gcEmpresa, gcCodObraSoldeLix, f.Gantt1.CodigoGrupoLB, gcLBCODVersao, "-1", 1000, 0, #3/2/2026#, 1, 10, 0, 1, 1, 1,
                               laLocais, 0, "Alvenaria", 0, 0, 0, 0, "", Nothing, Nothing, Nothing, 0, 0, "")
         AbrirLinhaDeBalanco(f.Gantt1, f.Gantt1.CodigoGrupoLB, f.lstviewSecoes)
         Return f
@@ -188,7 +188,7 @@ Public Class ServicosRelatoriosTests
             f.RadButtonElement20.PerformClick()
             Dim loDt As DataTable = ofrmGraficoFF.RadChartView1.Series(0).DataSource
             Dim laMeses = loDt.Rows.Cast(Of DataRow).Select(Function(r) CDate(r("PERIODO")).ToString("yyyy-MM")).ToList()
-            Assert.Contains("2026-01", laMeses)
+            Assert.Contains("2026-03", laMeses)
             Assert.True(loDt.Rows.Cast(Of DataRow).Sum(Function(r) CDbl(r("FF_PREVISTO_MES"))) > 99)
             ofrmGraficoFF.Close()
             Assert.Empty(d.Messages)
@@ -206,7 +206,7 @@ Public Class ServicosRelatoriosTests
             f.RadButtonElement24.PerformClick()
             Dim h = ofrmGraficoHistoMO
             Dim loDt As DataTable = h.RadChartView1.Series(0).DataSource
-            Assert.Equal(3.0, loDt.Rows.Cast(Of DataRow).Where(Function(r) CDate(r("PERIODO")).ToString("yyyy-MM") = "2026-01").Sum(Function(r) CDbl(r("QUANTIDADE"))))
+            Assert.Equal(3.0, loDt.Rows.Cast(Of DataRow).Where(Function(r) CDate(r("PERIODO")).ToString("yyyy-MM") = "2026-03").Sum(Function(r) CDbl(r("QUANTIDADE"))))
             Dim loGrid As DataTable = h.grdMO.DataSource
             Assert.Equal(1, loGrid.Rows.Count)
             Assert.Contains(loGrid.Columns.Cast(Of DataColumn), Function(c) c.ColumnName.Contains("2026"))
@@ -231,34 +231,28 @@ Public Class ServicosRelatoriosTests
     End Function
 
     ' J26, J27: the Relatórios menu's two reports show the production line of the version; without packages they
-    ' say "Dados não econtrados". The user's machine writes dates day first (pt-BR), as the database reads them.
+    ' say "Dados não econtrados".
     <Fact>
     Public Sub J26_J27_RelatoriosPrevistoRealizadoEPercentualMes()
-        Dim loCultura = Threading.Thread.CurrentThread.CurrentCulture
-        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("pt-BR")
-        Try
-            Using d As New Dialogs()
-                Dim f = Cenario(d, True)
-                f.RadMenuItem5.PerformClick()
-                f.RadMenuItem7.PerformClick()
-                Assert.Equal({"Dados não econtrados", "Dados não econtrados"}, d.Messages)
-                f.Close()
-                d.Messages.Clear()
-                f = Cenario(d)
-                Dim lcTexto = ""
-                d.OnForm("PreviewForm", Sub(p) lcTexto = TextoDoPreview(p))
-                f.RadMenuItem5.PerformClick()
-                Assert.Contains("Alvenaria", lcTexto)
-                lcTexto = ""
-                d.OnForm("PreviewForm", Sub(p) lcTexto = TextoDoPreview(p))
-                f.RadMenuItem7.PerformClick()
-                Assert.Contains("Alvenaria", lcTexto)
-                Assert.Empty(d.Messages)
-                f.Close()
-            End Using
-        Finally
-            Threading.Thread.CurrentThread.CurrentCulture = loCultura
-        End Try
+        Using d As New Dialogs()
+            Dim f = Cenario(d, True)
+            f.RadMenuItem5.PerformClick()
+            f.RadMenuItem7.PerformClick()
+            Assert.Equal({"Dados não econtrados", "Dados não econtrados"}, d.Messages)
+            f.Close()
+            d.Messages.Clear()
+            f = Cenario(d)
+            Dim lcTexto = ""
+            d.OnForm("PreviewForm", Sub(p) lcTexto = TextoDoPreview(p))
+            f.RadMenuItem5.PerformClick()
+            Assert.Contains("Alvenaria", lcTexto)
+            lcTexto = ""
+            d.OnForm("PreviewForm", Sub(p) lcTexto = TextoDoPreview(p))
+            f.RadMenuItem7.PerformClick()
+            Assert.Contains("Alvenaria", lcTexto)
+            Assert.Empty(d.Messages)
+            f.Close()
+        End Using
     End Sub
 
     ' J28: "Pacotes da LB" prepares the version's packages with their locations.
@@ -351,7 +345,7 @@ Public Class ServicosRelatoriosTests
             Assert.Equal({"Linha de Balanço Excel Concluida"}, d.Messages)
             Using wb As New ClosedXML.Excel.XLWorkbook(lcArquivo)
                 Dim ws = wb.Worksheet("LinhaDeBalanco")
-                Dim lnCol = 4 + (#1/5/2026# - ws.Cell(6, 4).GetDateTime()).Days
+                Dim lnCol = 4 + (#3/2/2026# - ws.Cell(6, 4).GetDateTime()).Days
                 Assert.Contains(Enumerable.Range(15, 24), Function(r) ws.Cell(r, lnCol).Style.Fill.BackgroundColor.Color.ToArgb() = Drawing.ColorTranslator.FromOle(1000).ToArgb())
                 Assert.Equal(5, wb.Worksheet("Locais").Column(1).CellsUsed().Count())
             End Using
