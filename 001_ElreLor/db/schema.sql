@@ -31,7 +31,10 @@ CREATE FUNCTION getdate() RETURNS timestamp LANGUAGE sql STABLE AS 'SELECT local
 CREATE OPERATOR + (LEFTARG = text, RIGHTARG = text, FUNCTION = textcat);
 
 -- ================================ PCP tables ================================
-CREATE TABLE USUARIOS (USUARIO integer PRIMARY KEY, NOME varchar(100), LOGIN varchar(50) UNIQUE, SENHA varchar(50));
+-- The four rights SetPermissoes reads (0/1): change a baseline version, measure OSs, the pay sheet, the price tables.
+CREATE TABLE USUARIOS (USUARIO integer PRIMARY KEY, NOME varchar(100), LOGIN varchar(50) UNIQUE, SENHA varchar(50),
+  ALTERALINHADEBASE smallint NOT NULL DEFAULT 0, EXECUTA_MEDICAO_OS smallint NOT NULL DEFAULT 0,
+  EXECUTA_FOLHADEPAGAMENTO smallint NOT NULL DEFAULT 0, ALTERATABELADEPRECOSERVICOS smallint NOT NULL DEFAULT 0);
 CREATE TABLE EMPRESAS (EMPRESA integer PRIMARY KEY, FANTASIA varchar(100), BANCODEDADOS varchar(50), SERVIDOR varchar(100),
   LOGIN varchar(50), SENHA varchar(50));
 CREATE TABLE EMPRESASUSUARIO (EMPRESA integer, USUARIO integer, PRIMARY KEY (EMPRESA, USUARIO));

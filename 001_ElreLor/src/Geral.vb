@@ -98,16 +98,17 @@ Public Module Geral
 
     ''' <summary>
     ''' Runs after api_login: keeps the user code as gcUsuario (the code part 2 filters companies and
-    ''' sites by) and loads the user's rights. A user present in USUARIOS gets every right.
+    ''' sites by) and loads the user's rights: the four 0/1 columns of the user's USUARIOS row.
     ''' </summary>
     Public Sub SetPermissoes(ByVal lcCodUsuario As String)
         gcUsuario = lcCodUsuario
-        Dim lbPermitido As Boolean = Consulta("SELECT USUARIO FROM USUARIOS WHERE USUARIO = '" & TextoSql(lcCodUsuario) & "'", True).Rows.Count > 0
+        Dim loDt As DataTable = Consulta("SELECT ALTERALINHADEBASE, ALTERATABELADEPRECOSERVICOS, EXECUTA_MEDICAO_OS, EXECUTA_FOLHADEPAGAMENTO FROM USUARIOS WHERE USUARIO = '" & TextoSql(lcCodUsuario) & "'", True)
+        Dim Permitido = Function(lcColuna As String) loDt.Rows.Count > 0 AndAlso Val("" & loDt.Rows(0)(lcColuna)) = 1
         With loSiLBPropriedades
-            .AlteraLinhaDeBase = lbPermitido
-            .AlteraTabelaDePrecoServicos = lbPermitido
-            .Executa_Medicao_OS = lbPermitido
-            .Executa_FolhaDePagamento = lbPermitido
+            .AlteraLinhaDeBase = Permitido("ALTERALINHADEBASE")
+            .AlteraTabelaDePrecoServicos = Permitido("ALTERATABELADEPRECOSERVICOS")
+            .Executa_Medicao_OS = Permitido("EXECUTA_MEDICAO_OS")
+            .Executa_FolhaDePagamento = Permitido("EXECUTA_FOLHADEPAGAMENTO")
         End With
     End Sub
 

@@ -318,21 +318,30 @@ Public Class MainWindowTests
         End Using
     End Sub
 
-    ' J12: the baseline version of a user without the baseline right is not deleted.
+    ' The rights of the user who logs in (USUARIOS): admin, whose site has a baseline version, reaches the guarded
+    ' jobs (their own tests); a second user added as the README shows, linked to the company and so to the new site,
+    ' gets the refusal of each: deleting (J12) and configuring (J11) the baseline, crews (J39), Medição OS (J37),
+    ' Folha de Produção (J38), Tabelas de Preços (J41).
     <Fact>
-    Public Sub J12_LinhaDeBaseSemPermissao()
+    Public Sub Permissoes_UsuarioSemDireitos()
+        api.api_pcp_executequery("INSERT INTO USUARIOS (USUARIO, NOME, LOGIN, SENHA) VALUES (2, 'Maria', 'maria', 'segredo') " &
+                                 "INSERT INTO EMPRESASUSUARIO (EMPRESA, USUARIO) VALUES (1, 2)")
         Using d As New Dialogs()
-            Dim f = AbreVersao(d, lbLinhaDeBase:=True)
+            AbreVersao(d, lbLinhaDeBase:=True).Close()
+            Assert.True(loSiLBPropriedades.AlteraLinhaDeBase And loSiLBPropriedades.Executa_Medicao_OS And loSiLBPropriedades.Executa_FolhaDePagamento And loSiLBPropriedades.AlteraTabelaDePrecoServicos)
+            Dim f = Inicia(d, "maria", "segredo")
+            EscolheObra(f, _lcObra)
+            f.cbxLinhasDeBalanco2.Text = "Versão 1"
             Assert.True(loSiLBPropriedades.LinhaDeBaseSelecionda)
-            loSiLBPropriedades.AlteraLinhaDeBase = False
-            Try
-                f.RadButtonElement17.PerformClick()
-                f.RadButtonElement29.PerformClick()
-            Finally
-                loSiLBPropriedades.AlteraLinhaDeBase = True
-            End Try
+            For Each b In {f.RadButtonElement17, f.RadButtonElement18, f.RadButtonElement29, f.RadButtonElement36, f.RadButtonElement38, f.RadButtonElement37}
+                b.PerformClick()
+            Next
             Assert.Equal(1, f.cbxLinhasDeBalanco2.Items.Count)
-            Assert.Equal({"Você não tem permissão para efetuar esta operação.", "Este usuário não possui permissao para alterar a Linha de Balanço Base"}, d.Messages)
+            Assert.Equal({"Você não tem permissão para efetuar esta operação.", "Você não tem permissão para essa operação",
+                          "Este usuário não possui permissao para alterar a Linha de Balanço Base",
+                          "Este usuário não possui permissao para acessar a Medição de Ordens de Serviço",
+                          "Este usuário não possui permissao para acessar a Folha de Produção",
+                          "Você não tem permissão para acessar a tabela de preços"}, d.Messages)
             f.Close()
         End Using
     End Sub
