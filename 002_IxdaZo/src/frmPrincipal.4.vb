@@ -95,8 +95,8 @@ Partial Public Class frmPrincipal
         Dim ofrmReport As New FastReport.Report
 
         Dim oDataSet As New DataSet("TABELA")
-        Dim lcDataInicial = SelectedGantt.StartDate
-        Dim lcDataFinal = SelectedGantt.EndDate
+        Dim lcDataInicial = SelectedGantt.MinDate
+        Dim lcDataFinal = SelectedGantt.MaxDate
 
         Salvar_Click()
 

@@ -230,8 +230,8 @@ Public Class ServicosRelatoriosTests
         Return loTexto.ToString
     End Function
 
-    ' J26, J27: the Relatórios menu's two reports show the production line of the version; without packages they
-    ' say "Dados não econtrados".
+    ' J26, J27: the Relatórios menu's two reports show the production line of the version (J27 also when its bars are
+    ' moved past the chart's visible range, four months ahead); without packages they say "Dados não econtrados".
     <Fact>
     Public Sub J26_J27_RelatoriosPrevistoRealizadoEPercentualMes()
         Using d As New Dialogs()
@@ -248,6 +248,7 @@ Public Class ServicosRelatoriosTests
             Assert.Contains("Alvenaria", lcTexto)
             lcTexto = ""
             d.OnForm("PreviewForm", Sub(p) lcTexto = TextoDoPreview(p))
+            For i = 0 To f.Gantt1.Tasks.Count - 1 : f.Gantt1.Tasks(i).StartDate = Date.Today.AddMonths(4) : Next
             f.RadMenuItem7.PerformClick()
             Assert.Contains("Alvenaria", lcTexto)
             Assert.Empty(d.Messages)
