@@ -195,7 +195,7 @@ Public Class frmLocais
             ' DeleteLocal runs before the node is removed, while the node still holds its Tag and
             ' children. Only Yes deletes; No and Cancel do nothing.
             DeleteLocal(CInt(gcEmpresa), gcCodObraSoldeLix, CInt(Me.trvLocais.SelectedNode.Tag), Me.trvLocais.SelectedNode)
-            Me.trvLocais.Nodes.Remove(Me.trvLocais.SelectedNode)
+            Me.trvLocais.SelectedNode.Remove()
         End If
     End Sub
 

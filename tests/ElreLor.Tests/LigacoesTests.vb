@@ -13,14 +13,15 @@ Public Class LigacoesTests
     End Sub
 
     ' frmLocais from the ribbon (RadButtonElement40): a group and floors added, the group renamed, floors moved
-    ' up, down, right and left, one deleted, the tree saved on "Sair"; an empty name adds nothing.
+    ' up, down, right and left, one deleted (gone from the tree at once), the tree saved on "Sair"; an empty name adds
+    ' nothing.
     <Fact>
     Public Sub J_Locais_CadastroDeLocais()
         Using d As New Dialogs(DialogResult.OK, DialogResult.Yes)
             Dim f = Inicia(d)
             NovaObra(d, f)
             Dim lcObra = gcCodObraSoldeLix
-            Dim lnGrupo As Integer
+            Dim lnGrupo As Integer, lcFilhos = ""
             d.OnForm("frmLocais", Sub(fl) fl.BeginInvoke(Sub()
                                       Dim t = CType(Ctl(fl, "trvLocais"), TreeView)
                                       Responde(d, "") : Botao(fl, "ToolStripButton6")
@@ -39,10 +40,12 @@ Public Class LigacoesTests
                                       t.SelectedNode = loPav4 : Botao(fl, "ToolStripButton9") ' Pav 3, Pav 1 {Pav 2, Pav 4}
                                       t.SelectedNode = loPav4 : Botao(fl, "ToolStripButton8") ' Pav 3, Pav 1 {Pav 2}, Pav 4
                                       t.SelectedNode = P(3) : Botao(fl, "ToolStripButton4")   ' Pav 1 {Pav 2}, Pav 4
+                                      lcFilhos = String.Join(",", loRaiz.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
                                       Botao(fl, "ToolStripButton1")
                                   End Sub))
             f.RadButtonElement40.PerformClick()
             Assert.Equal({"Informe um descrição.", "Você Realmente deseja remover o local selecionado ?"}, d.Messages)
+            Assert.Equal("Pav 1,Pav 4", lcFilhos)
             Dim loLocais = GetDataLOCAIS(CInt(gcEmpresa), lcObra, lnGrupo, -1, -1, False, False).Rows.Cast(Of DataRow).
                 Concat(GetDataLOCAIS(CInt(gcEmpresa), lcObra, -1, lnGrupo, -1, True, False).Rows.Cast(Of DataRow)).ToList()
             Dim Linha = Function(lcDesc As String) loLocais.Single(Function(r) r("DESCRICAO").ToString = lcDesc)
