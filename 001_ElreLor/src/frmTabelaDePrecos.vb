@@ -266,7 +266,6 @@ Public Class frmTabelaDePrecos
    
     Private Sub grdServicos_CellValueChanged(sender As Object, e As Telerik.WinControls.UI.GridViewCellEventArgs) Handles grdServicos.CellValueChanged
 
-        Dim lnNumItem As Integer
         Dim lcCodServico As String
         Dim lnNovoValor As Object
         Dim lcCampo As String
@@ -291,11 +290,10 @@ Public Class frmTabelaDePrecos
 
         ' Only master rows (services) are saved here. Input rows at level 1 are read-only and
         ' never reach the update.
-        If Me.grdServicos.SelectedRows(0).HierarchyLevel = 0 Then
+        If e.Row.HierarchyLevel = 0 Then
 
-            lnNumItem = Me.grdServicos.SelectedRows(0).Index
-            lcCodServico = Me.grdServicos.SelectedRows(0).ViewInfo.Rows(lnNumItem).Cells("SERVICO").Value
-            lnValorOrcado = Me.grdServicos.SelectedRows(0).ViewInfo.Rows(lnNumItem).Cells("VLRUNIT_MO_ORCADO").Value
+            lcCodServico = e.Row.Cells("SERVICO").Value
+            lnValorOrcado = e.Row.Cells("VLRUNIT_MO_ORCADO").Value
             lcCampo = e.Column.Name
             lnNovoValor = e.Value
 
@@ -421,6 +419,7 @@ Public Class frmTabelaDePrecos
             InsertTabelaDePreco(_lnCodObra, lcNomeTabela, "Criada com Si LB")
 
             ' Refills the combo so the new table can be picked at once.
+            cbxTabelaDePreco.Items.Clear()
             LoadTabelaDePrecos(_lnCodObra, cbxTabelaDePreco)
 
         Catch ex As Exception

@@ -85,7 +85,7 @@ Namespace Telerik.WinControls.UI
                 Values(c.Name) = value
                 If Owner IsNot Nothing Then Owner.Changed()
             End If
-            If Owner IsNot Nothing AndAlso Template.Grid IsNot Nothing Then Template.Grid.OnCellValueChanged(c, GetValue(c))
+            If Owner IsNot Nothing AndAlso Template.Grid IsNot Nothing Then Template.Grid.OnCellValueChanged(c, GetValue(c), Me)
         End Sub
 
         ' The rows of the child template (the first one when none is named) under this row, asked for
@@ -230,9 +230,11 @@ Namespace Telerik.WinControls.UI
         Inherits EventArgs
         Public ReadOnly Property Column As GridViewColumn
         Public ReadOnly Property Value As Object
-        Friend Sub New(column As GridViewColumn, value As Object)
+        Public ReadOnly Property Row As GridViewRowInfo
+        Friend Sub New(column As GridViewColumn, value As Object, Optional row As GridViewRowInfo = Nothing)
             Me.Column = column
             Me.Value = value
+            Me.Row = row
         End Sub
     End Class
 

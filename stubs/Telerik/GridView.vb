@@ -211,8 +211,8 @@ Namespace Telerik.WinControls.UI
             RaiseEvent CreateRow(Me, New GridViewCreateRowEventArgs())
         End Sub
 
-        Friend Sub OnCellValueChanged(c As GridViewColumn, value As Object)
-            RaiseEvent CellValueChanged(Me, New GridViewCellEventArgs(c, value))
+        Friend Sub OnCellValueChanged(c As GridViewColumn, value As Object, row As GridViewRowInfo)
+            RaiseEvent CellValueChanged(Me, New GridViewCellEventArgs(c, value, row))
         End Sub
 
         Friend Sub OnCellClick(c As GridViewColumn, value As Object, twice As Boolean)

@@ -200,7 +200,8 @@ Public Class ObrasProgramacaoTests
         End Using
     End Sub
 
-    ' J41: without the right the price tables stay closed; with it a table is created and listed.
+    ' J41: without the right the price tables stay closed; with it a table is created and listed once beside the
+    ' site's earlier table.
     <Fact>
     Public Sub J41_TabelasDePrecos()
         Using d As New Dialogs()
@@ -211,12 +212,16 @@ Public Class ObrasProgramacaoTests
             Assert.Equal({"Você não tem permissão para acessar a tabela de preços"}, d.Messages)
             Assert.Empty(Application.OpenForms.OfType(Of frmTabelaDePrecos)())
 
+            InsertTabelaDePreco(gcCodObraSoldeLix, "Tabela Maio", "")
             f.RadButtonElement37.PerformClick()
             Dim t = Aberto(Of frmTabelaDePrecos)()
+            t.cbxTabelaDePreco.SelectedIndex = 0
             Digita(d, "Tabela J41")
             Botao(t, "ToolStripButton2")
             Assert.Contains("Tabela J41", GetDataTabelasDePrecoServico(gcCodObraSoldeLix).Select().Select(Function(r) r("NOMETABELA").ToString.Trim))
             Assert.True(Indice(t.cbxTabelaDePreco, "Tabela J41") >= 0)
+            Assert.Equal(2, t.cbxTabelaDePreco.Items.Count)
+            Assert.Single(d.Messages)
             t.Close()
             f.Close()
         End Using

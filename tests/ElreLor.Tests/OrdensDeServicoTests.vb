@@ -304,27 +304,35 @@ Public Class OrdensDeServicoTests
     End Sub
 
     ' J41: in "Tabelas de Preços" the chosen table lists the site's budget services with their budgeted labour unit
-    ' price (500 / 10); a price typed in is saved in the table, and a service's row opens onto its composition.
+    ' price (500 / 10); a price typed in is saved in the table, and a service's row opens onto its composition;
+    ' "Executar Edição Automática" (price = budget), with S1 selected, saves each service's own budget value.
     <Fact>
     Public Sub J41_PrecosEComposicoes()
         Using d As New Dialogs()
             Dim f = O.ObraComVersao(d)
             Dim lcObra = gcCodObraSoldeLix, lcInsumo = Unico("I").Replace(" ", "")
-            Orcamento(lcObra, 1, "S1", lcInsumo, CInt(GetDataLOCAIS(gcEmpresa, lcObra, -1, CInt(f.Gantt1.CodigoGrupoLB), -1, False, False).Rows(0)("UNIQUEIDLOCAL")), 10, 500)
+            Dim lnLocal = CInt(GetDataLOCAIS(gcEmpresa, lcObra, -1, CInt(f.Gantt1.CodigoGrupoLB), -1, False, False).Rows(0)("UNIQUEIDLOCAL"))
+            Orcamento(lcObra, 1, "S1", lcInsumo, lnLocal, 10, 500)
+            Orcamento(lcObra, 2, "S2", lcInsumo & "B", lnLocal, 10, 150)
             InsertTabelaDePreco(lcObra, "Tabela J41", "")
             Dim lcTabela = GetDataTabelasDePrecoServico(lcObra).Rows(0)("UNIQUEIDTABPRCSERV").ToString
+            Dim Precos = Function() GetDataTabelaDePrecoServico(lcObra, lcTabela).Select("", "SERVICO").Select(Function(r) CDbl(r("VLRUNIT_MO_TABELA")))
             f.RadButtonElement37.PerformClick()
             Dim t = O.Aberto(Of frmTabelaDePrecos)()
             t.cbxTabelaDePreco.SelectedIndex = O.Indice(t.cbxTabelaDePreco, "Tabela J41")
             Dim g = Ctl(Of RadGridView)(t, "grdServicos")
-            Assert.Equal({"S1"}, Coluna(g, "SERVICO"))
-            Assert.Equal(50.0, CDbl(g.Rows(0).Cells("VLRUNIT_MO_ORCADO").Value))
+            Assert.Equal({"S1", "S2"}, Coluna(g, "SERVICO").OrderBy(Function(s) s))
+            Dim loS1 = g.Rows(Array.IndexOf(Coluna(g, "SERVICO"), "S1"))
+            Assert.Equal(50.0, CDbl(loS1.Cells("VLRUNIT_MO_ORCADO").Value))
             Escolhe(g, "SERVICO", "S1")
-            g.Rows(0).Cells("VLRUNIT_MO_TABELA").Value = 45.5
-            Assert.Equal(45.5, CDbl(GetDataTabelaDePrecoServico(lcObra, lcTabela).Rows(0)("VLRUNIT_MO_TABELA")))
-            Dim loComposicao = g.Rows(0).ChildRows
+            loS1.Cells("VLRUNIT_MO_TABELA").Value = 45.5
+            Assert.Equal({45.5, 0.0}, Precos())
+            Dim loComposicao = loS1.ChildRows
             Assert.Equal(1, loComposicao.Count)
             Assert.Equal({lcInsumo, "Insumo S1"}, {loComposicao(0).Cells("INSUMO").Value.ToString, loComposicao(0).Cells("DESCRICAO").Value.ToString})
+            t.rbt1.CheckState = CheckState.Checked
+            Dialogs.Clica(t.RadButton2)
+            Assert.Equal({50.0, 15.0}, Precos())
             Assert.Empty(d.Messages)
             t.Close()
             f.Close()
