@@ -170,7 +170,7 @@ Public Class FrmWizardAdicionarOS
 
                 If loListaPacotesSelecionados.Count = 0 Then
                     MsgBox("Para continuar, você precisa selecionar um pacote.")
-                    WizardPage1.Select()
+                    e.Cancel = True
                 End If
 
             End If

@@ -283,7 +283,7 @@ Public Class ObrasProgramacaoTests
     End Sub
 
     ' J42: the wizard from the ribbon lists the version's production lines with their packages;
-    ' leaving the list with no package ticked asks for one; with one ticked, Finish goes on to that
+    ' leaving the list with no package ticked asks for one and stays on it; with one ticked, Finish goes on to that
     ' package's services (its OS is made from them).
     <Fact>
     Public Sub J42_WizardAdicionarOS()
@@ -302,6 +302,7 @@ Public Class ObrasProgramacaoTests
             w.WizardPage2.Select()
             Dim loPacotes = Ctl(Of RadGridView)(w, "grdLinhasDeProducao").Rows(0).ChildRows
             Assert.Equal(1, loPacotes.Count)
+            Assert.True(w.WizardPage2.ContentArea.Visible)
             loPacotes(0).Cells("Selecionar").Value = True
             w.WizardPage1.Select()
             Assert.Single(d.Messages)
