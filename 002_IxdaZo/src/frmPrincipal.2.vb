@@ -203,6 +203,7 @@ Partial Public Class frmPrincipal
         If cbxEmpresas.Text <> "" Then
 
             gcNomeObra = cbxObras.Text
+            _lcNomeObraSitePCP = gcNomeObra.Trim
             ' SelectedValue is Nothing when the text matches no item, and the method then stops
             ' before anything is cleared.
             gcCodObra = cbxObras.SelectedValue

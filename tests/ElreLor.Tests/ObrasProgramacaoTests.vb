@@ -228,8 +228,8 @@ Public Class ObrasProgramacaoTests
     End Sub
 
     ' J38: a site's measured schedule rows (ProgramacaoIns, then UpdateProgramacao as the measurement
-    ' saves them) are closed into a sheet, which is then listed and exported; another site's rows stay
-    ' open. Without the right the sheet stays closed.
+    ' saves them) are closed into a sheet, which is then listed with its crew's worker and exported under
+    ' the site's name; another site's rows stay open. Without the right the sheet stays closed.
     <Fact>
     Public Sub J38_FolhaDeProducao()
         Using d As New Dialogs(DialogResult.OK, DialogResult.Yes, DialogResult.OK, DialogResult.No)
@@ -247,6 +247,9 @@ Public Class ObrasProgramacaoTests
                 Assert.True(ProgramacaoIns(lcObra, "Semana F", "T1", "S1", "1", #1/5/2026#, #1/9/2026#, 5, "1"))
                 Assert.True(UpdateProgramacao(lcObra, "Semana F", "T1", "S1", 3, #1/5/2026#, #1/8/2026#, "Ana", "Bia"))
             Next
+            InsertTurma(gcCodObraSoldeLix, "T1", "Pedreiros", 0, "", "S")
+            InsertFuncionario(gcEmpresa, gcCodObraSoldeLix, "I1", "1", "Mensal", 1000, "F1", "Ana")
+            InsertFuncionarioSubTurma(gcCodObraSoldeLix, "Semana F", "T1", "PROFISSIONAIS", "F1", 1)
 
             loSiLBPropriedades.Executa_FolhaDePagamento = False
             f.RadButtonElement38.PerformClick()
@@ -265,6 +268,7 @@ Public Class ObrasProgramacaoTests
             fp = Aberto(Of frmFolhaProducao)()
             Assert.Equal(1, fp.cbxFolha.Items.Count)
             fp.cbxFolha.SelectedIndex = 0
+            Assert.Equal({"Ana"}, Coluna(Ctl(Of RadGridView)(fp, "grdFolha"), "NOME"))
             Dim lcPasta = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString("N"))
             IO.Directory.CreateDirectory(lcPasta)
             ' The save dialog: the offered name, kept, in a folder of the test's own.
@@ -274,7 +278,7 @@ Public Class ObrasProgramacaoTests
                                     Todos(s).OfType(Of Button)().First(Function(c) c.Text = "Save").PerformClick()
                                 End Sub)
             Botao(fp, "ToolStripButton4")
-            Assert.Single(IO.Directory.GetFiles(lcPasta, "Exportacao_Folha_*.xls"))
+            Assert.Single(IO.Directory.GetFiles(lcPasta, "Exportacao_Folha_" & lcObraA & "_*.xls"))
             Assert.Equal({"Este usuário não possui permissao para acessar a Folha de Produção", "Deseja realizar o fechamento da folha de produçao?",
                           "Fechamento da folha realizado com sucesso.", "Exportação Realizada com sucesso. Deseja abrir o arquivo?"}, d.Messages)
             fp.Close()
@@ -298,11 +302,11 @@ Public Class ObrasProgramacaoTests
             w.WizardPage2.Select()
             w.WizardPage1.Select()
             Assert.Equal({"Para continuar, você precisa selecionar um pacote."}, d.Messages)
+            Assert.True(w.WizardPage2.ContentArea.Visible)
 
             w.WizardPage2.Select()
             Dim loPacotes = Ctl(Of RadGridView)(w, "grdLinhasDeProducao").Rows(0).ChildRows
             Assert.Equal(1, loPacotes.Count)
-            Assert.True(w.WizardPage2.ContentArea.Visible)
             loPacotes(0).Cells("Selecionar").Value = True
             w.WizardPage1.Select()
             Assert.Single(d.Messages)
