@@ -1302,7 +1302,7 @@ Public Module LinhaDeBalancoExcel
                 lnProgress = lnProgress + 1
                 y = lnProgress / lnNumTotPacote
                 AtualizaBarra(y)
-                If gbPararCalculo Then Exit Sub
+                If gbPararCalculo Then oFrmProcesso.Close() : Exit Sub
 
                 lcrsExcel.MoveNext()
             End While

@@ -286,7 +286,8 @@ Public Class LigacoesTests
 
     ' "Recalcular LB Excel" (RadButtonElement7 → IniciaCalculoExcel) on the workbook "Ativar LB Excel" opened, laid out
     ' as the program reads it: each production line's end goes into its Data_Final. "Cancelar Cálculo Excel"
-    ' (RadButtonElement22) clicked while it runs stops it after the first line, with no message.
+    ' (RadButtonElement22) clicked while it runs stops it after the first line, with no message, and closes its
+    ' "Processo" window.
     <Fact>
     Public Sub J_RecalculaLBExcel()
         Using d As New Dialogs()
@@ -311,7 +312,7 @@ Public Class LigacoesTests
             ActiveWorkBook.SaveAs(lcArquivo)
             f.BeginInvoke(Sub() f.RadButtonElement22.PerformClick())
             f.RadButtonElement7.PerformClick()
-            oFrmProcesso.Close()
+            Assert.False(oFrmProcesso.Visible)
             Assert.Equal(ldSegunda.AddDays(11), CDate(lp.Cells(4, 17).Value))
             Assert.Null(lp.Cells(5, 17).Value)
             f.RadButtonElement7.PerformClick()
