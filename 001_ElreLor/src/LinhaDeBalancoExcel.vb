@@ -67,7 +67,7 @@ Public Module LinhaDeBalancoExcel
 
             lnLinha = 4
             Do
-                lnCodLp = ActiveWorkBook.Worksheets(gcSheetLinhasDeProducao).Cells(lnLinha, GetColConf("C1")).Value
+                lnCodLp = ActiveWorkBook.Worksheets(gcSheetLinhasDeProducao).Cells(lnLinha, GetColConf("Codigo")).Value
 
                 If lnCodLp = lnLPCodigo Then
                     GetRowLP = lnLinha
@@ -849,8 +849,22 @@ Public Module LinhaDeBalancoExcel
         Call MoverPacote(lnCodPacote, -1, 0, 0)
     End Sub
 
+    'Move o pacote na planilha de linhas de produção (início em dias úteis, seções, duração) e recalcula a LB
     Public Sub MoverPacote(ByVal lnCodPacote As Integer, ByVal lnMovimentoHorizintal As Integer, ByVal lnMovimentoVertical As Integer, ByVal lnDuracao As Integer)
-
+        Try
+            Dim lnRowLP As Integer = GetRowLP(lnCodPacote)
+            With ActiveWorkBook.Worksheets(gcSheetLinhasDeProducao)
+                .Cells(lnRowLP, GetColConf("Data_Inicial")).Value = DateTime.FromOADate(ActiveWorkBook.Application.WorksheetFunction.WorkDay(.Cells(lnRowLP, GetColConf("Data_Inicial")).Value, lnMovimentoHorizintal, ActiveWorkBook.Worksheets("Feriados").Range("A2:A400")))
+                .Cells(lnRowLP, GetColConf("Secao_Inicial")).Value = .Cells(lnRowLP, GetColConf("Secao_Inicial")).Value + lnMovimentoVertical
+                .Cells(lnRowLP, GetColConf("Secao_Final")).Value = .Cells(lnRowLP, GetColConf("Secao_Final")).Value + lnMovimentoVertical
+                If lnDuracao > 0 Then .Cells(lnRowLP, GetColConf("Duracao_Pacote")).Value = lnDuracao
+            End With
+            'O recálculo lê a planilha salva
+            ActiveWorkBook.Save()
+            Call IniciaCalculoExcel()
+        Catch ex As Exception
+            MsgBox("Erro em MoverPacote(): " & vbCrLf & ex.Message)
+        End Try
     End Sub
 
     Private Function PeriododeBaixaProdutividade(ByVal dtInicio As Date, ByVal dtFim As Date) As Integer

@@ -149,6 +149,11 @@ Namespace Microsoft.Office.Interop.Excel
             X.SaveAs(File)
         End Sub
 
+        ' Saves to the file it was opened from or last saved as.
+        Public Sub Save()
+            X.SaveAs(File)
+        End Sub
+
         ' Closes without saving, as Excel does with its alerts off.
         Public Sub Close()
             Application.Workbooks.Items.Remove(Me)

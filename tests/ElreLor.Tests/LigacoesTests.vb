@@ -284,32 +284,38 @@ Public Class LigacoesTests
         End Using
     End Sub
 
-    ' "Recalcular LB Excel" (RadButtonElement7 → IniciaCalculoExcel) on the workbook "Ativar LB Excel" opened, laid out
-    ' as the program reads it: each production line's end goes into its Data_Final. "Cancelar Cálculo Excel"
-    ' (RadButtonElement22) clicked while it runs stops it after the first line, with no message, and closes its
-    ' "Processo" window.
+    ' The workbook "Ativar LB Excel" opened, laid out as the program reads it: the chart's days from column D (names on
+    ' row 5, dates on row 6 from the chart's first day, names again on row 40 under the chart); the lines' field names
+    ' on row 3 and two lines from row 4, starting on Mondays two weeks apart, each two sections of five days; saved.
+    ' Returns the first line's Monday.
+    Private Shared Function LBRecalculavel(lcArquivo As String) As Date
+        Dim ldInicio = CDate(GetType(LinhaDeBalancoExcel).GetField("gdDataInicioGrafico", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing))
+        Dim lb = ActiveWorkBook.Worksheets("LinhaDeBalanco"), lp = ActiveWorkBook.Worksheets("LinhasDeProducao")
+        For i = 0 To 69
+            lb.Cells(6, 4 + i) = ldInicio.AddDays(i)
+            lb.Cells(5, 4 + i) = {"DOM", "SEG", "TER", "QUA", "QUI", "SEX", "SÁB"}(ldInicio.AddDays(i).DayOfWeek)
+            lb.Cells(40, 4 + i) = lb.Cells(5, 4 + i).Value
+        Next
+        Dim ldSegunda = ldInicio.AddDays(7 + (8 - ldInicio.DayOfWeek) Mod 7)
+        For c = 1 To 16
+            lp.Cells(3, c) = lp.Cells(1, c).Value : lp.Cells(4, c) = lp.Cells(2, c).Value : lp.Cells(5, c) = lp.Cells(2, c).Value
+            lp.Cells(1, c) = Nothing : lp.Cells(2, c) = Nothing
+        Next
+        lp.Cells(3, 17) = "Data_Final" : lp.Cells(4, 4) = ldSegunda : lp.Cells(5, 1) = 2 : lp.Cells(5, 4) = ldSegunda.AddDays(14)
+        ActiveWorkBook.SaveAs(lcArquivo)
+        Return ldSegunda
+    End Function
+
+    ' "Recalcular LB Excel" (RadButtonElement7 → IniciaCalculoExcel) on that workbook: each production line's end goes
+    ' into its Data_Final. "Cancelar Cálculo Excel" (RadButtonElement22) clicked while it runs stops it after the first
+    ' line, with no message, and closes its "Processo" window.
     <Fact>
     Public Sub J_RecalculaLBExcel()
         Using d As New Dialogs()
             Dim lcArquivo As String = ""
             Dim f = AtivaLBExcel(d, lcArquivo)
-            ' The user's workbook: the chart's days from column D (names on row 5, dates on row 6 from the chart's first
-            ' day, names again on row 40 under the chart); the lines' field names on row 3 and two lines from row 4,
-            ' starting on Mondays two weeks apart, each two sections of five days.
-            Dim ldInicio = CDate(GetType(LinhaDeBalancoExcel).GetField("gdDataInicioGrafico", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing))
-            Dim lb = ActiveWorkBook.Worksheets("LinhaDeBalanco"), lp = ActiveWorkBook.Worksheets("LinhasDeProducao")
-            For i = 0 To 69
-                lb.Cells(6, 4 + i) = ldInicio.AddDays(i)
-                lb.Cells(5, 4 + i) = {"DOM", "SEG", "TER", "QUA", "QUI", "SEX", "SÁB"}(ldInicio.AddDays(i).DayOfWeek)
-                lb.Cells(40, 4 + i) = lb.Cells(5, 4 + i).Value
-            Next
-            Dim ldSegunda = ldInicio.AddDays(7 + (8 - ldInicio.DayOfWeek) Mod 7)
-            For c = 1 To 16
-                lp.Cells(3, c) = lp.Cells(1, c).Value : lp.Cells(4, c) = lp.Cells(2, c).Value : lp.Cells(5, c) = lp.Cells(2, c).Value
-                lp.Cells(1, c) = Nothing : lp.Cells(2, c) = Nothing
-            Next
-            lp.Cells(3, 17) = "Data_Final" : lp.Cells(4, 4) = ldSegunda : lp.Cells(5, 1) = 2 : lp.Cells(5, 4) = ldSegunda.AddDays(14)
-            ActiveWorkBook.SaveAs(lcArquivo)
+            Dim ldSegunda = LBRecalculavel(lcArquivo)
+            Dim lp = ActiveWorkBook.Worksheets("LinhasDeProducao")
             f.BeginInvoke(Sub() f.RadButtonElement22.PerformClick())
             f.RadButtonElement7.PerformClick()
             Assert.False(oFrmProcesso.Visible)
@@ -318,6 +324,40 @@ Public Class LigacoesTests
             f.RadButtonElement7.PerformClick()
             Assert.Equal(ldSegunda.AddDays(25), CDate(lp.Cells(5, 17).Value))
             Assert.Equal({"Linha de Balanço Excel Concluida", "Cálculo Concluido"}, d.Messages)
+            f.Close()
+        End Using
+    End Sub
+
+    ' The package moves of the Excel LB on the chart's selected package, the workbook's first line: "Pacote à Esquerda"
+    ' (RadButtonElement31) starts it a working day earlier, "Subir Pacote" (RadButtonElement23) puts it a floor higher,
+    ' MoverPacoteDuracao gives it a duration; each is saved and recalculated as "Recalcular LB Excel" does.
+    <Fact>
+    Public Sub J_MoverPacoteLBExcel()
+        Using d As New Dialogs()
+            Dim lcArquivo As String = ""
+            Dim f = AtivaLBExcel(d, lcArquivo)
+            Dim ldSegunda = LBRecalculavel(lcArquivo)
+            Dim laLocais = GetDataLOCAIS(gcEmpresa, gcCodObraSoldeLix, -1, CInt(f.Gantt1.CodigoGrupoLB), -1, False, False).
+                Rows.Cast(Of DataRow).Select(Function(r) CInt(r("UNIQUEIDLOCAL"))).Take(1).ToArray()
+            LinhaDeBalanco.InsertLinhaDeProducao(gcEmpresa, gcCodObraSoldeLix, f.Gantt1.CodigoGrupoLB, gcLBCODVersao, "-1", 1000, 0, ldSegunda, 1, 10, 0, 1, 1, 1,
+                                                 laLocais, 0, "Alvenaria", 0, 0, 0, 0, "", Nothing, Nothing, Nothing, 0, 0, "")
+            LinhaDeBalanco.AbrirLinhaDeBalanco(f.Gantt1, f.Gantt1.CodigoGrupoLB, f.lstviewSecoes)
+            Dim lnCodigo = CInt(ServicosRelatoriosTests.SelecionaPacote(f).Properties("CODIGO"))
+            Dim lb = ActiveWorkBook.Worksheets("LinhaDeBalanco"), lp = ActiveWorkBook.Worksheets("LinhasDeProducao")
+            lp.Cells(4, 1) = lnCodigo : ActiveWorkBook.Worksheets("Configuração").Range("K12").Value = ""
+            ' From Monday back over the weekend to Friday: its two sections now end on the Thursday after.
+            f.RadButtonElement31.PerformClick()
+            Assert.Equal(ldSegunda.AddDays(-3), CDate(lp.Cells(4, 4).Value))
+            Assert.Equal(ldSegunda.AddDays(10), CDate(lp.Cells(4, 17).Value))
+            ' Sections 2 and 3: its first day is painted a floor (10 rows) higher on the chart.
+            Dim lnCol = 4 + (ldSegunda.AddDays(-3) - CDate(lb.Cells(6, 4).Value)).Days
+            f.RadButtonElement23.PerformClick()
+            Assert.Equal({2.0, 3.0}, {lp.Cells(4, 5).Value, lp.Cells(4, 6).Value})
+            Assert.Equal({255.0, 16777215.0}, {lb.Cells(28, lnCol).Interior.Color, lb.Cells(38, lnCol).Interior.Color})
+            LinhaDeBalancoExcel.MoverPacoteDuracao(lnCodigo, 2)
+            Assert.Equal(2.0, lp.Cells(4, 8).Value)
+            Assert.Equal(ldSegunda.AddDays(2), CDate(lp.Cells(4, 17).Value))
+            Assert.Equal({"Linha de Balanço Excel Concluida", "Cálculo Concluido", "Cálculo Concluido", "Cálculo Concluido"}, d.Messages)
             f.Close()
         End Using
     End Sub

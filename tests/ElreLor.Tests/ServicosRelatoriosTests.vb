@@ -36,7 +36,7 @@ Public Class ServicosRelatoriosTests
     End Function
 
     ' The first package (not group) on the chart, selected.
-    Private Shared Function SelecionaPacote(f As IxdaZo.frmPrincipal) As KS.Gantt.TaskItem
+    Friend Shared Function SelecionaPacote(f As IxdaZo.frmPrincipal) As KS.Gantt.TaskItem
         Dim t = Enumerable.Range(0, f.Gantt1.Tasks.Count).Select(Function(i) f.Gantt1.Tasks(i)).First(Function(x) CInt(x.Properties("LOCAL")) <> CInt(f.Gantt1.CodigoGrupoLB))
         f.Gantt1.SelectedItems.Clear()
         f.Gantt1.SelectedItems.Add(t)
