@@ -504,7 +504,7 @@ Public Module LinhaDeBalancoExcel
                 lnProgress = lnProgress + 1
                 y = lnProgress / lnNumTotPacote
                 Call AtualizaBarra(y)
-                If gbPararCalculo Then Exit Sub
+                If gbPararCalculo Then oFrmProcesso.Close() : Exit Sub
 
             Next
 
