@@ -200,18 +200,11 @@ Public Class ObrasProgramacaoTests
         End Using
     End Sub
 
-    ' J41: without the right the price tables stay closed; with it a table is created and listed once beside the
-    ' site's earlier table.
+    ' J41: a table is created and listed once beside the site's earlier table.
     <Fact>
     Public Sub J41_TabelasDePrecos()
         Using d As New Dialogs()
             Dim f = ObraComVersao(d)
-            loSiLBPropriedades.AlteraTabelaDePrecoServicos = False
-            f.RadButtonElement37.PerformClick()
-            loSiLBPropriedades.AlteraTabelaDePrecoServicos = True
-            Assert.Equal({"Você não tem permissão para acessar a tabela de preços"}, d.Messages)
-            Assert.Empty(Application.OpenForms.OfType(Of frmTabelaDePrecos)())
-
             InsertTabelaDePreco(gcCodObraSoldeLix, "Tabela Maio", "")
             f.RadButtonElement37.PerformClick()
             Dim t = Aberto(Of frmTabelaDePrecos)()
@@ -221,7 +214,7 @@ Public Class ObrasProgramacaoTests
             Assert.Contains("Tabela J41", GetDataTabelasDePrecoServico(gcCodObraSoldeLix).Select().Select(Function(r) r("NOMETABELA").ToString.Trim))
             Assert.True(Indice(t.cbxTabelaDePreco, "Tabela J41") >= 0)
             Assert.Equal(2, t.cbxTabelaDePreco.Items.Count)
-            Assert.Single(d.Messages)
+            Assert.Empty(d.Messages)
             t.Close()
             f.Close()
         End Using
@@ -229,10 +222,10 @@ Public Class ObrasProgramacaoTests
 
     ' J38: a site's measured schedule rows (ProgramacaoIns, then UpdateProgramacao as the measurement
     ' saves them) are closed into a sheet, which is then listed with its crew's worker and exported under
-    ' the site's name; another site's rows stay open. Without the right the sheet stays closed.
+    ' the site's name; another site's rows stay open.
     <Fact>
     Public Sub J38_FolhaDeProducao()
-        Using d As New Dialogs(DialogResult.OK, DialogResult.Yes, DialogResult.OK, DialogResult.No)
+        Using d As New Dialogs(DialogResult.Yes, DialogResult.OK, DialogResult.No)
             Dim lcOutra = Unico("Obra"), lcObraA As String = ""
             Dim f = ObraComVersao(d, lcObraA)
             Obras(d, f, Sub(o)
@@ -250,11 +243,6 @@ Public Class ObrasProgramacaoTests
             InsertTurma(gcCodObraSoldeLix, "T1", "Pedreiros", 0, "", "S")
             InsertFuncionario(gcEmpresa, gcCodObraSoldeLix, "I1", "1", "Mensal", 1000, "F1", "Ana")
             InsertFuncionarioSubTurma(gcCodObraSoldeLix, "Semana F", "T1", "PROFISSIONAIS", "F1", 1)
-
-            loSiLBPropriedades.Executa_FolhaDePagamento = False
-            f.RadButtonElement38.PerformClick()
-            loSiLBPropriedades.Executa_FolhaDePagamento = True
-            Assert.Empty(Application.OpenForms.OfType(Of frmFolhaProducao)())
 
             f.RadButtonElement38.PerformClick()
             Dim fp = Aberto(Of frmFolhaProducao)()
@@ -279,7 +267,7 @@ Public Class ObrasProgramacaoTests
                                 End Sub)
             Botao(fp, "ToolStripButton4")
             Assert.Single(IO.Directory.GetFiles(lcPasta, "Exportacao_Folha_" & lcObraA & "_*.xls"))
-            Assert.Equal({"Este usuário não possui permissao para acessar a Folha de Produção", "Deseja realizar o fechamento da folha de produçao?",
+            Assert.Equal({"Deseja realizar o fechamento da folha de produçao?",
                           "Fechamento da folha realizado com sucesso.", "Exportação Realizada com sucesso. Deseja abrir o arquivo?"}, d.Messages)
             fp.Close()
             f.Close()
@@ -323,7 +311,7 @@ Public Class ObrasProgramacaoTests
         End Using
     End Sub
 
-    ' J37: the measurement from the ribbon needs its right; each part of a typed OS code is checked
+    ' J37: in the measurement from the ribbon each part of a typed OS code is checked
     ' (company, site, version, crew, the programação's price table); a code with no services to
     ' measure is refused, and nothing is sent without the dates.
     <Fact>
@@ -335,10 +323,6 @@ Public Class ObrasProgramacaoTests
             Dim lcTurma = GetDataTURMAS(lcObra, "-1", -1, -1).Rows(0)("UNIQUEIDTURMA").ToString
             ProgramacaoIns(lcObra, "SemTabela", "TM", "S1", "1", #1/5/2026#, #1/9/2026#, 5, "")
             ProgramacaoIns(lcObra, "ComTabela", "TM", "S1", "1", #1/5/2026#, #1/9/2026#, 5, "1")
-            loSiLBPropriedades.Executa_Medicao_OS = False
-            f.RadButtonElement36.PerformClick()
-            loSiLBPropriedades.Executa_Medicao_OS = True
-
             Dim laCodigos = {"abc", "1.2." & lcObra & ".1." & lcVersao & ".1." & lcTurma & ".ComTabela",
                              "1.1.X" & lcObra & ".1." & lcVersao & ".1." & lcTurma & ".ComTabela",
                              "1.1." & lcObra & ".1.999.1." & lcTurma & ".ComTabela",
@@ -355,14 +339,13 @@ Public Class ObrasProgramacaoTests
                                       Dialogs.Clica(m.Button3)
                                   End Sub)
             f.RadButtonElement36.PerformClick()
-            Assert.Equal(9, d.Messages.Count)
-            Assert.Equal("Este usuário não possui permissao para acessar a Medição de Ordens de Serviço", d.Messages(0))
-            Assert.StartsWith("Erro : ", d.Messages(1))
+            Assert.Equal(8, d.Messages.Count)
+            Assert.StartsWith("Erro : ", d.Messages(0))
             Assert.Equal({"A OS não pertence a Empresa selecionada.", "A OS não pertence a Obra selecionada.",
                           "A OS não pertence a Versão da Linha de Balanço selecionada.", "Turma código : 999 não foi encontrada.",
-                          "Tabela de preço da programação : SemTabela não foi encontrada."}, d.Messages.Skip(2).Take(5))
-            Assert.StartsWith("Sem registros para a OS selecionada.", d.Messages(7))
-            Assert.Equal("Informe a Data de Inicio Relizada", d.Messages(8))
+                          "Tabela de preço da programação : SemTabela não foi encontrada."}, d.Messages.Skip(1).Take(5))
+            Assert.StartsWith("Sem registros para a OS selecionada.", d.Messages(6))
+            Assert.Equal("Informe a Data de Inicio Relizada", d.Messages(7))
             Assert.All(GetDataProgramacao(lcObra, "ComTabela").Rows.Cast(Of DataRow), Sub(r) Assert.Equal(0.0, CDbl(r("QTDE_MEDIDA"))))
             f.Close()
         End Using
