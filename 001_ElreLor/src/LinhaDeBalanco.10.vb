@@ -275,7 +275,6 @@ Public Module LinhaDeBalanco
 
             Dim lnFlagFilho As Integer = 0
             Dim lnValorRealizadoPred As Double = 0
-            Dim lnSequenciaEquipe As Integer = 0
             Dim lnPercentualRealizadoPred As Double = 0
 
             lnMaiorOrdem = 0
@@ -446,7 +445,7 @@ Public Module LinhaDeBalanco
                               "                                                 ,NULL" &
                               "             ,NULL" &
                               "             ,NULL" &
-                              "              ," & lnSequenciaEquipe &
+                              "              ," & lnQtdEquipes &
                               "                                                     ," & lnContadorPrincipal &
                               "                                                     ," & lnPercentualRealizadoPred &
                               "                                         "

@@ -60,8 +60,8 @@ Public Class MainWindowTests
     ' Start, login, a new site (Obras → Incluir, which comes with the tower "Torre" and its five floors), a second
     ' tower "Torre B" with two floors (as frmLocais adds them), a version (Criar LB, its code in _lnVersao); the
     ' site and the version are chosen in the ribbon. Before that, lnLinhas production lines ("Linha 1" ...) are
-    ' made on the first tower's floors as frmPacote makes them, and "Linha B" on the second.
-    Private Function AbreVersao(d As Dialogs, Optional lnLinhas As Integer = 1, Optional lbLinhaDeBase As Boolean = False) As IxdaZo.frmPrincipal
+    ' made on the first tower's floors as frmPacote makes them, with lnEquipes crews, and "Linha B" on the second.
+    Private Function AbreVersao(d As Dialogs, Optional lnLinhas As Integer = 1, Optional lbLinhaDeBase As Boolean = False, Optional lnEquipes As Integer = 1) As IxdaZo.frmPrincipal
         Dim f = Inicia(d)
         _lcObra = NovaObra(d, f)
         Dim lnTorre = CInt(GetDataLOCAIS(CInt(gcEmpresa), gcCodObraSoldeLix, -1, -1, 1, False, False).Rows(0)("UNIQUEIDLOCAL"))
@@ -81,7 +81,7 @@ Public Class MainWindowTests
             Dim lnPavimentos = GetDataLOCAIS(CInt(gcEmpresa), gcCodObraSoldeLix, -1, lnGrupo, 2, False, False).Rows.Cast(Of DataRow).Select(Function(r) CInt(r("UNIQUEIDLOCAL"))).ToArray()
             For i = 1 To If(lnGrupo = lnTorre, lnLinhas, 1)
                 LinhaDeBalanco.InsertLinhaDeProducao(CInt(gcEmpresa), gcCodObraSoldeLix, lnGrupo, _lnVersao, "-1", 0, 0, Date.Today.AddDays(7 * i).ToString("yyyy-MM-dd hh:mm:ss"),
-                                                     1, 5, 0, 1, 0, 1, lnPavimentos, 0, If(lnGrupo = lnTorre, "Linha " & i, "Linha B"), 0, 0, 0, 0, "", Nothing, Nothing, Nothing, 0, 0, "EndStart")
+                                                     1, 5, 0, 1, 0, lnEquipes, lnPavimentos, 0, If(lnGrupo = lnTorre, "Linha " & i, "Linha B"), 0, 0, 0, 0, "", Nothing, Nothing, Nothing, 0, 0, "EndStart")
             Next
         Next
         f.cbxLinhasDeBalanco2.Text = "Versão 1"
@@ -380,11 +380,12 @@ Public Class MainWindowTests
         End Using
     End Sub
 
-    ' J20: select line / crew pick every package of the line; ASAP off and on are saved for the selection.
+    ' J20: select line picks every package of the line, select crew (2 crews on 5 floors) the 3 of the package's crew;
+    ' ASAP off and on are saved for the selection.
     <Fact>
     Public Sub J20_SelecaoEASAP()
         Using d As New Dialogs(DialogResult.Yes, DialogResult.OK, DialogResult.Yes, DialogResult.OK)
-            Dim f = AbreVersao(d, 2)
+            Dim f = AbreVersao(d, 2, lnEquipes:=2)
             Dim g = f.Gantt1
             g.SelectedItems.Add(PrimeiroPacote(g, "Linha 1"))
             f.ToolStripMenuItem3.PerformClick()
@@ -393,7 +394,7 @@ Public Class MainWindowTests
             g.SelectedItems.Clear()
             g.SelectedItems.Add(PrimeiroPacote(g, "Linha 2"))
             f.SelecionarEquipeToolStripMenuItem.PerformClick()
-            Assert.Equal(5, g.SelectedItems.Count)
+            Assert.Equal(3, g.SelectedItems.Count)
             Dim laCodigos = Selecionados(g).Select(Function(t) CInt(t.Properties("CODIGO"))).ToList()
             f.ASAPFalseToolStripMenuItem.PerformClick()
             Reabre(f)
