@@ -575,7 +575,6 @@ Partial Public Class frmPrincipal
             Dim lcCodigoTask As Integer
             Dim lcCodigoGrupo As Integer
             Dim loTask As KS.Gantt.TaskItem
-            Dim loGrupo As KS.Gantt.GroupItem
             Dim lbMasterDelete As Boolean
 
 
@@ -593,17 +592,6 @@ Partial Public Class frmPrincipal
                 ' chart and data in step.
                 If LinhaDeBalanco.DeletePacote(gcEmpresa, gcCodObraSoldeLix, gcLBCODVersao, lcCodigoTask, "") Then
                     SelectedGantt.Tasks.Remove(loTask)
-                End If
-
-            ElseIf SelectedGantt.SelectedItems(0).ItemType = KS.Gantt.GanttItemType.Group Then
-
-                loGrupo = DirectCast(SelectedGantt.SelectedItems(0), KS.Gantt.GroupItem)
-                lcCodigoTask = loGrupo.Properties("CODIGO")
-
-                ' The group is removed from the chart only after the production line is deleted
-                ' for this chart's location group.
-                If LinhaDeBalanco.DeleteLinhaDeProducao(gcEmpresa, gcCodObraSoldeLix, gcLBCODVersao, lcCodigoTask, SelectedGantt.CodigoGrupoLB) Then
-                    SelectedGantt.Groups.Remove(loGrupo)
                 End If
 
             End If

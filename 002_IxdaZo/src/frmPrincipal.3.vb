@@ -138,8 +138,8 @@ Partial Public Class frmPrincipal
     End Sub
 
     Private Sub Gantt1_DeletingItem(ByVal sender As Object, ByVal e As KS.Gantt.GanttItemCancelEventArgs) Handles Gantt1.DeletingItem, Gantt2.DeletingItem
-        ' The Delete key hands the deletion to ExcluirGridTask, which asks, deletes the package (or
-        ' the production line) and only then removes its bar.
+        ' The Delete key hands the deletion to ExcluirGridTask, which asks, deletes the package and
+        ' only then removes its bar. A floor row (group) is not deleted.
         e.Cancel = True
         ExcluirGridTask()
 

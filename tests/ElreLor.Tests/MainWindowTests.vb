@@ -219,10 +219,11 @@ Public Class MainWindowTests
         End Using
     End Sub
 
-    ' J06: Delete asks first; No keeps the package, Yes deletes it, and it stays gone after reopening.
+    ' J06: Delete asks first; No keeps the package, Yes deletes it, and it stays gone after reopening. Yes on a floor
+    ' row deletes nothing (no line, and the row stays).
     <Fact>
     Public Sub J06_TeclaDeleteComPergunta()
-        Using d As New Dialogs(DialogResult.No, DialogResult.Yes)
+        Using d As New Dialogs(DialogResult.No, DialogResult.Yes, DialogResult.Yes)
             Dim f = AbreVersao(d)
             Dim g = f.Gantt1
             Dim t = PrimeiroPacote(g, "Linha 1")
@@ -234,10 +235,15 @@ Public Class MainWindowTests
             Assert.NotNull(Pacote(g, lnCodigo))
             loTecla.Invoke(g, {New KeyEventArgs(Keys.Delete)})
             Assert.Null(Pacote(g, lnCodigo))
+            Dim lnGrupos = g.Groups.Count
+            g.SelectedItems.Clear()
+            g.SelectedItems.Add(g.Groups(0))
+            loTecla.Invoke(g, {New KeyEventArgs(Keys.Delete)})
+            Assert.Equal(lnGrupos, g.Groups.Count)
             Reabre(f)
             Assert.Null(Pacote(g, lnCodigo))
             Assert.Equal(4, g.Tasks.Count)
-            Assert.Equal({"Você Realmente Deseja Remover o item Selecionado ?", "Você Realmente Deseja Remover o item Selecionado ?"}, d.Messages)
+            Assert.Equal(Enumerable.Repeat("Você Realmente Deseja Remover o item Selecionado ?", 3), d.Messages)
             f.Close()
         End Using
     End Sub
