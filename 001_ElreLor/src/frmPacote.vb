@@ -157,8 +157,8 @@ Public Class frmPacote
         Dim lcCODPACOTE As String
         ' ========================================================================================
         Button2.Text = "Alterar"
-        ' The start date comes from the first item selected in the Gantt. With no selection the
-        ' picker keeps its value.
+        ' The start date comes from the first item selected in the Gantt. With no selection it is
+        ' the package's own DATA_INICIAL, read below.
         If Not IsNothing(loGantt.SelectedItems) Then
             If loGantt.SelectedItems.Count > 0 Then
                 DateTimePicker1.Value = loGantt.SelectedItems(0).StartDate
@@ -174,6 +174,7 @@ Public Class frmPacote
             lbPossuiHeader = True
             edtDescricao.Text = drlp("LINHADEPRODUCAO")
             edtPercentualRealizado.Value = drlp("Percentual_Realizado") * 100
+            If loGantt.SelectedItems.Count = 0 Then DateTimePicker1.Value = drlp("DATA_INICIAL")
             '*************************************************************
             ' Trata Valor Default
             '*************************************************************
