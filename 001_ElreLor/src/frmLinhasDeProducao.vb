@@ -273,8 +273,7 @@ Public Class frmLinhasDeProducao
                 If result = Windows.Forms.DialogResult.OK Then
                     AtualizarLinhaDeBalanco(loGantt, CodAtividadeMae, 0)
                     If radGridView1.SelectedRows.Item(r).ViewInfo.Rows.Count > 0 Then
-                        TasksTable = GetDataLinhasDeProducao(_lnCodEmpresa, _lnCodObra, _lnCodVersao, _lnCodGrupoLB, "")
-                        radGridView1.DataSource = TasksTable
+                        Refresh_Click()
                         radGridView1.CurrentRow.ViewInfo.Refresh()
                         radGridView1.CurrentView.UpdateView()
                         radGridView1.Update()
@@ -312,8 +311,7 @@ Public Class frmLinhasDeProducao
 
             ' Replacing the data source rebuilds the grid rows, and packages are fetched again
             ' through RowSourceNeeded when a line is expanded.
-            TasksTable = GetDataLinhasDeProducao(_lnCodEmpresa, _lnCodObra, _lnCodVersao, -1, -1, 1, _lnCodGrupoLB, "")
-            radGridView1.DataSource = TasksTable
+            Refresh_Click()
             radGridView1.Refresh()
             radGridView1.Update()
         End If

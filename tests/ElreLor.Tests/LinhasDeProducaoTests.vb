@@ -309,8 +309,8 @@ Public Class LinhasDeProducaoTests
     End Sub
 
     ' J21: the grid shows the line with its planned/done values and its packages on expand; package cells edited (text,
-    ' date, number) are saved; a package is changed (single mode) and deleted, the line changed (group mode), a line
-    ' added; print and refresh.
+    ' date, number) are saved; a package is changed (single mode, no bar selected: its start kept) and deleted, the line
+    ' changed (group mode), a line added, each keeping the planned/done columns; print and refresh.
     <Fact>
     Public Sub J21_GradeDeLinhasDeProducao()
         Using d As New Dialogs()
@@ -350,6 +350,7 @@ Public Class LinhasDeProducaoTests
             VaiPara(tPacotes, 1)
             Botao(lp, "ToolStripButton2")
             Assert.Equal(9.0, CDbl(Linha(CInt(loPacotes.Rows(1)("CODIGO")))("DURACAO_PACOTE")))
+            Assert.Equal(CDate(loPacotes.Rows(1)("DATA_INICIAL")), CDate(Linha(CInt(loPacotes.Rows(1)("CODIGO")))("DATA_INICIAL")))
 
             VaiPara(tPacotes, 1)
             Botao(lp, "ToolStripButton4")
@@ -364,6 +365,7 @@ Public Class LinhasDeProducaoTests
             VaiPara(tLinhas, 0)
             Botao(lp, "ToolStripButton2")
             Assert.StartsWith("Piso cer", Linha(lnLinha)("LINHADEPRODUCAO"))
+            Assert.IsType(Of Double)(grid.Rows(0).Cells("PERCENT_FISICO_REALIZADO_LP").Value)
 
             d.OnForm("frmPacote", Sub(x)
                                       Dim p = DirectCast(x, frmPacote)
@@ -372,6 +374,7 @@ Public Class LinhasDeProducaoTests
                                   End Sub)
             Botao(lp, "ToolStripButton3")
             Assert.Equal(2, grid.Rows.Count)
+            Assert.IsType(Of Double)(grid.Rows(0).Cells("PERCENT_FISICO_REALIZADO_LP").Value)
 
             Dim lnPaginas As Integer
             d.OnForm("Form", Sub(x)
