@@ -38,7 +38,7 @@ Partial Public Module LinhaDeBalanco
 
             ' Values go straight into the SQL text. Quotes in strings are doubled, and floats use
             ' the invariant culture so the decimal separator is '.'. Data_Final is sent equal to
-            ' Data_Inicial, and the link, location and group fields go as NULL.
+            ' Data_Inicial, and the link, location, group and crew fields go as NULL.
             lcsql = "
                 DECLARE @RC int
                 DECLARE @EMPRESA int = " & lnCodEmpresa & "
@@ -74,7 +74,7 @@ Partial Public Module LinhaDeBalanco
                 DECLARE @DATA_PEDIDO date = NULL
                 DECLARE @DATA_CONTRATO date = NULL
                 DECLARE @DATA_CHEGADA_MATERIAL date = NULL
-                DECLARE @SEQUENCIA_EQUIPE int  = " & 0 & "
+                DECLARE @SEQUENCIA_EQUIPE int  = NULL
                 DECLARE @ORDEM_EXECUCAO int  = " & 0 & "
                 DECLARE @VALORPREVISTO money  = " & 0 & "
 

@@ -57,7 +57,7 @@ Partial Public Module LinhaDeBalanco
                 DECLARE @DATA_PEDIDO date = " & "NULL" & "
                 DECLARE @DATA_CONTRATO date = " & "NULL" & "
                 DECLARE @DATA_CHEGADA_MATERIAL date = " & "NULL" & "
-                DECLARE @SEQUENCIA_EQUIPE int  = " & 0 & "
+                DECLARE @SEQUENCIA_EQUIPE int  = " & Task.Properties.Item("SEQUENCIA_EQUIPE") & "
                 DECLARE @ORDEM_EXECUCAO int  = " & 0 & "
                 DECLARE @VALORPREVISTO money  = " & 0 & "
 

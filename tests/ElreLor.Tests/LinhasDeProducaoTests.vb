@@ -351,6 +351,7 @@ Public Class LinhasDeProducaoTests
             Botao(lp, "ToolStripButton2")
             Assert.Equal(9.0, CDbl(Linha(CInt(loPacotes.Rows(1)("CODIGO")))("DURACAO_PACOTE")))
             Assert.Equal(CDate(loPacotes.Rows(1)("DATA_INICIAL")), CDate(Linha(CInt(loPacotes.Rows(1)("CODIGO")))("DATA_INICIAL")))
+            Assert.Equal(1, CInt(Linha(CInt(loPacotes.Rows(1)("CODIGO")))("SEQUENCIA_EQUIPE")))
 
             VaiPara(tPacotes, 1)
             Botao(lp, "ToolStripButton4")

@@ -387,7 +387,7 @@ Public Class MainWindowTests
     End Sub
 
     ' J20: select line picks every package of the line, select crew (2 crews on 5 floors) the 3 of the package's crew;
-    ' ASAP off and on are saved for the selection.
+    ' ASAP off (for the crew) and on (for the line) are saved for the selection, and the crews stay.
     <Fact>
     Public Sub J20_SelecaoEASAP()
         Using d As New Dialogs(DialogResult.Yes, DialogResult.OK, DialogResult.Yes, DialogResult.OK)
@@ -405,12 +405,14 @@ Public Class MainWindowTests
             f.ASAPFalseToolStripMenuItem.PerformClick()
             Reabre(f)
             Assert.All(laCodigos, Sub(c As Integer) Assert.False(Pacote(g, c).ASAP))
-            For Each c In laCodigos
-                g.SelectedItems.Add(Pacote(g, c))
-            Next
+            g.SelectedItems.Add(Pacote(g, laCodigos(0)))
+            f.ToolStripMenuItem3.PerformClick()
             f.ASAPToolStripMenuItem.PerformClick()
             Reabre(f)
             Assert.All(laCodigos, Sub(c As Integer) Assert.True(Pacote(g, c).ASAP))
+            g.SelectedItems.Add(Pacote(g, laCodigos(0)))
+            f.SelecionarEquipeToolStripMenuItem.PerformClick()
+            Assert.Equal(laCodigos, Selecionados(g).Select(Function(t) CInt(t.Properties("CODIGO"))))
             Assert.Equal({"Alterar a propiedade de todos os pacotes selecionados?", "Alteração Finalizada com Sucesso",
                           "Alterar a propiedade de todos os pacotes selecionados?", "Alteração Finalizada com Sucesso"}, d.Messages)
             f.Close()
