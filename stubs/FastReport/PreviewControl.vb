@@ -83,7 +83,9 @@ Namespace FastReport.Preview
             Controls.Add(preview)
             Controls.Add(bar)
             Text = title
-            WindowState = FormWindowState.Maximized
+            ' The working area, as frmPrincipal sizes itself (maximizing needs a window manager).
+            StartPosition = FormStartPosition.Manual
+            Bounds = Screen.PrimaryScreen.WorkingArea
             preview.ShowPages(pages)
         End Sub
     End Class

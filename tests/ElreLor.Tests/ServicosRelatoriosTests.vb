@@ -230,8 +230,9 @@ Public Class ServicosRelatoriosTests
         Return loTexto.ToString
     End Function
 
-    ' J26, J27: the Relatórios menu's two reports show the production line of the version (J27 also when its bars are
-    ' moved past the chart's visible range, four months ahead); without packages they say "Dados não econtrados".
+    ' J26, J27: the Relatórios menu's two reports show the production line of the version in a preview that fills the
+    ' screen's working area (J27 also when its bars are moved past the chart's visible range, four months ahead);
+    ' without packages they say "Dados não econtrados".
     <Fact>
     Public Sub J26_J27_RelatoriosPrevistoRealizadoEPercentualMes()
         Using d As New Dialogs()
@@ -242,10 +243,14 @@ Public Class ServicosRelatoriosTests
             f.Close()
             d.Messages.Clear()
             f = Cenario(d)
-            Dim lcTexto = ""
-            d.OnForm("PreviewForm", Sub(p) lcTexto = TextoDoPreview(p))
+            Dim lcTexto = "", loArea As Rectangle
+            d.OnForm("PreviewForm", Sub(p)
+                                        loArea = p.Bounds
+                                        lcTexto = TextoDoPreview(p)
+                                    End Sub)
             f.RadMenuItem5.PerformClick()
             Assert.Contains("Alvenaria", lcTexto)
+            Assert.Equal(Screen.PrimaryScreen.WorkingArea, loArea)
             lcTexto = ""
             d.OnForm("PreviewForm", Sub(p) lcTexto = TextoDoPreview(p))
             For i = 0 To f.Gantt1.Tasks.Count - 1 : f.Gantt1.Tasks(i).StartDate = Date.Today.AddMonths(4) : Next
