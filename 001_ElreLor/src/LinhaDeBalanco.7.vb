@@ -21,8 +21,8 @@ Partial Public Module LinhaDeBalanco
             Dim lcDescricaoLocal As String
 
             If IsDBNull(lnCor) = True Then lnCor = 1000
-            If IsDBNull(lnFontColor) = True Then lnFontColor = RGB(0, 0, 0)
-            If lnFontColor = 0 Then lnFontColor = RGB(0, 0, 0)
+            If IsDBNull(lnFontColor) = True Then lnFontColor = -16777216 ' Black 0xFF000000
+            If lnFontColor = 0 Then lnFontColor = -16777216 ' Black 0xFF000000
             If IsDBNull(ldData_Inicial) = True Then ldData_Inicial = Now
             ' A position of 0 is treated as 1.
             If IsDBNull(lnPosicao) = True Or lnPosicao = 0 Then lnPosicao = 1

@@ -86,6 +86,7 @@ Namespace KS.Gantt
         Public Property QtdLinhasPorSecao As Integer
         Public Property AlturaDivaoSecoes As Integer = 1
         Public Property ExbirDescricaoPacote As Boolean
+        Public Property PosicaoDescricaoPacote As Integer = 1
         Public ReadOnly Property LayoutLogic As New LayoutLogic
 
         Public Property AutoArrangeRowsOnUpdate As Boolean
@@ -542,11 +543,20 @@ Namespace KS.Gantt
                 Else
                     g.DrawRectangle(Pens.DimGray, r.X, r.Y, r.Width, r.Height)
                 End If
-                If ItemTextDisplay = ItemTextDisplayModes.AsText AndAlso Not String.IsNullOrEmpty(t.Text) Then
-                    Using b As New SolidBrush(If(t.FormatStyle.ForegroundStyle.Color.IsEmpty, Color.Black, t.FormatStyle.ForegroundStyle.Color))
-                        g.DrawString(t.Text, Font, b, r.X + 2, r.Y + (r.Height - Font.Height) / 2)
-                    End Using
-                End If
+            Next
+
+            ' Then the descriptions, over all bars, each beside its own bar on the chart's background: after it on its
+            ' line (1), above it (2) or below it (3).
+            For Each t In Tasks.Lista
+                If ItemTextDisplay <> ItemTextDisplayModes.AsText OrElse String.IsNullOrEmpty(t.Text) Then Continue For
+                Dim r = Barra(t, inicio, dia, offsetY)
+                Using b As New SolidBrush(If(t.FormatStyle.ForegroundStyle.Color.IsEmpty, Color.Black, t.FormatStyle.ForegroundStyle.Color))
+                    Select Case PosicaoDescricaoPacote
+                        Case 2 : g.DrawString(t.Text, Font, b, r.X, r.Top - Font.Height)
+                        Case 3 : g.DrawString(t.Text, Font, b, r.X, r.Bottom)
+                        Case Else : g.DrawString(t.Text, Font, b, r.Right + 2, r.Y + (r.Height - Font.Height) / 2)
+                    End Select
+                End Using
             Next
 
             Dim hoje = PosX(Date.Now, inicio, dia)
@@ -561,7 +571,9 @@ Namespace KS.Gantt
             g.DrawLine(Pens.Gray, 0, Topo, largura, Topo)
             For i = 0 To ndias
                 Dim d = inicio.AddDays(i), x0 = i * dia
-                If d.Day = 1 OrElse i = 0 Then
+                ' The first month's name only where it ends before the next month's.
+                If d.Day = 1 OrElse i = 0 AndAlso
+                        (Date.DaysInMonth(d.Year, d.Month) - d.Day + 1) * dia > g.MeasureString(d.ToString("MMM yyyy"), Font).Width + 2 Then
                     g.DrawLine(Pens.Gray, x0, 0, x0, 20)
                     g.DrawString(d.ToString("MMM yyyy"), Font, Brushes.Black, x0 + 2, 3)
                 End If

@@ -120,7 +120,7 @@ Public Class LinhasDeProducaoTests
     End Function
 
     ' J10: "Criar LB" saves a version that the version list then offers; J11: "Configurações" changes it (the baseline
-    ' flag right) and the chart reopens with the new settings.
+    ' flag right) and the chart reopens with the new settings (the descriptions above the bars).
     <Fact>
     Public Sub J10_J11_CriaEConfiguraVersao()
         Using d As New Dialogs()
@@ -139,6 +139,7 @@ Public Class LinhasDeProducaoTests
                                                lbBase = fl.chkLinhaDeBase.Enabled
                                                fl.chkLinhaDeBase.ToggleState = Telerik.WinControls.Enumerations.ToggleState.On
                                                fl.edtQtdLinhasPorSecao.Value = 5
+                                               fl.cbxPosicaoDescPacote.SelectedIndex = 1
                                                Dialogs.Clica(fl.btnSalvar)
                                            End Sub)
             f.RadButtonElement18.PerformClick()
@@ -148,6 +149,7 @@ Public Class LinhasDeProducaoTests
             Assert.Equal(5, CInt(loVersao("QTD_LINHASPORSECAO")))
             Assert.True(CBool(loVersao("LINHA_DE_BASE")))
             Assert.Equal(5, f.Gantt1.QtdLinhasPorSecao)
+            Assert.Equal(2, f.Gantt1.PosicaoDescricaoPacote)
 
             ' The other version can't be made the baseline while this one is.
             Dim fl2 As New frmLinhasDeBalanco With {.CodEmpresa = CInt(gcEmpresa), .CodObra = gcCodObraSoldeLix, .ModoUpdate = True,
@@ -243,7 +245,8 @@ Public Class LinhasDeProducaoTests
     End Sub
 
     ' J15: the whole line edited from the ribbon, the context menu and the grid (group mode): the line and its packages
-    ' change, a newly checked location gets its package. J16: one package from the context menu (single mode).
+    ' change (their descriptions stay black), a newly checked location gets its package. J16: one package from the
+    ' context menu (single mode).
     <Fact>
     Public Sub J15_J16_AlteraLinhaEPacote()
         Using d As New Dialogs()
@@ -281,6 +284,7 @@ Public Class LinhasDeProducaoTests
                                   End Sub)
             f.AlterarLinhaDeProduçãoToolStripMenuItem.PerformClick()
             Assert.Equal(2, CInt(Linha(lnLinha)("QTD_EQUIPES")))
+            Assert.All(Linhas(lnLinha).Rows.Cast(Of DataRow), Sub(r) Assert.Equal(Color.Black.ToArgb, CInt(r("FONTCOLOR"))))
 
             Seleciona(lnPacote)
             d.OnForm("frmPacote", Sub(x)
