@@ -17,6 +17,8 @@ Partial Public Class frmPrincipal
         ' maximized.
         Dim areaTrabalho As System.Drawing.Rectangle = Screen.PrimaryScreen.WorkingArea
         Me.SetBounds(areaTrabalho.Left, areaTrabalho.Top, areaTrabalho.Width, areaTrabalho.Height)
+        ' Mono draws the MDI area (IsMdiContainer; no MDI child is ever opened) over the docked controls: hidden.
+        Controls.OfType(Of MdiClient)().Single().Visible = False
 
         lstGruposLocais = New List(Of String)
 

@@ -257,7 +257,8 @@ Namespace Telerik.WinControls.UI
 
         Public Sub New()
             Dock = DockStyle.Top
-            Height = 190
+            ' As Telerik's bar, it keeps its own height (the designer's size doesn't lower it): four buttons a column.
+            MinimumSize = New Size(0, 190)
             Controls.Add(_tabs)
             Controls.Add(_bar)
         End Sub
@@ -273,14 +274,17 @@ Namespace Telerik.WinControls.UI
             For Each ribbonTab In CommandTabs.OfType(Of RibbonTab)()
                 Dim page As New TabPage(Caption(ribbonTab)) With {.Name = ribbonTab.Name}
                 AddHandler ribbonTab.TextChanged, Sub() page.Text = Caption(ribbonTab)
-                Dim groups As New FlowLayoutPanel With {.Dock = DockStyle.Fill, .WrapContents = False, .AutoScroll = True}
+                Dim groups As New FlowLayoutPanel With {.Dock = DockStyle.Fill, .WrapContents = False}
                 For Each ribbonGroup In ribbonTab.Items.OfType(Of RadRibbonBarGroup)()
+                    ' The group's items (those of its button groups too) go top to bottom, and on in further columns
+                    ' when its height is full, as in a ribbon; its title is drawn below them.
                     Dim box = NewFlow(FlowDirection.TopDown)
+                    box.WrapContents = True
                     box.BorderStyle = BorderStyle.FixedSingle
-                    box.Controls.Add(ItemsPanel(ribbonGroup.Items, ribbonGroup.Orientation))
-                    Dim title As New Label With {.AutoSize = True, .Text = ribbonGroup.Text, .ForeColor = SystemColors.GrayText}
-                    AddHandler ribbonGroup.TextChanged, Sub() title.Text = ribbonGroup.Text
-                    box.Controls.Add(title)
+                    box.Padding = New Padding(0, 0, 0, box.Font.Height + 2)
+                    AddItems(box, ribbonGroup.Items)
+                    AddHandler box.Paint, Sub(s, e) TextRenderer.DrawText(e.Graphics, ribbonGroup.Text, box.Font, New Point(0, box.ClientSize.Height - box.Font.Height - 1), SystemColors.GrayText)
+                    AddHandler ribbonGroup.TextChanged, Sub() box.Invalidate()
                     groups.Controls.Add(box)
                 Next
                 page.Controls.Add(groups)
@@ -298,9 +302,9 @@ Namespace Telerik.WinControls.UI
                                              .WrapContents = False, .Margin = New Padding(2)}
         End Function
 
-        Private Shared Function ItemsPanel(items As RadItemOwnerCollection, orientation As Orientation) As FlowLayoutPanel
-            Dim flow = NewFlow(If(orientation = Orientation.Vertical, FlowDirection.TopDown, FlowDirection.LeftToRight))
+        Private Shared Sub AddItems(flow As FlowLayoutPanel, items As RadItemOwnerCollection)
             For Each item In items
+                If TypeOf item Is RadRibbonBarButtonGroup Then AddItems(flow, DirectCast(item, RadRibbonBarButtonGroup).Items)
                 Dim view = ItemView(item)
                 If view Is Nothing Then Continue For
                 view.Enabled = item.Enabled
@@ -308,15 +312,11 @@ Namespace Telerik.WinControls.UI
                 AddHandler item.EnabledChanged, Sub() view.Enabled = item.Enabled
                 flow.Controls.Add(view)
             Next
-            Return flow
-        End Function
+        End Sub
 
         ' The control that shows one element of a group.
         Private Shared Function ItemView(item As RadItem) As Control
-            If TypeOf item Is RadRibbonBarButtonGroup Then
-                Dim group = DirectCast(item, RadRibbonBarButtonGroup)
-                Return ItemsPanel(group.Items, group.Orientation)
-            ElseIf TypeOf item Is RadDropDownListElement Then
+            If TypeOf item Is RadDropDownListElement Then
                 Return DirectCast(item, RadDropDownListElement).CreateView()
             ElseIf TypeOf item Is RadLabelElement Then
                 Dim label As New Label With {.AutoSize = True, .Name = item.Name, .Text = item.Text}

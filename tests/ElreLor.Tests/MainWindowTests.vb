@@ -34,6 +34,16 @@ Public Class MainWindowTests
         Mouse(g, "OnMouseUp", MouseButtons.Left, q)
     End Sub
 
+    ' The buttons a control shows, at any depth.
+    Private Shared Iterator Function Botoes(c As Control) As IEnumerable(Of Button)
+        For Each x As Control In c.Controls
+            If TypeOf x Is Button Then Yield DirectCast(x, Button)
+            For Each b In Botoes(x)
+                Yield b
+            Next
+        Next
+    End Function
+
     Private Shared Function Tarefas(g As KS.Gantt.Gantt) As List(Of KS.Gantt.TaskItem)
         Return Enumerable.Range(0, g.Tasks.Count).Select(Function(i) g.Tasks(i)).ToList()
     End Function
@@ -89,7 +99,8 @@ Public Class MainWindowTests
     End Function
 
     ' J02: company → site → version: one page per location group, the first chart filled with its floors and
-    ' packages, the budget totals in the status bar (in R$, as its users run it).
+    ' packages, the budget totals in the status bar (in R$, as its users run it). The chart is seen (no MDI area over
+    ' it), each description beside its bar; the first ribbon tab's buttons lie inside their groups, on the screen.
     <Fact>
     Public Sub J02_EmpresaObraVersao()
         Using d As New Dialogs()
@@ -103,6 +114,15 @@ Public Class MainWindowTests
             Assert.Equal(0, f.Gantt2.Tasks.Count)
             Assert.StartsWith("Orçamento : R$", f.ToolStripStatusValorOrcado.Text)
             Assert.Contains("Total DD : R$", f.ToolStripStatusValorOrcado.Text)
+            Assert.DoesNotContain(f.Controls.OfType(Of MdiClient), Function(m) m.Visible)
+            Using b As New Bitmap(f.Gantt1.Width, f.Gantt1.Height), g = Graphics.FromImage(b)
+                f.Gantt1.DrawGraphics(g)
+                Dim t = f.Gantt1.Tasks(0), r = Barra(f.Gantt1, t), x = CInt(r.Right + g.MeasureString(t.Text, f.Gantt1.Font).Width)
+                Assert.Contains(Enumerable.Range(x - 12, 8), Function(i) Enumerable.Range(CInt(r.Top), CInt(r.Height)).Any(Function(y) b.GetPixel(i, y).GetBrightness < 0.5))
+            End Using
+            Dim loPagina = f.RadRibbonBar1.Controls.OfType(Of TabControl).Single.TabPages(0)
+            Dim loTela = loPagina.RectangleToScreen(loPagina.ClientRectangle)
+            Assert.All(Botoes(loPagina), Sub(b) Assert.True(b.Parent.ClientRectangle.Contains(b.Bounds) AndAlso loTela.Contains(b.RectangleToScreen(b.ClientRectangle)), b.Text))
             Assert.Empty(d.Messages)
             f.Close()
         End Using
