@@ -94,7 +94,6 @@ Partial Public Module LinhaDeBalanco
                 If Not IsDBNull(lrow.Item("EXIBIR_DESCPACOTE")) Then
                     loGantt.ExbirDescricaoPacote = lrow.Item("EXIBIR_DESCPACOTE")
                 End If
-                If Not IsDBNull(lrow.Item("POSICAO_DESCPACOTE")) Then loGantt.PosicaoDescricaoPacote = lrow.Item("POSICAO_DESCPACOTE")
 
                 If Not IsDBNull(lrow.Item("NIVELLB")) Then
                     lnNivelArvoreDeLocal = lrow.Item("NIVELLB")

@@ -86,7 +86,6 @@ Namespace KS.Gantt
         Public Property QtdLinhasPorSecao As Integer
         Public Property AlturaDivaoSecoes As Integer = 1
         Public Property ExbirDescricaoPacote As Boolean
-        Public Property PosicaoDescricaoPacote As Integer = 1
         Public ReadOnly Property LayoutLogic As New LayoutLogic
 
         Public Property AutoArrangeRowsOnUpdate As Boolean
@@ -545,17 +544,12 @@ Namespace KS.Gantt
                 End If
             Next
 
-            ' Then the descriptions, over all bars, each beside its own bar on the chart's background: after it on its
-            ' line (1), above it (2) or below it (3).
+            ' Then the descriptions, over all bars, each after its own bar on the chart's background.
             For Each t In Tasks.Lista
                 If ItemTextDisplay <> ItemTextDisplayModes.AsText OrElse String.IsNullOrEmpty(t.Text) Then Continue For
                 Dim r = Barra(t, inicio, dia, offsetY)
                 Using b As New SolidBrush(If(t.FormatStyle.ForegroundStyle.Color.IsEmpty, Color.Black, t.FormatStyle.ForegroundStyle.Color))
-                    Select Case PosicaoDescricaoPacote
-                        Case 2 : g.DrawString(t.Text, Font, b, r.X, r.Top - Font.Height)
-                        Case 3 : g.DrawString(t.Text, Font, b, r.X, r.Bottom)
-                        Case Else : g.DrawString(t.Text, Font, b, r.Right + 2, r.Y + (r.Height - Font.Height) / 2)
-                    End Select
+                    g.DrawString(t.Text, Font, b, r.Right + 2, r.Y + (r.Height - Font.Height) / 2)
                 End Using
             Next
 

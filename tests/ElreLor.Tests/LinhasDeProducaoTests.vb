@@ -120,7 +120,7 @@ Public Class LinhasDeProducaoTests
     End Function
 
     ' J10: "Criar LB" saves a version that the version list then offers; J11: "Configurações" changes it (the baseline
-    ' flag right) and the chart reopens with the new settings (the descriptions above the bars).
+    ' flag right) and the chart reopens with the new settings.
     <Fact>
     Public Sub J10_J11_CriaEConfiguraVersao()
         Using d As New Dialogs()
@@ -139,7 +139,6 @@ Public Class LinhasDeProducaoTests
                                                lbBase = fl.chkLinhaDeBase.Enabled
                                                fl.chkLinhaDeBase.ToggleState = Telerik.WinControls.Enumerations.ToggleState.On
                                                fl.edtQtdLinhasPorSecao.Value = 5
-                                               fl.cbxPosicaoDescPacote.SelectedIndex = 1
                                                Dialogs.Clica(fl.btnSalvar)
                                            End Sub)
             f.RadButtonElement18.PerformClick()
@@ -149,7 +148,6 @@ Public Class LinhasDeProducaoTests
             Assert.Equal(5, CInt(loVersao("QTD_LINHASPORSECAO")))
             Assert.True(CBool(loVersao("LINHA_DE_BASE")))
             Assert.Equal(5, f.Gantt1.QtdLinhasPorSecao)
-            Assert.Equal(2, f.Gantt1.PosicaoDescricaoPacote)
 
             ' The other version can't be made the baseline while this one is.
             Dim fl2 As New frmLinhasDeBalanco With {.CodEmpresa = CInt(gcEmpresa), .CodObra = gcCodObraSoldeLix, .ModoUpdate = True,
