@@ -16,20 +16,35 @@ Namespace FastReport.Preview
 
         Friend Sub ShowPages(pages As List(Of PreparedPage))
             _pages = pages
-            AutoScrollMinSize = New Size(CInt(pages.Select(Function(p) p.Width).DefaultIfEmpty(0).Max()) + 2 * PageOffset.X,
-                                         CInt(pages.Sum(Function(p) p.Height + PageOffset.Y)) + PageOffset.Y)
+            OnResize(EventArgs.Empty)
+        End Sub
+
+        ' The pages are drawn at the scale that shows a whole page in the control's height, at most their own size.
+        Private ReadOnly Property Escala As Single
+            Get
+                Return If(_pages.Count = 0, 1, Math.Min(1, (ClientSize.Height - 2 * PageOffset.Y) / _pages(0).Height))
+            End Get
+        End Property
+
+        Protected Overrides Sub OnResize(e As EventArgs)
+            MyBase.OnResize(e)
+            AutoScrollMinSize = New Size(CInt(Escala * _pages.Select(Function(p) p.Width).DefaultIfEmpty(0).Max()) + 2 * PageOffset.X,
+                                         CInt(_pages.Sum(Function(p) Escala * p.Height + PageOffset.Y)) + PageOffset.Y)
             Invalidate()
         End Sub
 
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
             MyBase.OnPaint(e)
+            Dim z = Escala
             Dim y As Single = PageOffset.Y + AutoScrollPosition.Y
             For Each p In _pages
-                Dim x As Single = PageOffset.X + AutoScrollPosition.X
-                e.Graphics.FillRectangle(Brushes.White, x, y, p.Width, p.Height)
-                e.Graphics.DrawRectangle(Pens.Gray, x, y, p.Width, p.Height)
-                p.Draw(e.Graphics, x, y)
-                y += p.Height + PageOffset.Y
+                e.Graphics.ResetTransform()
+                e.Graphics.TranslateTransform(PageOffset.X + AutoScrollPosition.X, y)
+                e.Graphics.ScaleTransform(z, z)
+                e.Graphics.FillRectangle(Brushes.White, 0, 0, p.Width, p.Height)
+                e.Graphics.DrawRectangle(Pens.Gray, 0, 0, p.Width, p.Height)
+                p.Draw(e.Graphics, 0, 0)
+                y += z * p.Height + PageOffset.Y
             Next
         End Sub
 

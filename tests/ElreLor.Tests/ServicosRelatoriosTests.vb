@@ -231,8 +231,8 @@ Public Class ServicosRelatoriosTests
     End Function
 
     ' J26, J27: the Relatórios menu's two reports show the production line of the version in a preview that fills the
-    ' screen's working area (J27 also when its bars are moved past the chart's visible range, four months ahead);
-    ' without packages they say "Dados não econtrados".
+    ' screen's working area and shows the whole page (J27 also when its bars are moved past the chart's visible range,
+    ' four months ahead); without packages they say "Dados não econtrados".
     <Fact>
     Public Sub J26_J27_RelatoriosPrevistoRealizadoEPercentualMes()
         Using d As New Dialogs()
@@ -243,14 +243,17 @@ Public Class ServicosRelatoriosTests
             f.Close()
             d.Messages.Clear()
             f = Cenario(d)
-            Dim lcTexto = "", loArea As Rectangle
+            Dim lcTexto = "", loArea As Rectangle, lbPaginaInteira As Boolean
             d.OnForm("PreviewForm", Sub(p)
                                         loArea = p.Bounds
+                                        Dim pv = p.Controls.OfType(Of FastReport.Preview.PreviewControl).First()
+                                        lbPaginaInteira = pv.AutoScrollMinSize.Height <= pv.ClientSize.Height
                                         lcTexto = TextoDoPreview(p)
                                     End Sub)
             f.RadMenuItem5.PerformClick()
             Assert.Contains("Alvenaria", lcTexto)
             Assert.Equal(Screen.PrimaryScreen.WorkingArea, loArea)
+            Assert.True(lbPaginaInteira)
             lcTexto = ""
             d.OnForm("PreviewForm", Sub(p) lcTexto = TextoDoPreview(p))
             For i = 0 To f.Gantt1.Tasks.Count - 1 : f.Gantt1.Tasks(i).StartDate = Date.Today.AddMonths(4) : Next
