@@ -28,8 +28,9 @@ Namespace FastReport.Preview
 
         Protected Overrides Sub OnResize(e As EventArgs)
             MyBase.OnResize(e)
-            AutoScrollMinSize = New Size(CInt(Escala * _pages.Select(Function(p) p.Width).DefaultIfEmpty(0).Max()) + 2 * PageOffset.X,
-                                         CInt(_pages.Sum(Function(p) Escala * p.Height + PageOffset.Y)) + PageOffset.Y)
+            Dim z = Escala
+            AutoScrollMinSize = New Size(CInt(z * _pages.Select(Function(p) p.Width).DefaultIfEmpty(0).Max()) + 2 * PageOffset.X,
+                                         CInt(_pages.Sum(Function(p) z * p.Height + PageOffset.Y)) + PageOffset.Y)
             Invalidate()
         End Sub
 
