@@ -470,6 +470,7 @@ Partial Public Class frmPrincipal
     ' Moves of the first selected package on the Excel LB.
     Private Sub MoverPacote_Click(sender As Object, e As EventArgs) Handles RadButtonElement23.Click, RadButtonElement30.Click, RadButtonElement31.Click, RadButtonElement32.Click
         If TestaSelecaoLB() = False OrElse SelectedGantt.SelectedItems.Count = 0 Then Exit Sub
+        If IsNothing(ActiveWorkBook) Then MsgBox("Ative a LB Excel primeiro") : Exit Sub
         Dim lnCodPacote As Integer = SelectedGantt.SelectedItems(0).Properties("CODIGO")
         If sender Is RadButtonElement23 Then LinhaDeBalancoExcel.MoverPacoteSubir(lnCodPacote)
         If sender Is RadButtonElement30 Then LinhaDeBalancoExcel.MoverPacoteDescer(lnCodPacote)

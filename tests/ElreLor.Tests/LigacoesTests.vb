@@ -343,6 +343,10 @@ Public Class LigacoesTests
                                                  laLocais, 0, "Alvenaria", 0, 0, 0, 0, "", Nothing, Nothing, Nothing, 0, 0, "")
             LinhaDeBalanco.AbrirLinhaDeBalanco(f.Gantt1, f.Gantt1.CodigoGrupoLB, f.lstviewSecoes)
             Dim lnCodigo = CInt(ServicosRelatoriosTests.SelecionaPacote(f).Properties("CODIGO"))
+            ' Without an activated workbook a move is refused in the program's own words.
+            Dim loPasta = ActiveWorkBook : ActiveWorkBook = Nothing
+            f.RadButtonElement32.PerformClick()
+            ActiveWorkBook = loPasta
             Dim lb = ActiveWorkBook.Worksheets("LinhaDeBalanco"), lp = ActiveWorkBook.Worksheets("LinhasDeProducao")
             lp.Cells(4, 1) = lnCodigo : ActiveWorkBook.Worksheets("Configuração").Range("K12").Value = ""
             ' From Monday back over the weekend to Friday: its two sections now end on the Thursday after.
@@ -357,7 +361,7 @@ Public Class LigacoesTests
             LinhaDeBalancoExcel.MoverPacoteDuracao(lnCodigo, 2)
             Assert.Equal(2.0, lp.Cells(4, 8).Value)
             Assert.Equal(ldSegunda.AddDays(2), CDate(lp.Cells(4, 17).Value))
-            Assert.Equal({"Linha de Balanço Excel Concluida", "Cálculo Concluido", "Cálculo Concluido", "Cálculo Concluido"}, d.Messages)
+            Assert.Equal({"Linha de Balanço Excel Concluida", "Ative a LB Excel primeiro", "Cálculo Concluido", "Cálculo Concluido", "Cálculo Concluido"}, d.Messages)
             f.Close()
         End Using
     End Sub
