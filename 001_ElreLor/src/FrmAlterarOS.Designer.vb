@@ -319,11 +319,11 @@ Partial Class FrmAlterarOS
         Me.grdFunionariosTurma.MasterTemplate.EnableGrouping = False
         GridViewSummaryItem21.Aggregate = Telerik.WinControls.UI.GridAggregateFunction.Sum
         GridViewSummaryItem21.FormatString = "R$ {0:0.00}"
-        GridViewSummaryItem21.Name = "VLRLOCAL"
+        GridViewSummaryItem21.Name = "VALOR_POR_FUNCIONARIO"
         GridViewSummaryItem22.Aggregate = Telerik.WinControls.UI.GridAggregateFunction.Sum
         GridViewSummaryItem22.FormatString = "R$ {0:0.00}"
         GridViewSummaryItem22.Name = "VALORREALIZADO"
-        Me.grdFunionariosTurma.MasterTemplate.SummaryRowsBottom.Add(New Telerik.WinControls.UI.GridViewSummaryRowItem(New Telerik.WinControls.UI.GridViewSummaryItem() {GridViewSummaryItem21, GridViewSummaryItem22}))
+        Me.grdFunionariosTurma.MasterTemplate.SummaryRowsBottom.Add(New Telerik.WinControls.UI.GridViewSummaryRowItem(New Telerik.WinControls.UI.GridViewSummaryItem() {GridViewSummaryItem21}))
         Me.grdFunionariosTurma.MasterTemplate.ViewDefinition = TableViewDefinition9
         Me.grdFunionariosTurma.Name = "grdFunionariosTurma"
         Me.grdFunionariosTurma.Padding = New System.Windows.Forms.Padding(0, 0, 0, 1)
