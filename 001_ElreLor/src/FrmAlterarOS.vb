@@ -110,6 +110,7 @@ Public Class FrmAlterarOS
     Dim lcProgramacao As String
     Dim lcEmpresa As String
     Dim lbContemCodigo As Boolean = False
+    Dim lbResetandoValor As Boolean = False
     ''' <summary>
     ''' Copies the public properties into the working fields, so callers must set them before the
     ''' form loads. A False return means no price table was found or an exception was shown.
@@ -230,6 +231,7 @@ Public Class FrmAlterarOS
     End Sub
 
     Private Sub RadGridServicos_CellValueChanged(sender As Object, e As Telerik.WinControls.UI.GridViewCellEventArgs) Handles RadGridServicos.CellValueChanged
+        If lbResetandoValor Then Exit Sub
         If IsNothing(RadGridServicos.SelectedRows) Then Exit Sub
         If RadGridServicos.SelectedRows.Count = 0 Then Exit Sub
         ' Only top-level rows are handled. Child rows of a hierarchy are ignored.
@@ -255,11 +257,20 @@ Public Class FrmAlterarOS
                 ' cell to 0 and nothing is saved.
                 If valorALterado > vlrTabela Then
                     MsgBox("O valor negociado não pode ser maior que o valor de tabela.")
-                    RadGridServicos.SelectedRows(0).ViewInfo.Rows(lnIndex).Cells("VALORPROGRAMADO_NEGOCIADO").Value = 0
+                    lbResetandoValor = True
+                    Try
+                        RadGridServicos.SelectedRows(0).ViewInfo.Rows(lnIndex).Cells("VALORPROGRAMADO_NEGOCIADO").Value = 0
+                    Finally
+                        lbResetandoValor = False
+                    End Try
                     Exit Sub
                 End If
                 ' Unit price is the total divided by the planned quantity. For example, 1500.00
                 ' for a quantity of 30 gives 50.00.
+                If quantidade = 0 Then
+                    MsgBox("A quantidade programada é zero; o valor unitário não pode ser calculado.")
+                    Exit Sub
+                End If
                 vlrUnitario = valorALterado / quantidade
                 valorALterado = vlrUnitario
                 ColunaAlterada = "VALOR_UNITARIO_NEGOCIADO"
@@ -290,6 +301,7 @@ Public Class FrmAlterarOS
         oform.CodProgramacao = _lcCodProgramacao
         Dim results As DialogResult
         results = oform.ShowDialog
+        oform.Dispose()
         Dim dt As New DataTable
         dt = GetDataFuncinariosOS(lcCodOS, lcEmpresa, lcObra, lcCodVersao, _lnCodGrupoLocal, lcLocal, lcProgramacao, lcCodTabelaDePreco, lcTurma, lcCodPacote)
         grdFunionariosTurma.DataSource = dt

@@ -154,11 +154,14 @@ Public Class OrdensDeServicoTests
             Dim c = Cenario(d)
             InsertTurma(c.Obra, "T2", "Serventes", 0, "", "S")
             Dim laServicos As String() = Nothing
+            Dim loAntes As Object = Nothing, loRecusado As Object = Nothing
             O.Em(d, "FrmAlterarOS", Sub(w)
                                         Dim g = Ctl(Of RadGridView)(w, "RadGridServicos")
                                         laServicos = Coluna(g, "SERVICO")
                                         Escolhe(g, "SERVICO", "S1")
+                                        loAntes = Linhas(c)(0)("VALOR_UNITARIO_NEGOCIADO")
                                         g.Rows(0).Cells("VALORPROGRAMADO_NEGOCIADO").Value = 700
+                                        loRecusado = Linhas(c)(0)("VALOR_UNITARIO_NEGOCIADO")
                                         g.Rows(0).Cells("VALORPROGRAMADO_NEGOCIADO").Value = 450
                                         O.Em(d, "FrmSelecionaTurma2", Sub(t)
                                                                           Escolhe(Ctl(Of RadGridView)(t, "GridSelect"), "TURMA", "T2")
@@ -171,6 +174,7 @@ Public Class OrdensDeServicoTests
             Botao(c.p, "ToolStripButton8")
             Assert.Equal({"S1", "S2"}, laServicos)
             Assert.Equal({"O valor negociado não pode ser maior que o valor de tabela."}, d.Messages)
+            Assert.Equal(loAntes, loRecusado)
             Dim r = Linhas(c)
             Assert.Equal(45.0, CDbl(r(0)("VALOR_UNITARIO_NEGOCIADO")))
             Assert.Equal({"T2", "T2"}, r.Select(Function(x) x("TURMA").ToString))
