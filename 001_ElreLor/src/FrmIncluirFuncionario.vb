@@ -192,7 +192,7 @@ Public Class FrmIncluirFuncionario
     Private Sub SelecionaInsumo_Click()
 
 
-        Dim FrmInsumo As New FrmSelecionaInsumo
+        Using FrmInsumo As New FrmSelecionaInsumo
         FrmInsumo.CodEmpresa = _lnCodEmpresa
         FrmInsumo.CodObra = _lnCodObra
 
@@ -210,6 +210,7 @@ Public Class FrmIncluirFuncionario
             edtInsumo.Text = ""
 
         End If
+        End Using
     End Sub
 
     Private Sub RadButton3_Click(sender As Object, e As EventArgs) Handles RadButton3.Click
@@ -223,7 +224,7 @@ Public Class FrmIncluirFuncionario
 
     Private Sub SelecionaTabPreco_Click()
 
-        Dim FrmTab As New FrmSelecionaTabelaDePreco
+        Using FrmTab As New FrmSelecionaTabelaDePreco
         FrmTab.CodEmpresa = _lnCodEmpresa
         FrmTab.CodObra = _lnCodObra
 
@@ -242,6 +243,7 @@ Public Class FrmIncluirFuncionario
             edtTabPreco.Text = ""
 
         End If
+        End Using
 
     End Sub
 
