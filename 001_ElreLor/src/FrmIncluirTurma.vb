@@ -121,6 +121,7 @@ Public Class FrmIncluirTurma
             pcSERVICO = ""
             edtServico.Text = ""
         End If
+        F.Dispose()
     End Sub
 
     Private Sub RadButton3_Click(sender As Object, e As EventArgs) Handles RadButton3.Click
@@ -147,6 +148,7 @@ Public Class FrmIncluirTurma
             pnUNIQUEIDTURMAMAE = 0
             edtDescricaoTurmaMae.Text = ""
         End If
+        F.Dispose()
     End Sub
 
     Private Sub FrmIncluirTurma_Load(sender As Object, e As EventArgs) Handles Me.Load
@@ -217,8 +219,18 @@ Public Class FrmIncluirTurma
         End If
 
         ' The change is written only when the shares total exactly 100. An edit leaving any other
-        ' total stays in the grid but is not saved.
+        ' total stays in the grid and is saved with the edit that brings the total to 100.
         If Not ValidaFatores() Then
+            Exit Sub
+        End If
+
+        If vColName = "FATOR" Then
+            For wIndex As Integer = 0 To grdSubTurma.Rows.Count - 1
+                Dim wCells = grdSubTurma.Rows(0).ViewInfo.Rows(wIndex).Cells
+                If Not UpdatesSUBTURMAColumn(_lnCodObra, pcTURMA, wCells("SUBTURMA").Value, "FATOR", wCells("FATOR_PERCENTUAL").Value / 100) Then
+                    MsgBox("Erro ao alterar valor.")
+                End If
+            Next
             Exit Sub
         End If
 
@@ -273,14 +285,14 @@ Public Class FrmIncluirTurma
     End Sub
 
     Private Function ValidaFatores() As Boolean
-        Dim nSoma As Double
+        Dim nSoma As Decimal
         nSoma = 0
         If grdSubTurma.Rows.Count = 0 Then
             MsgBox("A turma deve possuir no minimo uma SubTurma.")
             Return False
         End If
         For wIndex As Integer = 0 To grdSubTurma.Rows.Count - 1
-            nSoma += grdSubTurma.Rows(0).ViewInfo.Rows(wIndex).Cells("FATOR_PERCENTUAL").Value
+            nSoma += CDec(grdSubTurma.Rows(0).ViewInfo.Rows(wIndex).Cells("FATOR_PERCENTUAL").Value)
         Next
         If nSoma > 100 Then
             MsgBox("A soma dos fatores não podem ultrapassar 100%.")
