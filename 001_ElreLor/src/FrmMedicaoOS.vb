@@ -147,6 +147,8 @@ Public Class FrmMedicaoOS
             ' "120.1.OB7.4.2.L3.55.900". With fewer, the indexing throws and the catch below shows
             ' the error and returns False. Fields after the eighth are ignored.
             clCodOS = lcCodOSBar.Split(".")
+            RadGridServicos.DataSource = Nothing
+            grdFunionariosTurma.DataSource = Nothing
             lcCodOS = clCodOS(0)
             lcEmpresa = clCodOS(1)
             lcObra = clCodOS(2)
