@@ -583,7 +583,7 @@ Partial Class FrmOSIF
         Me.grdOSF.MasterTemplate.ShowHeaderCellButtons = True
         SortDescriptor2.PropertyName = "SERVICONOME"
         Me.grdOSF.MasterTemplate.SortDescriptors.AddRange(New Telerik.WinControls.Data.SortDescriptor() {SortDescriptor2})
-        GridViewSummaryItem20.Aggregate = Telerik.WinControls.UI.GridAggregateFunction.Max
+        GridViewSummaryItem20.Aggregate = Telerik.WinControls.UI.GridAggregateFunction.Sum
         GridViewSummaryItem20.FormatString = "R$ {0:0.00}"
         GridViewSummaryItem20.Name = "VLRTOTAL"
         Me.grdOSF.MasterTemplate.SummaryRowsBottom.Add(New Telerik.WinControls.UI.GridViewSummaryRowItem(New Telerik.WinControls.UI.GridViewSummaryItem() {GridViewSummaryItem20}))
