@@ -204,14 +204,15 @@ Public Class FrmOSIF
         LinhaDeBalanco.ofrmSelecionaServicos.CodPacote = _lnCodPacote
         LinhaDeBalanco.ofrmSelecionaServicos.pLcDescPacote = pLcDescPacote
         Dim myResult = LinhaDeBalanco.ofrmSelecionaServicos.ShowDialog()
+        Try
         If myResult = Windows.Forms.DialogResult.OK Then
             ' The OSI number is fetched once, so every service picked in this dialog is inserted
             ' under the same number.
             Dim lnNumeroOSI As Integer = LinhaDeBalanco.NovoCodigoOSI(_lnCodEmpresa, _lnCodObra, _lnCodVersao, _lnCodPacote, _lnCodLocal)
             If LinhaDeBalanco.ofrmSelecionaServicos.pListServicos.Count = 0 Then Return
             Dim lnTurma = ""
-            ' The team dialog reopens until it returns OK with a non-empty team, so cancelling it
-            ' never leaves this loop.
+            ' The team dialog reopens until it returns OK with a non-empty team; cancelling it
+            ' ends the operation.
             Do While lnTurma = ""
                 LinhaDeBalanco.ofrmSelecionaTurma = New FrmSelecionaTurma2()
                 LinhaDeBalanco.ofrmSelecionaTurma.CodEmpresa = _lnCodEmpresa
@@ -220,6 +221,8 @@ Public Class FrmOSIF
                 If myResult2 = Windows.Forms.DialogResult.OK Then
                     lnTurma = LinhaDeBalanco.ofrmSelecionaTurma.pTurma
                 End If
+                LinhaDeBalanco.ofrmSelecionaTurma.Dispose()
+                If myResult2 <> Windows.Forms.DialogResult.OK Then Return
             Loop
             lnListServicos = LinhaDeBalanco.ofrmSelecionaServicos.pListServicos
             For ii As Integer = 0 To lnListServicos.Count - 1
@@ -231,6 +234,9 @@ Public Class FrmOSIF
             Next
             LoadOSs()
         End If
+        Finally
+            LinhaDeBalanco.ofrmSelecionaServicos.Dispose()
+        End Try
 
     End Sub
 
@@ -250,23 +256,24 @@ Public Class FrmOSIF
         Dim lnNumeroOSI As Integer
         Dim xRowIndex As Integer
         Dim DataRowView As DataRowView
-        For ii As Integer = 0 To grdOS.SelectedRows.Count - 1
-            xRowIndex = grdOS.SelectedRows.Item(ii).Index
+        Dim lnRows As New List(Of GridViewRowInfo)(grdOS.SelectedRows)
+        For ii As Integer = 0 To lnRows.Count - 1
+            xRowIndex = lnRows.Item(ii).Index
             ' Only top-level OS rows are acted on; child rows in the selection are skipped.
-            If grdOS.SelectedRows.Item(ii).HierarchyLevel = 0 Then
-                DataRowView = CType(grdOS.Rows(xRowIndex).DataBoundItem, DataRowView)
+            If lnRows.Item(ii).HierarchyLevel = 0 Then
+                DataRowView = CType(lnRows.Item(ii).DataBoundItem, DataRowView)
                 lnNumeroOSI = CType(DataRowView("CODIGO"), Integer)
                 Dim lnOk As Boolean = LinhaDeBalanco.DeleteOSI(lnNumeroOSI, _lnCodEmpresa, _lnCodObra, _lnCodVersao, _lnCodPacote, _lnCodLocal)
                 If lnOk Then
-                    grdOS.SelectedRows.Item(ii).Delete()
+                    lnRows.Item(ii).Delete()
                     ' The services grid is cleared because it may still show the services of the
                     ' OS just deleted.
                     grdServicos.DataSource = Nothing
                 End If
-                ' The OS list is reloaded whether or not the delete succeeded.
-                LoadOSs()
             End If
         Next
+        ' The OS list is reloaded whether or not the delete succeeded.
+        LoadOSs()
 
     End Sub
 

@@ -181,6 +181,7 @@ Namespace Telerik.WinControls.UI
     End Class
 
     Public Class GridViewSelectedRowsCollection
+        Implements IEnumerable(Of GridViewRowInfo)
         Private ReadOnly _rows As List(Of GridViewRowInfo)
 
         Friend Sub New(rows As List(Of GridViewRowInfo))
@@ -198,6 +199,14 @@ Namespace Telerik.WinControls.UI
                 Return _rows(index)
             End Get
         End Property
+
+        Public Function GetEnumerator() As IEnumerator(Of GridViewRowInfo) Implements IEnumerable(Of GridViewRowInfo).GetEnumerator
+            Return _rows.GetEnumerator()
+        End Function
+
+        Private Function GetEnumeratorUntyped() As IEnumerator Implements IEnumerable.GetEnumerator
+            Return _rows.GetEnumerator()
+        End Function
     End Class
 
     ' The rows shown together with a row (the master rows, or the children of one parent row).
