@@ -217,6 +217,7 @@ Public Class FrmProgramacao
         Dim lcCodDependencia As String
         Dim lcUnique, lcTurmaProgramacao As String
         Dim vlAsap As Boolean = True
+        Dim lbLayoutSuspenso As Boolean = False
 
         If IsNothing(lcProgramacao) Then Exit Sub
 
@@ -237,6 +238,7 @@ Public Class FrmProgramacao
             Gantt1.EndDate = Date.Now.AddMonths(2)
             ' Item layout stays suspended until ResumeItemLayout after ZoomToFit.
             Gantt1.SuspendItemLayout()
+            lbLayoutSuspenso = True
             Gantt1.AutoArrangeRowsOnUpdate = True
             Gantt1.AutoMoveItemsOnUpdate = True
 
@@ -452,6 +454,7 @@ Public Class FrmProgramacao
 
             Gantt1.ZoomToFit()
             Gantt1.ResumeItemLayout()
+            lbLayoutSuspenso = False
             Me.Gantt1.Focus()
             ' Automatic row arrangement is only wanted while building. It is turned off so later
             ' edits keep the rows where they are.
@@ -464,6 +467,7 @@ Public Class FrmProgramacao
             LoadInformacoesProgramacao(_lnCodProgramacao)
 
         Catch ex As Exception
+            If lbLayoutSuspenso Then Gantt1.ResumeItemLayout()
             ' The progress form is closed on both the success and the error path.
             oFrmProcesso.Close()
 
@@ -548,6 +552,9 @@ Public Class FrmProgramacao
                                 Dim ltAlerta As System.Windows.Forms.DialogResult = ofrmSelecionaTurma.ShowDialog
                                 If ltAlerta = DialogResult.OK Then
                                     lcNroLinha = ofrmSelecionaTurma.pSelected
+                                Else
+                                    GeraProgramacao = False
+                                    Exit Function
                                 End If
                             Loop
                         End If
@@ -830,6 +837,7 @@ Public Class FrmProgramacao
             Dim lnNroInstalados, lnNroSolicitados, lnQtdeApontada As Double
 
 
+            Try
             For lnNroOs = 0 To loListOs.Count - 1
                 dsgn = LinhaDeBalanco.GetDataServicosOSI(loListOs.Item(lnNroOs).Codigo, loListOs.Item(lnNroOs).Empresa, loListOs.Item(lnNroOs).Obra, _
                                                      loListOs.Item(lnNroOs).CodVersao, loListOs.Item(lnNroOs).CodPacote, loListOs.Item(lnNroOs).Local, loSiLBPropriedades.AditivoPadrao)
@@ -852,6 +860,9 @@ Public Class FrmProgramacao
                 Next
 
             Next
+            Catch ex As Exception
+                MsgBox("Erro : " & vbNewLine & ex.Message & " Linha : " & ex.StackTrace)
+            End Try
 
             ' The Gantt is rebuilt from the database so the new services appear.
             LoadProgramacao(_lnCodProgramacao)
