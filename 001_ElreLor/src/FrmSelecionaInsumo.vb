@@ -64,6 +64,11 @@ Public Class FrmSelecionaInsumo
         ' Commits any open cell edit so the values read next are final.
         GridSelect.EndEdit()
 
+        If GridSelect.SelectedRows.Count = 0 Then
+            Me.Close()
+            Return
+        End If
+
         GetSelected()
 
         ' Set OK before closing so the caller can tell a choice from Sair, which closes without a
