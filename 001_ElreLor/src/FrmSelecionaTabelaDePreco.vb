@@ -67,6 +67,7 @@ Public Class FrmSelecionaTabelaDePreco
     Private Sub Enviar_Click()
 
         GridSelect.EndEdit()
+        If GridSelect.SelectedRows.Count = 0 Then Return
         GetSelected()
 
         ' OK tells the caller that pSelected and pDescricao are filled.
