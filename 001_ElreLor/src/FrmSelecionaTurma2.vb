@@ -93,6 +93,7 @@ Public Class FrmSelecionaTurma2
         FormServico.CodObra = _lnCodObra
         Dim result As DialogResult
         result = FormServico.ShowDialog()
+        FormServico.Dispose()
         If result = Windows.Forms.DialogResult.OK Then
 
         End If
