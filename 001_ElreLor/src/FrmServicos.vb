@@ -256,13 +256,14 @@ Public Class FrmServicos
     Private Sub Excluir_Click()
 
         If RadGridServicosPacote.SelectedRows.Count = 0 Then Return
+        If IsNothing(trvLocais.SelectedNode) Then Return
 
         Dim lnContaID As Integer
         Dim lcConta As String
 
         Dim lnIndex As Integer
 
-        For i = 0 To RadGridServicosPacote.SelectedRows.Count - 1
+        For i = RadGridServicosPacote.SelectedRows.Count - 1 To 0 Step -1
 
             lnIndex = RadGridServicosPacote.SelectedRows.Item(i).Index
 
@@ -297,7 +298,7 @@ Public Class FrmServicos
 
         Dim lnIndex As Integer
 
-        For i = 0 To radGridView_Orcamento.SelectedRows.Count - 1
+        For i = radGridView_Orcamento.SelectedRows.Count - 1 To 0 Step -1
 
             lnIndex = radGridView_Orcamento.SelectedRows.Item(i).Index
 
@@ -388,6 +389,7 @@ Public Class FrmServicos
             lcServico = RadGridServicosPacote.SelectedRows.Item(0).ViewInfo.Rows(lnRowIndex).Cells("SERVICO").Value
 
             ' The service order opens for the location selected in the tree.
+            If IsNothing(trvLocais.SelectedNode) Then Exit Sub
             Dim loPos As Object = trvLocais.SelectedNode.Tag
 
 
