@@ -100,7 +100,7 @@ Public Class FrmWizardAdicionarOS
 
                     lcTexto = loRow("ID") & " - " & loRow("DESCRICAO").ToString
                     For i = 0 To trvLocais.Nodes.Count - 1
-                        If trvLocais.Nodes(i).Value = lnLOCALMAE Then
+                        If trvLocais.Nodes(i).Value = lnLOCALMAE AndAlso trvLocais.Nodes(i).Nodes.IndexOf(lcTexto) < 0 Then
                             Dim loNode As New Telerik.WinControls.UI.RadTreeNode
                             loNode.CheckType = Telerik.WinControls.UI.CheckType.CheckBox
                             loNode.Name = lcTexto
@@ -223,7 +223,7 @@ Public Class FrmWizardAdicionarOS
             With grdLinhasDeProducao.Templates(0).Columns
                 .Add("LINHADEPRODUCAO", "Descrição", "LINHADEPRODUCAO")
                 .Add("Data_Inicial", "Data Inicial", "Data_Inicial")
-                .Add("Data_Final", "Data Inicial", "Data_Final")
+                .Add("Data_Final", "Data Final", "Data_Final")
                 .Add("Duracao_Pacote", "Duração", "Duracao_Pacote")
                 .Add("Percentual_Realizado", "% Realizado", "Percentual_Realizado")
                 .Add("VALOR_TOTAL_PREVISTO", "Valor Total Previsto", "VALOR_TOTAL_PREVISTO")
