@@ -210,7 +210,7 @@ Module Genericas
                 .lbDescLinha.Text = lcDescLinha
                 .lblProcesso.Width = 700 * Percentual
 
-                If lnTotalServicos > 0 Then Percentual = lnNumServico / lnTotalServicos
+                If lnTotalServicos > 0 Then Percentual = lnNumServico / lnTotalServicos Else Percentual = 0
                 .lbNumServico.Text = "Serviço :" & Str(lnNumServico) & " de " & Str(lnTotalServicos)
                 .LbLocal.Text = "Local : " & lcLocal
 
@@ -306,8 +306,6 @@ Module Genericas
 
         Try
             lcRetorno = "" ' string to hold the column letter(s)
-
-            If vNumber = 256 Then Return lcRetorno ' check to ensure that column number is not 256 (IV)
 
             ' Get the column letter from cell address
             CellAdd = ActiveWorkBook.worksheets(1).Range("A1").Offset(0, vNumber - 1).Address
