@@ -185,14 +185,14 @@ Public Module LinhaDeBalanco
                             DECLARE @FontColor int  = " & lnFontColor & "
                             DECLARE @Data_Inicial datetime  = '" & ldData_Inicial.ToString("yyyy-MM-dd HH:mm:ss") & "'
                             DECLARE @Posicao int  = " & lnPosicao & "
-                            DECLARE @Duracao_Pacote float  = " & lnDuracao_Pacote & "
-                            DECLARE @DuracaoPadrao float  = " & lnDuracaoPacoteEst & "
+                            DECLARE @Duracao_Pacote float  = " & lnDuracao_Pacote.ToString(CultureInfo.InvariantCulture) & "
+                            DECLARE @DuracaoPadrao float  = " & lnDuracaoPacoteEst.ToString(CultureInfo.InvariantCulture) & "
                             DECLARE @Data_Final datetime  = '" & ldData_Inicial.ToString("yyyy-MM-dd HH:mm:ss") & "'
-                            DECLARE @Peso_Orcamento numeric(9,4)  = " & lnPeso_Orcamento & "
+                            DECLARE @Peso_Orcamento numeric(9,4)  = " & lnPeso_Orcamento.ToString(CultureInfo.InvariantCulture) & "
                             DECLARE @LinhaDeProducao varchar(max)  = '" & Replace(lcDescricao, "'", "''") & "'
                             DECLARE @Fator_Dificuldade int  = " & lnFator_Dificuldade & "
                             DECLARE @Ponto_de_Pedido int  = " & lnPonto_de_Pedido & "
-                            DECLARE @Percentual_Realizado numeric(9,4)  = " & lnPercentual_Realizado & "
+                            DECLARE @Percentual_Realizado numeric(9,4)  = " & lnPercentual_Realizado.ToString(CultureInfo.InvariantCulture) & "
                             DECLARE @Qtd_Equipes int  = " & lnQtd_Equipes & "
                             DECLARE @Atraso_Entre_Sequencia int  = " & lnAtraso_Entre_Sequencia & "
                             DECLARE @Atraso_Entre_Equipes int  = " & lnAtraso_Entre_Equipes & "
@@ -201,7 +201,7 @@ Public Module LinhaDeBalanco
                             DECLARE @LOCAL int  = " & lnLocalPrincipal & "
                             DECLARE @ASAP bit  = " & lnASAP & "
                             DECLARE @PREDECESSORES varchar(max)  = '" & "" & "'
-                            DECLARE @VALORREALIZADO money  = " & lnValorRealizado & "
+                            DECLARE @VALORREALIZADO money  = " & lnValorRealizado.ToString(CultureInfo.InvariantCulture) & "
                             DECLARE @GRUPO bit  = " & lnFlagPai & "
                             DECLARE @NIVEL int  = " & lnNivel & "
                             DECLARE @DATA_PEDIDO date  = NULL
@@ -363,7 +363,11 @@ Public Module LinhaDeBalanco
                     ' child 51 points to 52 and the chain runs backwards.
                     If lcTaskRelationType = "StartEnd" Then
                         lcTaskRelationATUAL = lcTaskRelationType
-                        lnMaiorOrdem = lnCodigoPacote + 1
+                        If lnContadorPrincipal < dtLocaisSequencia.Rows.Count Then
+                            lnMaiorOrdem = lnCodigoPacote + 1
+                        Else
+                            lnMaiorOrdem = 0
+                        End If
                     End If
 
                     ' With more than one crew, locations are grouped by crew. While the counter is
@@ -426,11 +430,11 @@ Public Module LinhaDeBalanco
                               "                                                    ," & lnDuracao_Pacote.ToString("N", lcInterrogacao) &
                               "                          ," & lnDuracaoPacoteEst.ToString("N", lcInterrogacao) &
                               "                       ,'" & ldData_Inicial.ToString("yyyy-MM-dd HH:mm:ss") & "'" &
-                              "              ," & lnPeso_Orcamento &
+                              "              ," & lnPeso_Orcamento.ToString(CultureInfo.InvariantCulture) &
                               "                                            ,'" & Replace(lcDescricaoLocalPrincipal, "'", "''") & " - " & Replace(lcDescricao, "'", "''") & "'" &
                               "                           ," & lnFator_Dificuldade &
                               "                                          ," & lnPonto_de_Pedido &
-                              "                                            ," & lnPercentual_Realizado &
+                              "                                            ," & lnPercentual_Realizado.ToString(CultureInfo.InvariantCulture) &
                               "                                       ," & lnQtd_Equipes &
                               "                                                ," & lnAtraso_Entre_Sequencia &
                               "                                     ," & lnAtraso_Entre_Equipes &
@@ -439,7 +443,7 @@ Public Module LinhaDeBalanco
                               "                                                     ," & indiceLocalSigaGis &
                               "                                                    ," & lnASAP &
                               "                                                           ,'" & lcTaskRelationPRED & "'" &
-                              "                                              ," & lnValorRealizado &
+                              "                                              ," & lnValorRealizado.ToString(CultureInfo.InvariantCulture) &
                               "                                             ," & lnFlagFilho &
                               "                                                            ," & lnNivel + 1 &
                               "                                                 ,NULL" &

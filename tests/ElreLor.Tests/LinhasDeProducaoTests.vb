@@ -180,6 +180,18 @@ Public Class LinhasDeProducaoTests
             Assert.Contains("<Task>" & loPacotes.Rows(0)("CODIGO") & "</Task>", loPacotes.Rows(1)("PREDECESSORES").ToString)
             Assert.Contains("<Task>" & loPacotes.Rows(1)("CODIGO") & "</Task>", loPacotes.Rows(2)("PREDECESSORES").ToString)
             Assert.Equal(3, Barras(f.Gantt1, lnLinha).Count)
+
+            ' A fractional weight reaches the SQL with a decimal point under pt-BR.
+            ObrasProgramacaoTests.Em(d, "frmPacote", Sub(x)
+                                                         Dim p = DirectCast(x, frmPacote)
+                                                         PreenchePacote(p, "Reboco", 2)
+                                                         p.edtPeso.Value = 12.5D
+                                                         Dialogs.Clica(p.Button2)
+                                                         lnLinha = CInt(p.CodPacote)
+                                                     End Sub)
+            f.RadButtonElement3.PerformClick()
+            Assert.Empty(d.Messages)
+            Assert.Equal(12.5D, CDec(Linha(lnLinha)("PESO_ORCAMENTO")))
             f.Close()
         End Using
     End Sub
