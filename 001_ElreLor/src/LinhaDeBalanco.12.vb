@@ -114,15 +114,15 @@ Partial Public Module LinhaDeBalanco
                       "," & lnFontColor & _
                       ",'" & ldData_Inicial.ToString("yyyy-MM-dd HH:mm:ss") & "'" & _
                       "," & lnPosicao & _
-                      "," & lnDuracao_Pacote.ToString("N", myCIinfo) & _
+                      "," & lnDuracao_Pacote.ToString("F", myCIinfo) & _
                       ",'" & ldData_Inicial.ToString("yyyy-MM-dd HH:mm:ss") & "'" & _
-                      "," & lnPeso_Orcamento & _
+                      "," & lnPeso_Orcamento.ToString(myCIinfo) & _
                       ",'" & Replace(lcDescricao, "'", "''") & "'" & _
                       "," & lnFator_Dificuldade & _
                       "," & lnPonto_de_Pedido & _
-                      "," & lnPercentual_Realizado & _
+                      "," & lnPercentual_Realizado.ToString(myCIinfo) & _
                       "," & lnQtd_Equipes & _
-                      "," & lnValorRealizado & _
+                      "," & lnValorRealizado.ToString(myCIinfo) & _
                       "," & 0 & _
                       "," & lnLocal & _
                       "," & lnNivel & _
