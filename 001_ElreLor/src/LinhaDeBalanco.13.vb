@@ -154,6 +154,7 @@ Partial Public Module LinhaDeBalanco
         lofrmPacote.CodVersao = lnCodVersao
         lofrmPacote.ModoUpdate = True
         lnDialogResult = lofrmPacote.ShowDialog
+        lofrmPacote.Dispose()
 
         Return lnDialogResult
 
@@ -229,7 +230,7 @@ Partial Public Module LinhaDeBalanco
                     "   ,'" & ldDATA_INCLUSAO.ToString("yyyy-MM-dd HH:mm:ss") & "'           " & _
                     "   ," & lnCor & "           " & _
                     "   ," & lnFontColor & "           " & _
-                    "   ," & lnDuracao_Pacote.ToString("N", loFormatNumber) & "          " & _
+                    "   ," & lnDuracao_Pacote.ToString("R", loFormatNumber) & "          " & _
                     "   ,'" & Replace(lcLinhaDeProducao, "'", "''") & "'           " & _
                     "   ," & lnFator_Dificuldade & "           " & _
                     "   ," & lnPonto_de_Pedido & "           " & _
@@ -390,7 +391,7 @@ Partial Public Module LinhaDeBalanco
                     linha.FormatStyle.BackgroundStyle.GlossColor = System.Drawing.Color.FromArgb(loCor.R, loCor.G, loCor.B)
 
                     loCor = System.Drawing.ColorTranslator.FromOle(loRow.Item("FONTCOLOR"))
-                    linha.FormatStyle.ForegroundStyle.Color = System.Drawing.Color.FromArgb(loRow.Item("FONTCOLOR"))
+                    linha.FormatStyle.ForegroundStyle.Color = System.Drawing.Color.FromArgb(loCor.R, loCor.G, loCor.B)
 
                     ' Re-keys the task in the Tasks collection by CODIGO, so later lookups by code
                     ' find it.
