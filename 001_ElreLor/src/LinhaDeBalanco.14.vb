@@ -439,6 +439,7 @@ Partial Public Module LinhaDeBalanco
         Dim lcObra As String = Geral.gcCodObraSoldeLix
         loFeriados.Clear()
         Dim loDtDias As DataTable = GetDataFeriados(lcObra)
+        If loDtDias Is Nothing Then Exit Sub
 
         For Each LoRw As DataRow In loDtDias.Rows
             If Not IsDBNull(LoRw("DATA")) Then
@@ -619,12 +620,12 @@ Partial Public Module LinhaDeBalanco
         Dim lnLinhadeProducaoAtual As Integer
         ' Instância do recordset
         Dim loRsLinhaDeProducao As New ADODB.Recordset
+        Dim loConn As New ADODB.Connection
 
         Try
             'Query para seleção das fases
-            strSQL = "Select * From [" & gcSheetLinhasDeProducao & "$] where Codigo <> Null"
+            strSQL = "Select * From [" & gcSheetLinhasDeProducao & "$] where Codigo Is Not Null"
             ' Conexção com o banco de dados
-            Dim loConn As New ADODB.Connection
             loConn.ConnectionString = gcExcelStrConn
             loConn.Open()
             ' A client-side cursor makes RecordCount return the real row count, which the progress
@@ -759,12 +760,12 @@ Partial Public Module LinhaDeBalanco
 
                 ' Atualiza número da seção
                 Dim darr() As DataRow = loLocaisRelacionamento.Select("SECAO = " & lnSecao)
-                If Not IsDBNull(darr) Then
+                If darr.Length > 0 Then
                     lnSecao = darr(0)("ID")
                 End If
 
                 darr = loLocaisRelacionamento.Select("SECAO = " & lnSecaofInal)
-                If Not IsDBNull(darr) Then
+                If darr.Length > 0 Then
                     lnSecaofInal = darr(0)("ID")
                 End If
 
@@ -822,6 +823,9 @@ Partial Public Module LinhaDeBalanco
         Catch ex As Exception
             TratamentoDeErros(ex.Message)
             Return False
+        Finally
+            If loRsLinhaDeProducao.State <> ObjectStateEnum.adStateClosed Then loRsLinhaDeProducao.Close()
+            If loConn.State <> ObjectStateEnum.adStateClosed Then loConn.Close()
         End Try
 
     End Function
