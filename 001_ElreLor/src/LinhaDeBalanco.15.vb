@@ -122,7 +122,7 @@ Partial Public Module LinhaDeBalanco
                                        ,NULL
 		                               )
 
-                                    SET @UNIQUEIDLOCAL = (SELECT (MAX(LOCAL)+1) AS NOVOLOCAL FROM ALOCAIS)
+                                    SET @UNIQUEIDLOCAL = (SELECT (ISNULL(MAX(LOCAL),0)+1) AS NOVOLOCAL FROM ALOCAIS)
 
 		                            INSERT INTO ALOCAIS (OBRA,LOCAL,DESCRICAO,UNIQUEIDLOCAL,UNIQUEIDLOCALMAE,ID,NIVEL) VALUES
 		                            (@OBRA,@UNIQUEIDLOCAL,'Torre',@UNIQUEIDLOCAL,NULL,0,1),
@@ -261,7 +261,7 @@ Partial Public Module LinhaDeBalanco
                     "                              VALUES" & _
                     "                                                   (" & _
                     "                                   " & Val(lcCodEmpresa) & _
-                    "                                   ,'" & Replace(lcDescricao, "'", "''") & "     '" & _
+                    "                                   ,'" & Replace(lcDescricao, "'", "''") & "'" & _
                     "                              ,'ENDERECO'" & _
                     "                              ,'NUMERO'" & _
                     "                              ,'COMPLEMENTO'" & _
