@@ -12,6 +12,7 @@ Partial Public Module LinhaDeBalanco
         Dim lnI As Integer = 0
         lnNivelArvoreDeLocal = -1
         Dim loCor As Color
+        Dim lbLayoutSuspenso As Boolean = False
         If lcCodGrupoLB = "" Then
             Exit Sub
         End If
@@ -31,8 +32,9 @@ Partial Public Module LinhaDeBalanco
             loGantt.StartDate = Date.Now.AddMonths(-12)
             loGantt.EndDate = Date.Now.AddMonths(2)
             ' Layout stays suspended while sections and production lines are inserted. It is
-            ' resumed only after Update on the success path.
+            ' resumed after Update on every path once suspended.
             loGantt.SuspendItemLayout()
+            lbLayoutSuspenso = True
             loGantt.AutoArrangeRowsOnUpdate = True
             loGantt.AutoMoveItemsOnUpdate = True
             'Seta o calendario para 7 Dias
@@ -122,10 +124,16 @@ Partial Public Module LinhaDeBalanco
 
             loGantt.Update()
             loGantt.ResumeItemLayout()
+            lbLayoutSuspenso = False
             loGantt.Focus()
 
         Catch ex As Exception
             MsgBox("Erro em AbrirLinhaDeBalanco : " & vbCrLf & ex.Message)
+        Finally
+            If lbLayoutSuspenso Then
+                loGantt.Update()
+                loGantt.ResumeItemLayout()
+            End If
         End Try
     End Sub
     Public Sub AlteraPropiedadePacotesSelecionados(ByVal loGantt As Gantt, ByVal lcPropiedade As String, ByVal lvValue As Object)
