@@ -34,6 +34,7 @@ Partial Public Module LinhaDeBalanco
 
         oFrmProcesso = New frmProcesso
         oFrmProcesso.Show()
+        Try
         Dim percentDone As Single = 0
         Genericas.AtualizaBarra(percentDone)
         For Each loDataRow As DataRow In TasksTable.Rows
@@ -120,7 +121,7 @@ Partial Public Module LinhaDeBalanco
                 loTarefa.FormatStyle.BackgroundStyle.GlossColor = Color.FromArgb(loCor.R, loCor.G, loCor.B)
 
                 loCor = ColorTranslator.FromOle(loDataRow("FONTCOLOR"))
-                loTarefa.FormatStyle.ForegroundStyle.Color = Color.FromArgb(loDataRow("FONTCOLOR"))
+                loTarefa.FormatStyle.ForegroundStyle.Color = Color.FromArgb(loCor.R, loCor.G, loCor.B)
 
                 ' The task is re-keyed to its CODIGO, the same values the dependency pass below
                 ' passes in.
@@ -147,7 +148,9 @@ Proximo:
             End If
         Next
 
-        oFrmProcesso.Close()
+        Finally
+            oFrmProcesso.Close()
+        End Try
 
         ' Lets the chart shift items to honour the dependencies just added, then redraws.
         loGantt.AutoMoveItems()
@@ -357,7 +360,7 @@ Proximo:
                                     DECLARE @EMPRESA int = " & CInt(lcCodEmpresa) & "
                                     DECLARE @OBRA varchar(20) = '" & Replace(lcCodObra, "'", "''") & "'
                                     DECLARE @USUARIO int = " & gcCodUsuario & "
-                                    DECLARE @ANOTACOES varchar(1) = '" & Replace(lcAnotacoes, "'", "''") & "'
+                                    DECLARE @ANOTACOES varchar(max) = '" & Replace(lcAnotacoes, "'", "''") & "'
                                     DECLARE @DATA_INCLUSAO datetime = '" & Now.ToString("yyyy-MM-dd HH:mm:ss") & "'
                                     DECLARE @CODVERSAO int = " & CInt(lcCodVersao) & "
                                     DECLARE @CODPACOTE int = " & CInt(lcCodPacote) & "
@@ -586,7 +589,7 @@ Proximo:
                                  "," & lnUniqueId & "                                                   " &
                                  "," & lnUniqueId & "                                                  " &
                                  ",'" & Replace(lcDESCRICAO, "'", "''") & "'                                              " &
-                                 "," & lnLOCALMAE & "                                                " &
+                                 "," & If(lnLOCALMAE <> 0, lnLOCALMAE.ToString, "NULL") & "                                                " &
                                  "," & lnNIVEL & "                                                   " &
                                  "," & lnORDEM & ")                                       "
 
