@@ -357,7 +357,7 @@ Partial Public Module LinhaDeBalanco
                 ' replaces the computed link.
                 If Not lbRefazerLink Then
                     'assumindo o relacionamento encontrado caso ja exista
-                    If Not IsDBNull(lnTask) Then
+                    If Not IsNothing(lnTask) Then
                         lcOrigemGrade = lnTask.Dependencies.GetXML
                     End If
                 End If
@@ -367,7 +367,7 @@ Partial Public Module LinhaDeBalanco
                     & "'" & Replace(lcCodObra, "'", "''") & "', " & lnCODVERSAO & ", " _
                     & oDRow("CODIGO") & ", " & lnCor & ", " & lnFontColor & ", " _
                     & "  '" & ldData_Inicial.ToString("yyyy-MM-dd HH:mm:ss") & "',  " & lnPosicao & ",  " _
-                    & lnDuracao_Pacote.ToString("N", US) & ", " _
+                    & lnDuracao_Pacote.ToString(CultureInfo.InvariantCulture) & ", " _
                     & "  '" & ldData_Inicial.ToString("yyyy-MM-dd HH:mm:ss") & "',    " _
                     & "  '" & Replace(lcDescLocal, "'", "''") & " - " & Replace(lcDescricao, "'", "''") & "',                   " _
                     & "  '" & Replace(lcOrigemGrade, "'", "''") & "',   " _
@@ -397,6 +397,7 @@ Partial Public Module LinhaDeBalanco
 
             ' Every selected row ends with lcUnion; this strips the one after the last select so
             ' the insert ends on a select.
+            If lnCont2 = 1 Then Return -1
             lcSql = lcSql.Remove(lcSql.Length - lcUnion.Length)
             ' One batch: fills @TempTable1, then updates only the LINHASDEPRODUCAO rows matching
             ' on Codigo, Empresa, Obra and CodVersao. Packages absent from the temp table keep
