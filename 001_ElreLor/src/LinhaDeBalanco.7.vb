@@ -108,6 +108,7 @@ Partial Public Module LinhaDeBalanco
             Dim lnNewData As DateTime
             Dim lcDuracaoPacote As String
             Dim lcDuracaoPacoteInimigoFantasma As String
+            Dim lcDataFinal As String
 
 
             ' * * * * * * * * * * * * * * * * * * * * * * * * * * * * * * * * *
@@ -243,6 +244,7 @@ Partial Public Module LinhaDeBalanco
                 If lbNaoAlterarDuracao = True Then
                     lcDuracaoPacote = " NULL "
                     lcDuracaoPacoteInimigoFantasma = " NULL "
+                    lcDataFinal = " NULL "
 
                 Else
 
@@ -250,8 +252,9 @@ Partial Public Module LinhaDeBalanco
                     ' The date is written as yyyy-MM-dd HH:mm:ss, so the machine's culture does
                     ' not change the SQL text.
                     lcDuracaoPacoteInimigoFantasma = "  '" & ldData_Inicial.ToString("yyyy-MM-dd HH:mm:ss") & "' "
-                    ' en-US "N" gives a dot decimal with two places, e.g. 5 becomes "5.00".
-                    lcDuracaoPacote = lnDuracao_Pacote.ToString("N", nfi)
+                    lcDataFinal = "  '" & lnNewData.ToString("yyyy-MM-dd HH:mm:ss") & "' "
+                    ' en-US "F" gives a dot decimal with two places, e.g. 5 becomes "5.00".
+                    lcDuracaoPacote = lnDuracao_Pacote.ToString("F", nfi)
 
                 End If
 
@@ -259,8 +262,8 @@ Partial Public Module LinhaDeBalanco
                 ' One EXEC per package is added to the batch, and nothing is sent until the loop
                 ' ends. Single quotes in text and in the XML are doubled.
                 lcSql = lcSql & " EXEC LINHASDEPRODUCAOUpd " & lnCodEmpresa & ",   '" & Replace(lcCodObra, "'", "''") & "',   '" & Replace(gcCodUsuario, "'", "''") & "',  NULL,  NULL, " & lnCODVERSAO & ", " & rw("CODIGO") & ", " & lnCor & ", " & lnFontColor & ", " & lcDuracaoPacoteInimigoFantasma & ", " & lnPosicao & ",  " & lcDuracaoPacote &
-                        ", " & lnDuracaoPacoteEst.ToString("N", nfi) &
-                        ", " & lcDuracaoPacoteInimigoFantasma & ",  " & " NULL, " & "  '" & Replace(lcDescricaoLocal, "'", "''") & " - " & Replace(lcDescricao, "'", "''") & "',                   " &
+                        ", " & lnDuracaoPacoteEst.ToString("F", nfi) &
+                        ", " & lcDataFinal & ",  " & " NULL, " & "  '" & Replace(lcDescricaoLocal, "'", "''") & " - " & Replace(lcDescricao, "'", "''") & "',                   " &
                         lnFator_Dificuldade & ",    " & lnPonto_de_Pedido & ",      " &
                          " NULL, " & " NULL, " & " NULL, " & " NULL, " & " NULL, " & " NULL, " & " NULL, " & lnLocalFamilia & ",    " & "  '" & Replace(lcPredecessor, "'", "''") & "',   " &
                          " NULL, " & " NULL, " & " NULL, " & " NULL, " & " NULL, " & " NULL, " & lnPosicaoLinkFam & ",    " & lnOrdemDeExecucao & ",    " & " NULL                   "
