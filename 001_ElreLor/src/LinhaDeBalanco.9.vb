@@ -37,8 +37,8 @@ Partial Module LinhaDeBalanco
             oFrmProcesso.Show()
 
 
-            ' en-US makes the decimal separator a point whatever the machine culture. "N" gives
-            ' two decimals, so 12.5 days becomes "12.50".
+            ' en-US makes the decimal separator a point whatever the machine culture. "F2" gives
+            ' two decimals and no group separator, so 12.5 days becomes "12.50".
             Dim culture = New System.Globalization.CultureInfo("en-US", False).NumberFormat
 
             lnPercentualDistribuido = 0
@@ -58,8 +58,8 @@ Partial Module LinhaDeBalanco
                       "Posicao Integer, " & _
                       "Duracao_Pacote Float, " & _
                       "Data_Final Date, " & _
-                      " Data_Inicial Date)" & _
-                      " insert into @TempTable1 "
+                      " Data_Inicial Date)"
+            If loGantt.Tasks.Count > 0 Then lcScript &= " insert into @TempTable1 "
 
             For lnContPacotes = 0 To loGantt.Tasks.Count - 1
 
@@ -91,7 +91,7 @@ Partial Module LinhaDeBalanco
                     _lnCodVersao & ", " & _
                     lnCodLp & ", " & _
                     lnPosicaoPacote & ", " & _
-                    lnDuracaoPacote.ToString("N", culture) & ", " & _
+                    lnDuracaoPacote.ToString("F2", culture) & ", " & _
                     "'" & ldDtaFim.ToString("yyyy-MM-dd HH:mm:ss") & "'," & _
                     "'" & ldDtaInicio.ToString("yyyy-MM-dd HH:mm:ss") & "'" & _
                     lcApendaUnion
@@ -147,7 +147,7 @@ Partial Module LinhaDeBalanco
 
         ' UpdateValoresPacote takes the version before the package, the reverse of this function's
         ' parameter order, and both are passed as strings.
-        UpdateValoresPacote(lnCodEmpresa, _
+        Return UpdateValoresPacote(lnCodEmpresa, _
                             lcCodObra, _
                             CStr(lnCODVERSAO), _
                             CStr(lnCodPacote))
@@ -401,14 +401,14 @@ Partial Module LinhaDeBalanco
                 "                 EMPRESA = @EMPRESA                                                                       " & _
                 "      	And                                                                                                           OBRA = @OBRA                                                                             " & _
                 "      	And                                                                                                           CodVersao = @CODVERSAO                                                                   " & _
-                "      	And                                                                                                           CodPacote In (Select CODIGO FROM LINHASDEPRODUCAO WHERE CODPACOTEMAE = @CODPACOTEMAE);                                                                                                                   " & _
+                "      	And                                                                                                           CodPacote In (Select CODIGO FROM LINHASDEPRODUCAO WHERE EMPRESA = @EMPRESA AND OBRA = @OBRA AND CodVersao = @CODVERSAO AND CODPACOTEMAE = @CODPACOTEMAE);                                                                                                                   " & _
                 "   DELETE FROM                                                                                                     " & _
                 "       [dbo].[LINHADEPRODUCAOSERVICO]                                                                       " & _
                 "   WHERE                                                                                                " & _
                 "                 EMPRESA = @EMPRESA                                                                       " & _
                 "      	And                                                                                                           OBRA = @OBRA                                                                             " & _
                 "      	And                                                                                                           CodVersao = @CODVERSAO                                                                   " & _
-                "      	And                                                                                                           CodPacote In (Select CODIGO FROM LINHASDEPRODUCAO WHERE CODPACOTEMAE = @CODPACOTEMAE);                                                                                                                   " & _
+                "      	And                                                                                                           CodPacote In (Select CODIGO FROM LINHASDEPRODUCAO WHERE EMPRESA = @EMPRESA AND OBRA = @OBRA AND CodVersao = @CODVERSAO AND CODPACOTEMAE = @CODPACOTEMAE);                                                                                                                   " & _
                 "                                                                                                                   " & _
                 "   DELETE FROM                                                                                                     " & _
                 "       [dbo].[LINHASDEPRODUCAO]                                                                             " & _
