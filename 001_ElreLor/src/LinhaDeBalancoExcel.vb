@@ -532,6 +532,7 @@ Public Module LinhaDeBalancoExcel
         Catch ex As Exception
 
             oFrmProcesso.Close()
+            If Not IsNothing(oXlApp) AndAlso Not oXlApp.Visible Then oXlApp.Quit()
             ActiveWorkBook = Nothing
             oXlApp = Nothing
             TratamentoDeErros(ex.Message)
@@ -668,6 +669,7 @@ Public Module LinhaDeBalancoExcel
             RetornaData = ActiveWorkBook.Worksheets(gcSheetLinhasDeBalanco).Cells(6, lnCol).Value
         Catch ex As Exception
             MsgBox("Erro em RetornaData(): " & vbCrLf & ex.Message)
+            Throw
         End Try
     End Function
 
@@ -960,8 +962,8 @@ Public Module LinhaDeBalancoExcel
         Dim lnTop As Integer, lnLeft As Integer, lnHeight As Integer, lnWidth As Integer, lnDiasRealizados As Integer
         Dim lnNumMes As Integer, lnPeriodoChuva As Integer, lnBaixaProdutividade As Integer
         Dim lnAuxCont2 As Integer, y As Single
-        Dim lcnDadosExcel As ADODB.Connection
-        Dim lcrsExcel As ADODB.Recordset
+        Dim lcnDadosExcel As ADODB.Connection = Nothing
+        Dim lcrsExcel As ADODB.Recordset = Nothing
 
 
         Try
@@ -984,6 +986,7 @@ Public Module LinhaDeBalancoExcel
 
             lnInicioGrafico = GetInicioGrafico()
             lnPeriodoLinhas = CInt((lnInicioGrafico - 6) / lnQtdLinhasPorSecao)
+            If gdDataInicioGrafico = DateTime.MinValue Then gdDataInicioGrafico = RetornaData(4)
 
             For Each objSh As Excel.Shape In ActiveWorkBook.Worksheets(gcSheetLinhasDeBalanco).Shapes
                 If objSh.Name = "Retângulo" Then objSh.Delete()
@@ -1026,7 +1029,7 @@ Public Module LinhaDeBalancoExcel
                 ActiveWorkBook.Application.ActiveWindow.Zoom = 100
             End If
             'Pego atividades da planilha de linhas de produção
-            strSQL = "Select * From [" & gcSheetLinhasDeProducao & "$] where Codigo <> Null And Duracao_Pacote > 0 And Fator_Dificuldade <> -1"
+            strSQL = "Select * From [" & gcSheetLinhasDeProducao & "$] where Codigo Is Not Null And Duracao_Pacote > 0 And Fator_Dificuldade <> -1"
 
 
             lcnDadosExcel = New ADODB.Connection
@@ -1331,6 +1334,7 @@ Public Module LinhaDeBalancoExcel
             If Not lnZoomAntigo = 0 Then
                 ActiveWorkBook.Application.ActiveWindow.Zoom = lnZoomAntigo
             End If
+            ActiveWorkBook.Application.ScreenUpdating = True
             oFrmProcesso.Hide()
 
             MsgBox("Cálculo Concluido")
@@ -1338,6 +1342,9 @@ Public Module LinhaDeBalancoExcel
         Catch ex As Exception
             MsgBox("Erro em CalculaLB() : " & vbCrLf & ex.Message)
 
+        Finally
+            If Not lcrsExcel Is Nothing AndAlso lcrsExcel.State <> ADODB.ObjectStateEnum.adStateClosed Then lcrsExcel.Close()
+            If Not lcnDadosExcel Is Nothing AndAlso lcnDadosExcel.State <> ADODB.ObjectStateEnum.adStateClosed Then lcnDadosExcel.Close()
         End Try
 
     End Sub
@@ -1349,10 +1356,8 @@ Public Module LinhaDeBalancoExcel
 
         AddWorkingDays = DateIn
         Do While lnShiftCount <> 0
-            If Weekday(AddWorkingDays) = vbSunday Or Weekday(AddWorkingDays) = vbSaturday Or LinhaDeBalanco.Feriado(AddWorkingDays) Then
-                AddWorkingDays = AddWorkingDays.AddDays(IIf(ShiftDate < 0, -1, 1))
-            Else
-                AddWorkingDays = AddWorkingDays.AddDays(IIf(ShiftDate < 0, -1, 1))
+            AddWorkingDays = AddWorkingDays.AddDays(IIf(ShiftDate < 0, -1, 1))
+            If Not (Weekday(AddWorkingDays) = vbSunday Or Weekday(AddWorkingDays) = vbSaturday Or LinhaDeBalanco.Feriado(AddWorkingDays)) Then
                 lnShiftCount = lnShiftCount - Math.Sign(ShiftDate)
             End If
         Loop

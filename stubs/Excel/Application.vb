@@ -40,6 +40,11 @@ Namespace Microsoft.Office.Interop.Excel
             End Set
         End Property
 
+        ' Quitting ends Excel: its workbooks are dropped unsaved.
+        Public Sub Quit()
+            Workbooks.Items.Clear()
+        End Sub
+
         Public Sub Calculate()
             For Each wb In Workbooks.Items
                 wb.X.RecalculateAllFormulas()

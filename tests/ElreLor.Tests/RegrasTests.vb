@@ -104,6 +104,9 @@ Public Class RegrasTests
             LoadFeriados(gcCodObraSoldeLix)
             Assert.True(Feriado(#5/1/2031 3:30:00 PM#))
             Assert.False(Feriado(#5/2/2031#))
+            ' A working day on is the next day that is no weekend and no holiday.
+            Assert.Equal(#5/5/2031#, LinhaDeBalancoExcel.AddWorkingDays(#5/2/2031#, 1))
+            Assert.Equal(#5/2/2031#, LinhaDeBalancoExcel.AddWorkingDays(#4/30/2031#, 1))
             Assert.Empty(d.Messages)
         End Using
     End Sub
