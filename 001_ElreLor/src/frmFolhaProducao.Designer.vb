@@ -270,7 +270,7 @@ Partial Class frmFolhaProducao
         Me.grdFolha.MasterTemplate.EnableGrouping = False
         GridViewSummaryItem1.Aggregate = Telerik.WinControls.UI.GridAggregateFunction.Sum
         GridViewSummaryItem1.FormatString = "R$ {0:0.00}"
-        GridViewSummaryItem1.Name = "VLRLOCAL"
+        GridViewSummaryItem1.Name = "VALOR_SALDO_PRODUCAO"
         GridViewSummaryItem2.Aggregate = Telerik.WinControls.UI.GridAggregateFunction.Sum
         GridViewSummaryItem2.FormatString = "R$ {0:0.00}"
         GridViewSummaryItem2.Name = "VALORREALIZADO"
