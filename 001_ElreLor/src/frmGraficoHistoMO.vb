@@ -106,7 +106,7 @@ Public Class frmGraficoHistoMO
         Me.RadChartView1.PrintPreview()
     End Sub
     Private Sub ToolStripButton2_Click(sender As Object, e As EventArgs) Handles ToolStripButton2.Click
-        LinhaDeBalanco.ofrmGraficoFF = Nothing
+        LinhaDeBalanco.ofrmGraficoHistoMO = Nothing
         Me.Close()
     End Sub
     ''' <summary>
