@@ -66,8 +66,8 @@ Public Class frmLinhasDeProducao
 
     Private Sub PerformMouseClick(ByVal LClick_RClick_DClick As String)
         If LClick_RClick_DClick = "RClick" Then
-            mouse_event(6, 0, 0, 0, IntPtr.Zero)
             mouse_event(8, 0, 0, 0, IntPtr.Zero)
+            mouse_event(16, 0, 0, 0, IntPtr.Zero)
         End If
         If LClick_RClick_DClick = "LClick" Then
             mouse_event(2, 0, 0, 0, IntPtr.Zero)
@@ -202,34 +202,36 @@ Public Class frmLinhasDeProducao
 
             If radGridView1.SelectedRows.Count = 0 Then Exit Sub
 
-            For r = 0 To CInt(radGridView1.SelectedRows.Count) - 1
+            Dim Selecionadas As New List(Of GridViewRowInfo)(radGridView1.SelectedRows)
+            For r = 0 To Selecionadas.Count - 1
 
-                RowIndex = radGridView1.SelectedRows.Item(r).Index
+                RowIndex = Selecionadas(r).Index
 
                 ' A level 0 row is a production line. It is removed from the database first, and
                 ' from the Gantt and the grid only when that returns True.
-                If radGridView1.SelectedRows.Item(r).HierarchyLevel = 0 Then
-                    CodAtividadeMae = radGridView1.SelectedRows.Item(r).Cells.Item("CODIGO").Value
+                If Selecionadas(r).HierarchyLevel = 0 Then
+                    CodAtividadeMae = Selecionadas(r).Cells.Item("CODIGO").Value
 
                     If DeleteLinhaDeProducao(_lnCodEmpresa, _lnCodObra, _lnCodVersao, CodAtividadeMae, _lnCodGrupoLB) = True Then
                         RemoveGridLinhaDeProducao(loGantt, CodAtividadeMae)
-                        radGridView1.SelectedRows.Item(r).Delete()
+                        Selecionadas(r).Delete()
                     End If
                 End If
 
-                ' Deleting a row can leave the selection empty. Reading Item(r) then would throw,
-                ' so the loop stops here.
-                If radGridView1.SelectedRows.Count = 0 Then Exit Sub
+                ' A line row needs nothing more in this pass, so the loop moves to the next
+                ' selected row.
+                If Selecionadas(r).HierarchyLevel = 0 Then Continue For
 
                 ' A level 1 row is a package. Its task is looked up before the database delete so
                 ' it can still be found and removed from the Gantt afterwards. RowIndex was read
-                ' before any removal in this pass.
-                If radGridView1.SelectedRows.Item(r).HierarchyLevel = 1 Then
-                    CodAtividadeMae = radGridView1.SelectedRows.Item(r).ViewInfo.Rows(RowIndex).Cells.Item("CODIGO").Value
-                    CodLocal = radGridView1.SelectedRows.Item(r).ViewInfo.Rows(RowIndex).Cells.Item("LOCAL").Value
+                ' before any removal in this pass; it is -1 once an earlier pass's refresh has
+                ' reloaded the package rows.
+                If Selecionadas(r).HierarchyLevel = 1 Then
+                    CodAtividadeMae = Selecionadas(r).Cells.Item("CODIGO").Value
+                    CodLocal = Selecionadas(r).Cells.Item("LOCAL").Value
                     Dim PacoteTask As TaskItem = GetTaskFromProperty(loGantt, "CODIGO", CodAtividadeMae)
                     If DeletePacote(_lnCodEmpresa, _lnCodObra, _lnCodVersao, CodAtividadeMae, "") = True Then
-                        radGridView1.SelectedRows.Item(r).ViewInfo.Rows.RemoveAt(RowIndex)
+                        If RowIndex >= 0 Then Selecionadas(r).ViewInfo.Rows.RemoveAt(RowIndex)
 
                         radGridView1.CurrentRow.ViewInfo.Refresh()
                         radGridView1.CurrentView.UpdateView()
