@@ -63,7 +63,7 @@ Public Class frmLocais
                 LnNivel = lrRow.Item("NIVEL")
             End If
 
-            lcDescricao = lrRow.Item("DESCRICAO")
+            lcDescricao = lrRow.Item("DESCRICAO").ToString()
 
             If LnNivel > 1 Then
                 If Not IsDBNull(lrRow.Item("UNIQUEIDLOCALMAE")) Then
@@ -80,6 +80,7 @@ Public Class frmLocais
     Private Sub ToolStripButton2_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton2.Click
         Dim Mensagem As String = "Informe uma Descrição"
         Dim Titulo As String = "Local"
+        If Me.trvLocais.SelectedNode Is Nothing Then Return
         Dim Padrao As String = Me.trvLocais.SelectedNode.Text
 
         ' InputBox returns an empty string on Cancel, so the check below puts the old text back.
@@ -169,6 +170,7 @@ Public Class frmLocais
         Dim Titulo As String = "Local"
 
         'Seleciona o Nó
+        If Me.trvLocais.SelectedNode Is Nothing Then Return
         lnNivel = Me.trvLocais.SelectedNode.Level + 1
         lnUniqueIdLocalMae = CInt(Me.trvLocais.SelectedNode.Tag)
         lcText = InputBox(Mensagem, Titulo, "Local")
@@ -186,7 +188,7 @@ Public Class frmLocais
         lnIndex = lltvwLocal.Index
 
         Dim lnUniqueIdLocal As Integer
-        lnUniqueIdLocal = InsertLocal(gcEmpresa, gcCodObraSoldeLix, lcText, lnUniqueIdLocalMae, lnNivel, lnIndex, "", gcCodUsuario, Now(), "")
+        lnUniqueIdLocal = InsertLocal(CStr(Me._lnCodEmpresa), Me._lnCodObra, lcText, lnUniqueIdLocalMae, lnNivel, lnIndex, "", gcCodUsuario, Now(), "")
         lltvwLocal.Tag = lnUniqueIdLocal
     End Sub
 
@@ -194,7 +196,7 @@ Public Class frmLocais
         If MessageBox.Show(Me, "Você Realmente deseja remover o local selecionado ?", "Si LB", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = DialogResult.Yes Then
             ' DeleteLocal runs before the node is removed, while the node still holds its Tag and
             ' children. Only Yes deletes; No and Cancel do nothing.
-            DeleteLocal(CInt(gcEmpresa), gcCodObraSoldeLix, CInt(Me.trvLocais.SelectedNode.Tag), Me.trvLocais.SelectedNode)
+            DeleteLocal(Me._lnCodEmpresa, Me._lnCodObra, CInt(Me.trvLocais.SelectedNode.Tag), Me.trvLocais.SelectedNode)
             Me.trvLocais.SelectedNode.Remove()
         End If
     End Sub
