@@ -3,6 +3,7 @@ Public Class frmObra
     Private _pcModo As String
     Private _lnCodObra As String
     Private _lcNomeObra As String
+    Private _lbSalvo As Boolean
 
     Public Property pcModo As String
         Set(value As String)
@@ -38,10 +39,14 @@ Public Class frmObra
     End Property
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles btnForm.Click
         ' Any mode other than "Incluir" is handled as an update of the obra in CodObra.
+        _lbSalvo = False
         If _pcModo = "Incluir" Then
             Incluir()
         Else
             Alterar()
+        End If
+        If Not _lbSalvo Then
+            Exit Sub
         End If
         Me.DialogResult = DialogResult.OK
         Me.Close()
@@ -52,6 +57,7 @@ Public Class frmObra
         Else
             Dim lcNomeObra As String = edtDescricao.Text
             If LinhaDeBalanco.InsertObra(_lnCodEmpresa, lcNomeObra) = True Then
+                _lbSalvo = True
                 InsertUsuarios()
             End If
         End If
@@ -62,6 +68,7 @@ Public Class frmObra
         Else
             Dim lcNomeObra As String = edtDescricao.Text
             If LinhaDeBalanco.UpdateObra(_lnCodEmpresa, _lnCodObra, lcNomeObra) = True Then
+                _lbSalvo = True
                 ' Links are replaced, not merged: every row for this obra is deleted, then the
                 ' checked users are inserted again. If the delete fails, the insert is skipped and
                 ' the old links stay.

@@ -79,19 +79,24 @@ Public Class ObrasProgramacaoTests
     End Function
 
     ' J30: a site added in frmObras gets the company's users and, once chosen, its budget-side rows;
-    ' it is renamed and deleted; an empty name adds nothing.
+    ' it is renamed and deleted; an empty name adds nothing and keeps the dialog open until it is left.
     <Fact>
     Public Sub J30_CadastroDeObras()
         Using d As New Dialogs(DialogResult.OK, DialogResult.Yes)
             Dim f = Inicia(d)
             Dim lcNome = Unico("Obra"), lcNovo = Unico("Obra")
-            Dim lbAchou As Boolean
+            Dim lbAchou, lbAberta As Boolean
             Dim lnAntes = GetDataObras2(CInt(gcEmpresa)).Rows.Count
             Obras(d, f, Sub(o)
-                            NomeObra(d, "")
+                            Em(d, "frmObra", Sub(n)
+                                                 Dialogs.Clica(DirectCast(n, frmObra).btnForm)
+                                                 lbAberta = n.Visible
+                                                 Dialogs.Clica(DirectCast(n, frmObra).Button1)
+                                             End Sub)
                             Botao(o, "ToolStripButton3")
                         End Sub)
             Assert.Equal({"Favor Informar Nome Obra"}, d.Messages)
+            Assert.True(lbAberta)
             Assert.Equal(lnAntes, GetDataObras2(CInt(gcEmpresa)).Rows.Count)
 
             Obras(d, f, Sub(o)
