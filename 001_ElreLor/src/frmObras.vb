@@ -82,6 +82,7 @@ Partial Public Class frmObras
         F.CodObra = -1
         F.pcModo = "Incluir"
         Dim R As DialogResult = F.ShowDialog()
+        F.Dispose()
 
         If R = DialogResult.OK Then
             Refresh_Click()
@@ -103,6 +104,7 @@ Partial Public Class frmObras
         F.NomeObra = grdObras.SelectedRows(0).Cells("DESCRICAO").Value
         F.pcModo = "Alterar"
         Dim R As DialogResult = F.ShowDialog()
+        F.Dispose()
         grdObras.DataSource = GetDataObras2(_lnCodEmpresa)
 
         If R = DialogResult.OK Then
