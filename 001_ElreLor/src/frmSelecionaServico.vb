@@ -104,6 +104,7 @@ Public Class frmSelecionaServico
     Private Sub Enviar_Click()
         ' Commits any pending cell edit so the values read next are the committed ones.
         Me.GridSelect.EndEdit()
+        If Me.GridSelect.SelectedRows.Count = 0 Then Exit Sub
         GetSelected()
         ' Callers should read pSelected and pDescricao only on OK. The Sair button closes without
         ' setting it.
