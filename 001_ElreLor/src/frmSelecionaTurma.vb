@@ -58,6 +58,7 @@ Public Class frmSelecionaTurma
     End Sub
 
     Private Sub Enviar_Click()
+        If GridSelect.SelectedRows.Count = 0 Then Exit Sub
         pTurma = GetSelected()
         ' Setting OK before closing tells the caller that pTurma holds a choice.
         Me.DialogResult = Windows.Forms.DialogResult.OK
