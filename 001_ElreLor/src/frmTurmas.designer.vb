@@ -22,6 +22,7 @@ Partial Class frmTurmas
     'Não o modifique usando o editor de códigos.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmTurmas))
         Dim GridViewTextBoxColumn1 As Telerik.WinControls.UI.GridViewTextBoxColumn = New Telerik.WinControls.UI.GridViewTextBoxColumn()
         Dim GridViewTextBoxColumn2 As Telerik.WinControls.UI.GridViewTextBoxColumn = New Telerik.WinControls.UI.GridViewTextBoxColumn()
@@ -58,7 +59,7 @@ Partial Class frmTurmas
         Me.SplitPanel3 = New Telerik.WinControls.UI.SplitPanel()
         Me.GroupBox2 = New System.Windows.Forms.GroupBox()
         Me.trvTurmas = New System.Windows.Forms.TreeView()
-        Me.ImageList1 = New System.Windows.Forms.ImageList()
+        Me.ImageList1 = New System.Windows.Forms.ImageList(Me.components)
         Me.RadPanel1 = New Telerik.WinControls.UI.RadPanel()
         Me.chkApenasAtivas = New Telerik.WinControls.UI.RadCheckBox()
         Me.cbxProgramacao = New System.Windows.Forms.ComboBox()
