@@ -101,6 +101,8 @@ Public Class frmTurmas
 
             If Not (IsDBNull(lcRow("UNIQUEIDTURMAMAE"))) Then
                 lnUniqueidTurmaMae = lcRow("UNIQUEIDTURMAMAE")
+            Else
+                lnUniqueidTurmaMae = 0
             End If
 
             ' A crew is a root when UNIQUEIDTURMAMAE is 0. A root row without DESCRICAO gets no
@@ -132,6 +134,8 @@ Public Class frmTurmas
 
             If Not (IsDBNull(lcRow("UNIQUEIDTURMAMAE"))) Then
                 lnUniqueidTurmaMae = lcRow("UNIQUEIDTURMAMAE")
+            Else
+                lnUniqueidTurmaMae = 0
             End If
 
             If (lnUniqueidTurmaMae > 0) Then
@@ -215,6 +219,7 @@ Public Class frmTurmas
             End If
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "SoldeLix", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
