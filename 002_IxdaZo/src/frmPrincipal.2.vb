@@ -254,9 +254,10 @@ Partial Public Class frmPrincipal
 
                 Dim o As New RadListDataItem
 
+                lbLinhaDeBase = False
                 If Not IsDBNull(dr("LINHA_DE_BASE")) Then
-                    ' lbLinhaDeBase is declared outside the loop and only set when the column is
-                    ' not null, so a null row keeps the previous row's value. The string is
+                    ' lbLinhaDeBase is reset for each row and only set when the column is
+                    ' not null, so a null row counts as not baseline. The string is
                     ' converted implicitly: "True" or "1" gives True, "False" or "0" gives False,
                     ' and any other text throws into the Catch below.
                     lbLinhaDeBase = dr("LINHA_DE_BASE").ToString
