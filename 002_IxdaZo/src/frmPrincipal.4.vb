@@ -260,6 +260,7 @@ Partial Public Class frmPrincipal
             Me.Close()
 
         End If
+        oFormLogin.Dispose()
         oFormLogin = Nothing
     End Sub
 
