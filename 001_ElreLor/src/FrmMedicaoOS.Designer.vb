@@ -284,11 +284,11 @@ Partial Class FrmMedicaoOS
         Me.grdFunionariosTurma.MasterTemplate.EnableGrouping = False
         GridViewSummaryItem3.Aggregate = Telerik.WinControls.UI.GridAggregateFunction.Sum
         GridViewSummaryItem3.FormatString = "R$ {0:0.00}"
-        GridViewSummaryItem3.Name = "VLRLOCAL"
+        GridViewSummaryItem3.Name = "VALOR_POR_FUNCIONARIO"
         GridViewSummaryItem4.Aggregate = Telerik.WinControls.UI.GridAggregateFunction.Sum
         GridViewSummaryItem4.FormatString = "R$ {0:0.00}"
         GridViewSummaryItem4.Name = "VALORREALIZADO"
-        Me.grdFunionariosTurma.MasterTemplate.SummaryRowsBottom.Add(New Telerik.WinControls.UI.GridViewSummaryRowItem(New Telerik.WinControls.UI.GridViewSummaryItem() {GridViewSummaryItem3, GridViewSummaryItem4}))
+        Me.grdFunionariosTurma.MasterTemplate.SummaryRowsBottom.Add(New Telerik.WinControls.UI.GridViewSummaryRowItem(New Telerik.WinControls.UI.GridViewSummaryItem() {GridViewSummaryItem3}))
         Me.grdFunionariosTurma.MasterTemplate.ViewDefinition = TableViewDefinition2
         Me.grdFunionariosTurma.Name = "grdFunionariosTurma"
         Me.grdFunionariosTurma.Padding = New System.Windows.Forms.Padding(0, 0, 0, 1)
