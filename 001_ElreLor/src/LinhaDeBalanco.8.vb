@@ -260,7 +260,7 @@ Partial Public Module LinhaDeBalanco
                 datainicial = loGantt.Tasks(i).StartDate
                 datafinal = loGantt.Tasks(i).EndDate
 
-                lcComando = lcComando & " " & "EXEC LINHASDEPRODUCAOUpd " & lnCodEmpresa & ",   '" & Replace(lcCodObra, "'", "''") & "',   '" & Replace(Convert.ToString(Geral.gcCodUsuario), "'", "''") & "',  NULL,  NULL, " & lnCodVersao & ", " & codigo & ",  NULL,  NULL,   '" & datainicial.ToString("yyyy-MM-dd HH:mm:ss") & "',  " & posicao & ",  " & duracao.ToString("N", nfi) & ",  NULL,   '" & datafinal.ToString("yyyy-MM-dd HH:mm:ss") & "',   NULL,  NULL,  NULL,  NULL,  NULL,  NULL,  NULL,  NULL,  NULL,  NULL,  NULL,  NULL,  NULL,  NULL,  NULL,  NULL,  NULL,  NULL,  NULL,  NULL,  NULL,  NULL  "
+                lcComando = lcComando & " " & "EXEC LINHASDEPRODUCAOUpd " & lnCodEmpresa & ",   '" & Replace(lcCodObra, "'", "''") & "',   '" & Replace(Convert.ToString(Geral.gcCodUsuario), "'", "''") & "',  NULL,  NULL, " & lnCodVersao & ", " & codigo & ",  NULL,  NULL,   '" & datainicial.ToString("yyyy-MM-dd HH:mm:ss") & "',  " & posicao & ",  " & duracao.ToString("F", nfi) & ",  NULL,   '" & datafinal.ToString("yyyy-MM-dd HH:mm:ss") & "',   NULL,  NULL,  NULL,  NULL,  NULL,  NULL,  NULL,  NULL,  NULL,  NULL,  NULL,  NULL,  NULL,  NULL,  NULL,  NULL,  NULL,  NULL,  NULL,  NULL,  NULL,  NULL  "
 
                 qt = qt + 1
 
