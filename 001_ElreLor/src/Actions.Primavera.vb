@@ -482,7 +482,7 @@ Public Module Primavera
         'Inicializa com Zero contador da barra do primavera
         lnLinhaAtual = 0
         '-----------------------------------------------> Abre Conexão Com a Planilha
-        strSQL = "Select * From [LinhasDeProducao$] where Codigo <> Null And " & _
+        strSQL = "Select * From [LinhasDeProducao$] where Codigo Is Not Null And " & _
         "Duracao_Pacote <> 0 "
         Dim rsPlanilha As ADODB.Recordset = AbrePlanilha(strSQL)
         ' Row count of the filtered production lines is the denominator of the progress bar.
@@ -602,7 +602,7 @@ Public Module Primavera
                                 Genericas.AtualizaBarraPrimavera(lcLinhaDeProducaoDescritivo, lnInteraction, lnTamanhoDaLinhaDeProducao, lcDesc, lnItem, lnTotalItens, lcLocal, lcMsgNaoEncontrado)
                             End If
                             'Le os itens do orçamento deste pacote e local
-                            strSQL = "Select Check,PEP,Descricao,Quantidade,Custo_Unitario,UnidadeDeMedicao,Fase,UDF_SETOR,ID,Sequencia From [Orçamento$] Where Descricao <> Null And Cod_Pacote = '" & Replace(Trim(lcPacote), "'", "''") & "' And Local = '" & Replace(Trim(lcLocal), "'", "''") & "' ORDER BY Sequencia ASC"
+                            strSQL = "Select Check,PEP,Descricao,Quantidade,Custo_Unitario,UnidadeDeMedicao,Fase,UDF_SETOR,ID,Sequencia From [Orçamento$] Where Descricao Is Not Null And Cod_Pacote = '" & Replace(Trim(lcPacote), "'", "''") & "' And Local = '" & Replace(Trim(lcLocal), "'", "''") & "' ORDER BY Sequencia ASC"
                             rsBDTarefas = AbrePlanilha(strSQL)
                             lnTotalItens = rsBDTarefas.RecordCount
                             ' Package duration is split evenly over its items. Example: 10 days

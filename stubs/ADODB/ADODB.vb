@@ -80,10 +80,7 @@ Namespace ADODB
             Dim m = Regex.Match(CStr(Source), "^\s*Select\s+(?<d>Distinct\s+)?(?<cols>.+?)\s+From\s+\[(?<sheet>[^\]]+)\$\]\s*(?:Where\s+(?<where>.+?))?\s*(?:Order\s+By\s+(?<order>.+?))?\s*$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
             If Not m.Success Then Throw New ArgumentException("Unsupported statement: " & CStr(Source))
             Dim table = ReadSheet(ActiveConnection.Book.Worksheets(m.Groups("sheet").Value))
-            ' Jet's "x <> Null" / "x = Null" are read as the IS NOT NULL / IS NULL tests they stand for.
-            Dim where = Regex.Replace(m.Groups("where").Value, "\s*<>\s*Null\b", " IS NOT NULL", RegexOptions.IgnoreCase)
-            where = Regex.Replace(where, "\s*=\s*Null\b", " IS NULL", RegexOptions.IgnoreCase)
-            _view = New DataView(table, where, m.Groups("order").Value, DataViewRowState.CurrentRows)
+            _view = New DataView(table, m.Groups("where").Value, m.Groups("order").Value, DataViewRowState.CurrentRows)
             Dim cols = m.Groups("cols").Value.Trim()
             If cols <> "*" OrElse m.Groups("d").Success Then
                 Dim names = If(cols = "*", table.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName).ToArray(), cols.Split(","c).Select(Function(c) c.Trim().Trim("["c, "]"c)).ToArray())
