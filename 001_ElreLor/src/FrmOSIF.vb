@@ -141,8 +141,8 @@ Public Class FrmOSIF
     End Sub
 
     Private Sub FrmOSIF_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
-        ' The shared ofrmGraficoFF reference is cleared when this window closes.
-        LinhaDeBalanco.ofrmGraficoFF = Nothing
+        ' The shared reference to this window is cleared when it closes.
+        LinhaDeBalanco.ofrmOSIF = Nothing
     End Sub
 
     Private Sub grdMO_DoubleClick(sender As Object, e As EventArgs)
