@@ -99,6 +99,7 @@ Public Class frmLocais
     End Sub
 
     Private Sub ToolStripButton5_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton5.Click
+        If Me.trvLocais.SelectedNode Is Nothing Then Return
         MoveNodeUp(Me.trvLocais.SelectedNode)
 
         If Not IsNothing(Me.trvLocais.SelectedNode.PrevNode) Then
@@ -111,6 +112,7 @@ Public Class frmLocais
     End Sub
 
     Private Sub ToolStripButton7_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton7.Click
+        If Me.trvLocais.SelectedNode Is Nothing Then Return
         MoveNodeDown(Me.trvLocais.SelectedNode)
         Me.trvLocais.SelectedNode = Me.trvLocais.SelectedNode.NextNode
     End Sub
@@ -193,6 +195,7 @@ Public Class frmLocais
     End Sub
 
     Private Sub ToolStripButton4_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton4.Click
+        If Me.trvLocais.SelectedNode Is Nothing Then Return
         If MessageBox.Show(Me, "Você Realmente deseja remover o local selecionado ?", "Si LB", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = DialogResult.Yes Then
             ' DeleteLocal runs before the node is removed, while the node still holds its Tag and
             ' children. Only Yes deletes; No and Cancel do nothing.
