@@ -285,6 +285,7 @@ Partial Public Module LinhaDeBalanco
         loFrmPacote.ModoUpdate = -1
 
         Dim lnRetornoFrmPacote = loFrmPacote.ShowDialog()
+        loFrmPacote.Dispose()
         AlterarPacote = lnRetornoFrmPacote
 
     End Function

@@ -65,6 +65,7 @@ Public Class frmFuncionarios
         ' The same dialog serves add and edit, chosen by pcModo.
         lnDialog.pcModo = "Incluir"
         Dim loRes As DialogResult = lnDialog.ShowDialog()
+        lnDialog.Dispose()
         grdFuncionarios.DataSource = GetDataFuncionarios(_lnCodEmpresa, _lnCodObra)
 
     End Sub
@@ -102,6 +103,7 @@ Public Class frmFuncionarios
         lnDialog.pcDescricaoTabelaDePreco = grdFuncionarios.SelectedRows(0).Cells("NOMETABELA").Value
         lnDialog.pcModo = "Alterar"
         Dim loRes As DialogResult = lnDialog.ShowDialog()
+        lnDialog.Dispose()
         ' The list is reloaded whatever the dialog returned, so a cancelled edit still re-queries.
         grdFuncionarios.DataSource = GetDataFuncionarios(_lnCodEmpresa, _lnCodObra)
     End Sub

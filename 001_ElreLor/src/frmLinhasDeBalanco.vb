@@ -166,6 +166,7 @@ Public Class frmLinhasDeBalanco
         loLocais.CodEmpresa = _lnCodEmpresa
         loLocais.CodObra = _lnCodObra
         loLocais.ShowDialog()
+        loLocais.Dispose()
     End Sub
 
 #Region "Feriados"

@@ -309,6 +309,7 @@ Public Class frmLinhasDeProducao
         oFrmPacote.loGantt = loGantt
 
         result = oFrmPacote.ShowDialog()
+        oFrmPacote.Dispose()
         If result = Windows.Forms.DialogResult.OK Then
 
             ' Replacing the data source rebuilds the grid rows, and packages are fetched again

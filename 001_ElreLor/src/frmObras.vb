@@ -121,6 +121,7 @@ Partial Public Class frmObras
         F.CodEmpresa = _lnCodEmpresa
         F.CodObra = grdObras.SelectedRows(0).Cells("CODOBRA_SOLDELIX").Value.ToString
         F.ShowDialog()
+        F.Dispose()
     End Sub
 
     Private Sub ToolStripButton4_Click(sender As Object, e As EventArgs) Handles ToolStripButton4.Click

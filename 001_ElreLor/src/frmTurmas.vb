@@ -264,6 +264,7 @@ Public Class frmTurmas
         pFrmIncluirFuncionario.pcModo = "Incluir"
         ' The list is reloaded whatever the dialog returns.
         Dim lcResult = pFrmIncluirFuncionario.ShowDialog
+        pFrmIncluirFuncionario.Dispose()
         grdFuncionarios.DataSource = GetDataFuncionariosSemTurma(_lnCodObra, lcVersao)
 
 
@@ -303,6 +304,7 @@ Public Class frmTurmas
 
         pFrmIncluirFuncionario.pcModo = "Alterar"
         Dim lcResult = pFrmIncluirFuncionario.ShowDialog
+        pFrmIncluirFuncionario.Dispose()
         grdFuncionarios.DataSource = GetDataFuncionariosSemTurma(_lnCodObra, lcVersao)
 
     End Sub
@@ -384,6 +386,7 @@ Public Class frmTurmas
         pFrmIncluirTurma.CodObra = _lnCodObra
         pFrmIncluirTurma.pcModo = "Incluir"
         Dim lcResult = pFrmIncluirTurma.ShowDialog
+        pFrmIncluirTurma.Dispose()
 
         ' The tree is rebuilt only when the dialog returns OK.
         If lcResult = System.Windows.Forms.DialogResult.OK Then
@@ -468,6 +471,7 @@ Public Class frmTurmas
 
         pFrmIncluirTurma.pcModo = "Alterar"
         Dim lcResult = pFrmIncluirTurma.ShowDialog
+        pFrmIncluirTurma.Dispose()
 
         If lcResult = System.Windows.Forms.DialogResult.OK Then
             LoadTreeViewTurmas()

@@ -399,6 +399,7 @@ Partial Public Class frmPrincipal
 
         Dim reponse As DialogResult
         reponse = frm.ShowDialog()
+        frm.Dispose()
 
         If reponse = Windows.Forms.DialogResult.OK Then
             Call ribbonGetLinhasDeBalanco(ElreLor.Geral.gcEmpresa, ElreLor.Geral.gcCodObraSoldeLix)
@@ -449,6 +450,7 @@ Partial Public Class frmPrincipal
         Dim pLcTipoOperacao As DialogResult
 
         pLcTipoOperacao = pLcFormPacote.ShowDialog()
+        pLcFormPacote.Dispose()
 
         If pLcTipoOperacao = Windows.Forms.DialogResult.OK Then
 

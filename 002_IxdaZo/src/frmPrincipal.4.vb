@@ -306,6 +306,7 @@ Partial Public Class frmPrincipal
         ofrmFuncionarios.CodObra = gcCodObraSoldeLix
 
         Dim lcDialogResult As DialogResult = ofrmFuncionarios.ShowDialog()
+        ofrmFuncionarios.Dispose()
 
         If lcDialogResult = System.Windows.Forms.DialogResult.OK Then
 
@@ -330,6 +331,7 @@ Partial Public Class frmPrincipal
         ofrmMedicaoOS.CodGrupoLocal = SelectedGantt.CodigoGrupoLB
 
         Dim lcDialogResult As DialogResult = ofrmMedicaoOS.ShowDialog()
+        ofrmMedicaoOS.Dispose()
         If lcDialogResult = System.Windows.Forms.DialogResult.OK Then
 
         End If
@@ -351,6 +353,7 @@ Partial Public Class frmPrincipal
         ofrmMedicaoOS.CodGrupoLocal = SelectedGantt.CodigoGrupoLB
 
         Dim lcDialogResult As DialogResult = ofrmMedicaoOS.ShowDialog()
+        ofrmMedicaoOS.Dispose()
         If lcDialogResult = System.Windows.Forms.DialogResult.OK Then
 
         End If
@@ -373,6 +376,7 @@ Partial Public Class frmPrincipal
         ofrmMedicaoOS.CodGrupoLocal = SelectedGantt.CodigoGrupoLB
 
         Dim lcDialogResult As DialogResult = ofrmMedicaoOS.ShowDialog()
+        ofrmMedicaoOS.Dispose()
         If lcDialogResult = System.Windows.Forms.DialogResult.OK Then
 
         End If
@@ -439,6 +443,7 @@ Partial Public Class frmPrincipal
         ofrmLocais.CodEmpresa = CInt(gcEmpresa)
         ofrmLocais.CodObra = gcCodObraSoldeLix
         ofrmLocais.ShowDialog()
+        ofrmLocais.Dispose()
     End Sub
 
     ' "Recalcular LB Excel", "Importar LB Excel" and "Exportar Primavera" work on the workbook that
