@@ -3,7 +3,7 @@ Imports ElreLor.Geral
 Imports ElreLor.LinhaDeBalanco
 Imports ElreLor.ModuleDataGeral
 
-' The data API as the program calls it (issue 7): the protocol's rules, then the interpreter's branches,
+' The data API as the program calls it: the protocol's rules, then the interpreter's branches,
 ' each through a program function that sends that construct.
 Public Class ApiTests
 

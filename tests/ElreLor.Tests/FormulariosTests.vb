@@ -1,7 +1,7 @@
 Imports ElreLor
 Imports ElreLor.Geral
 
-' Every form of the program opens with its resources (issue 10); frmPrincipal opens in InicioTests.
+' Every form of the program opens with its resources; frmPrincipal opens in InicioTests.
 Public Class FormulariosTests
 
     <Fact>

@@ -1,7 +1,7 @@
 Imports ElreLor
 Imports ElreLor.Geral
 
-' The parts issue 11 joined to the program: each is reached from the main window as a user reaches it.
+' The parts joined to the program: each is reached from the main window as a user reaches it.
 Public Class LigacoesTests
 
     ' The next InputBox (a plain Form with a text box and OK) gets that answer.

@@ -2,7 +2,7 @@ Imports ElreLor
 Imports ElreLor.Geral
 Imports ElreLor.LinhaDeBalanco
 
-' Jobs on versions, production lines and packages (issue 13): J10, J11, J13-J17, J21.
+' Jobs on versions, production lines and packages: J10, J11, J13-J17, J21.
 Public Class LinhasDeProducaoTests
 
     ' A new site chosen in the main window: frmObra as "Obras" fills it (name, the user checked; the site comes with a

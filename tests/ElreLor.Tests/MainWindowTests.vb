@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports ElreLor
 Imports ElreLor.Geral
 
-' Jobs of the main window and its charts (issue 12): each test starts the program, makes a site through the
+' Jobs of the main window and its charts: each test starts the program, makes a site through the
 ' Obras screen and a version through frmLinhasDeBalanco, chooses them in the ribbon and works on the chart.
 Public Class MainWindowTests
 

@@ -2,7 +2,7 @@ Imports ElreLor
 Imports ElreLor.Geral
 Imports ElreLor.LinhaDeBalanco
 
-' The rules carried by module Geral and LinhaDeBalanco (issue 8).
+' The rules carried by module Geral and LinhaDeBalanco.
 Public Class RegrasTests
 
     ' A budget site of its own, registered as SetConfigObra registers one: the tower and its five floors.
