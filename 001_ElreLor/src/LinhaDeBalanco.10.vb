@@ -61,7 +61,7 @@ Public Module LinhaDeBalanco
 
         ' The en-US number format makes durations use "." as the decimal separator in the SQL,
         ' whatever the machine culture is. With "F", 2.5 is written as "2.50".
-        Dim lcInterrogacao As Globalization.NumberFormatInfo = New Globalization.CultureInfo("en-US", False).NumberFormat
+        Dim loFormatoNumero As Globalization.NumberFormatInfo = New Globalization.CultureInfo("en-US", False).NumberFormat
 
         Dim lcSql As String
 
@@ -427,8 +427,8 @@ Public Module LinhaDeBalanco
                               "                                                        ," & lnFontColor &
                               "                                                 ,'" & ldData_Inicial.ToString("yyyy-MM-dd HH:mm:ss") & "'" &
                               "              ," & lnPosicao &
-                              "                                                    ," & lnDuracao_Pacote.ToString("F", lcInterrogacao) &
-                              "                          ," & lnDuracaoPacoteEst.ToString("F", lcInterrogacao) &
+                              "                                                    ," & lnDuracao_Pacote.ToString("F", loFormatoNumero) &
+                              "                          ," & lnDuracaoPacoteEst.ToString("F", loFormatoNumero) &
                               "                       ,'" & ldData_Inicial.ToString("yyyy-MM-dd HH:mm:ss") & "'" &
                               "              ," & lnPeso_Orcamento.ToString(CultureInfo.InvariantCulture) &
                               "                                            ,'" & Replace(lcDescricaoLocalPrincipal, "'", "''") & " - " & Replace(lcDescricao, "'", "''") & "'" &

@@ -107,7 +107,7 @@ Partial Public Module LinhaDeBalanco
             Dim lnDelayDays As Integer
             Dim lnNewData As DateTime
             Dim lcDuracaoPacote As String
-            Dim lcDuracaoPacoteInimigoFantasma As String
+            Dim lcDataInicial As String
             Dim lcDataFinal As String
 
 
@@ -133,7 +133,7 @@ Partial Public Module LinhaDeBalanco
             Dim lnPosicaoLinkFam As Integer = 1
             ' Holds one predecessor slot per team, using indexes 1 to lnQtd_Equipes. Index 0 is
             ' never used.
-            Dim lnCodInimigoFantasma(lnQtd_Equipes) As Integer
+            Dim lnCodPredecessor(lnQtd_Equipes) As Integer
 
 
             For Each rw As DataRow In TabelaPacotes.Rows
@@ -169,7 +169,7 @@ Partial Public Module LinhaDeBalanco
                     lnCodSequenciaLink = GetCodPacoteLinhaDeProducao(gcEmpresa, gcCodObraSoldeLix, gcLBCODVersao, lnCodLBLink, lnUNIQUEIDLOCAL)
                     If lnCodSequenciaLink <> -1 Then
                         lnCodPacotePredecessora = lnCodSequenciaLink
-                        lnCodInimigoFantasma(lnPosicaoLinkFam) = lnCodSequenciaLink
+                        lnCodPredecessor(lnPosicaoLinkFam) = lnCodSequenciaLink
                         lnAtraso_Entre_Equipes = lnBuffer
                     End If
                 Else
@@ -184,7 +184,7 @@ Partial Public Module LinhaDeBalanco
                 ' The slot holds the last package for this team, or the linked package. Delay is
                 ' the team gap plus the buffer. With one team it also adds the sequence gap, e.g.
                 ' 2 + 1 + 3 = 6 days.
-                If lnCodInimigoFantasma(lnPosicaoLinkFam) > 0 Then
+                If lnCodPredecessor(lnPosicaoLinkFam) > 0 Then
                     lcTaskRelationTypeDefault = lcTaskRelationType
                     lnDelayDays = lnAtraso_Entre_Equipes + lnBuffer
                     If lnQtd_Equipes = 1 Then
@@ -195,7 +195,7 @@ Partial Public Module LinhaDeBalanco
                     lcPredecessor = "<?xml version=""1.0""?><ArrayOfTaskRelation xmlns:xsi=""http://www.w3.org/2001/XMLSchema-instance"" xmlns:xsd=""http://www.w3.org/2001/XMLSchema""> " &
                     "<TaskRelation Key=""" & GenerateRandomString(36) & """> " &
                     "  <IsCriticalPath>true</IsCriticalPath> " &
-                    "  <Task>" & lnCodInimigoFantasma(lnPosicaoLinkFam) & "</Task> " &
+                    "  <Task>" & lnCodPredecessor(lnPosicaoLinkFam) & "</Task> " &
                     "  <DelayDays>" & lnDelayDays & "</DelayDays> " &
                     "  <DelayDurationType>FullWorkingDays</DelayDurationType> " &
                     "  <TaskRelationMode>Hard</TaskRelationMode> " &
@@ -209,7 +209,7 @@ Partial Public Module LinhaDeBalanco
                 ' The team has no package yet. It starts StartStart from the previous package with
                 ' the sequence gap. With 3 teams, rows 2 and 3 take this path, and row 4 links to
                 ' row 1.
-                If lnPosicaoSeq > 1 And lnCodInimigoFantasma(lnPosicaoLinkFam) = 0 Then
+                If lnPosicaoSeq > 1 And lnCodPredecessor(lnPosicaoLinkFam) = 0 Then
 
                     lnDelayDays = lnAtraso_Entre_Sequencia + lnBuffer
 
@@ -243,7 +243,7 @@ Partial Public Module LinhaDeBalanco
                 ' NULL is sent for the duration and both date arguments instead of new values.
                 If lbNaoAlterarDuracao = True Then
                     lcDuracaoPacote = " NULL "
-                    lcDuracaoPacoteInimigoFantasma = " NULL "
+                    lcDataInicial = " NULL "
                     lcDataFinal = " NULL "
 
                 Else
@@ -251,7 +251,7 @@ Partial Public Module LinhaDeBalanco
                     lnNewData = DateAdd(DateInterval.Day, lnDuracao_Pacote, ldData_Inicial)
                     ' The date is written as yyyy-MM-dd HH:mm:ss, so the machine's culture does
                     ' not change the SQL text.
-                    lcDuracaoPacoteInimigoFantasma = "  '" & ldData_Inicial.ToString("yyyy-MM-dd HH:mm:ss") & "' "
+                    lcDataInicial = "  '" & ldData_Inicial.ToString("yyyy-MM-dd HH:mm:ss") & "' "
                     lcDataFinal = "  '" & lnNewData.ToString("yyyy-MM-dd HH:mm:ss") & "' "
                     ' en-US "F" gives a dot decimal with two places, e.g. 5 becomes "5.00".
                     lcDuracaoPacote = lnDuracao_Pacote.ToString("F", nfi)
@@ -261,7 +261,7 @@ Partial Public Module LinhaDeBalanco
 
                 ' One EXEC per package is added to the batch, and nothing is sent until the loop
                 ' ends. Single quotes in text and in the XML are doubled.
-                lcSql = lcSql & " EXEC LINHASDEPRODUCAOUpd " & lnCodEmpresa & ",   '" & Replace(lcCodObra, "'", "''") & "',   '" & Replace(gcCodUsuario, "'", "''") & "',  NULL,  NULL, " & lnCODVERSAO & ", " & rw("CODIGO") & ", " & lnCor & ", " & lnFontColor & ", " & lcDuracaoPacoteInimigoFantasma & ", " & lnPosicao & ",  " & lcDuracaoPacote &
+                lcSql = lcSql & " EXEC LINHASDEPRODUCAOUpd " & lnCodEmpresa & ",   '" & Replace(lcCodObra, "'", "''") & "',   '" & Replace(gcCodUsuario, "'", "''") & "',  NULL,  NULL, " & lnCODVERSAO & ", " & rw("CODIGO") & ", " & lnCor & ", " & lnFontColor & ", " & lcDataInicial & ", " & lnPosicao & ",  " & lcDuracaoPacote &
                         ", " & lnDuracaoPacoteEst.ToString("F", nfi) &
                         ", " & lcDataFinal & ",  " & " NULL, " & "  '" & Replace(lcDescricaoLocal, "'", "''") & " - " & Replace(lcDescricao, "'", "''") & "',                   " &
                         lnFator_Dificuldade & ",    " & lnPonto_de_Pedido & ",      " &
@@ -275,7 +275,7 @@ Partial Public Module LinhaDeBalanco
                 ' its team's slot.
                 If Not (lnCodLBLink > 0) Then
                     lnCodPacotePredecessora = lnCodPacote
-                    lnCodInimigoFantasma(lnPosicaoLinkFam) = lnCodPacote
+                    lnCodPredecessor(lnPosicaoLinkFam) = lnCodPacote
                 End If
 
                 ' The team slot cycles 1..lnQtd_Equipes. With 3 teams, rows 1 to 5 use slots 1, 2,
