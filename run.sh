@@ -19,8 +19,8 @@ database() { # $1 = database name, $2 = "fresh" to create it anew
     [ "${2:-}" = fresh ] && psql_su "-c 'drop database if exists $1'" >/dev/null
     if [ -z "$(psql_su "-c \"select 1 from pg_database where datname='$1'\"")" ]; then
         psql_su "-c 'create database $1'" >/dev/null
-        psql_su "-d $1 -f 001_ElreLor/db/schema.sql" >/dev/null
-        psql_su "-d $1 -f 001_ElreLor/db/seed.sql" >/dev/null
+        psql_su "-d $1 -f ElreLor/db/schema.sql" >/dev/null
+        psql_su "-d $1 -f ElreLor/db/seed.sql" >/dev/null
         # The company's database settings (copied into each new site) name this database, so that the
         # reports that read it themselves (FastReport's OS template) reach it.
         echo "update dbo.empresas set servidor = '127.0.0.1', bancodedados = :'db', login = 'postgres', senha = :'pw'" |
@@ -56,6 +56,6 @@ case "${1:-}" in
            set -e
            sed -nE 's/.*Failed: +([0-9]+), Passed: +([0-9]+),.*/\2 passed, \1 failed/p' "/tmp/pcp-test-$PORT.log"
            exit "$rc" ;;
-    start) database "$DB"; api "$DB"; gui mono 002_IxdaZo/src/bin/Debug/net48/IxdaZo.exe ;;
+    start) database "$DB"; api "$DB"; gui mono IxdaZo/src/bin/Debug/net48/IxdaZo.exe ;;
     *) echo "usage: ./run.sh test|start" >&2; exit 2 ;;
 esac
