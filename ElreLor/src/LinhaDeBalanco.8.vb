@@ -35,7 +35,7 @@ Partial Public Module LinhaDeBalanco
                 DECLARE @FontColor int  = " & ForeColor & "
                 DECLARE @Data_Inicial datetime = '" & Task.StartDate.ToString("yyyy-MM-dd HH:mm:ss") & "'
                 DECLARE @Posicao int  = " & Task.Properties.Item("POSICAO") & "
-                DECLARE @Duracao_Pacote float  = " & Convert.ToDouble(Task.DurationDays).ToString(CultureInfo.InvariantCulture) & "
+                DECLARE @Duracao_Pacote float  = " & Task.DurationDays.ToString(CultureInfo.InvariantCulture) & "
                 DECLARE @DuracaoPadrao float  = " & "NULL" & "
                 DECLARE @Data_Final datetime = " & "NULL" & "
                 DECLARE @Peso_Orcamento numeric(9,4)  = " & "NULL" & "
