@@ -432,7 +432,7 @@ Public Class frmPacote
             ' The percentage is entered as 0 to 100 and stored as a fraction: 45 becomes 0.45.
             lbOK = LinhaDeBalanco.UpdatePacote(_lnCodEmpresa, _lnCodObra, _lnCodGrupoLB, _lnCodPacote, _lnCodVersao, lniColor, 0, DateTimePicker1.Value.ToString("yyyy-MM-dd HH:mm:ss"), Convert.ToInt32(Me.edtPosicao.Value), Convert.ToDouble(Me.edtDurcaoPacotes.Value), Convert.ToDouble(Me.edtDuracaoPacoteEst.Value), Convert.ToDouble(Me.edtPeso.Value), Convert.ToInt32(Me.edtFatorDificuldade.Value), Convert.ToInt32(Me.edtQtdEquipes.Value), Convert.ToInt32(Me.edtAtrasoEntreSsequencia.Value), Me.edtDescricao.Text, Convert.ToDouble(Me.edtPercentualRealizado.Value / 100), Convert.ToInt32(Me.edtPontoDePedido.Value), Convert.ToInt32(Me.edtAtrasoEntreEquipes.Value), Convert.ToDouble(Me.edtValorRealizado.Value), Me.edtObservacoes.Text)
         Else
-            Call LinhaDeBalanco.InsertLinhaDeProducao(_lnCodEmpresa, _lnCodObra, _lnCodGrupoLB, _lnCodVersao,
+            lbOK = LinhaDeBalanco.InsertLinhaDeProducao(_lnCodEmpresa, _lnCodObra, _lnCodGrupoLB, _lnCodVersao,
                                                        lcCODPACOTEMAE, lniColor, 0,
                                                        DateTimePicker1.Value.ToString("yyyy-MM-dd HH:mm:ss"), Convert.ToInt32(Me.edtPosicao.Value),
                                                        Convert.ToDouble(Me.edtDurcaoPacotes.Value), Convert.ToDouble(Me.edtDuracaoPacoteEst.Value),
@@ -441,7 +441,7 @@ Public Class frmPacote
                                                        Convert.ToInt32(Me.edtAtrasoEntreSsequencia.Value), Me.edtDescricao.Text,
                                                        Convert.ToDouble(Me.edtPercentualRealizado.Value / 100),
                                                        Convert.ToInt32(Me.edtPontoDePedido.Value), Convert.ToInt32(Me.edtAtrasoEntreEquipes.Value), Convert.ToDouble(Me.edtValorRealizado.Value), Me.edtObservacoes.Text,
-                                                       Nothing, Nothing, Nothing, Nothing, Convert.ToInt32(Me.edtBuffer.Value), lcConstrains)
+                                                       Nothing, Nothing, Nothing, Nothing, Convert.ToInt32(Me.edtBuffer.Value), lcConstrains) >= 0
         End If
         '===========================================================================================================================================================================================
         ' agora update dos demais pacotes do grupo
@@ -454,7 +454,7 @@ Public Class frmPacote
                 lnCodLinhaLP = CType(cmbboxLPs.SelectedItem.Value, Integer)
             End If
             ' update dos demais pacotes
-            lbOK = LinhaDeBalanco.UpdatePacotesLinhaDeProducao(loGantt, _lnCodEmpresa, _lnCodObra, _lnCodGrupoLB, _lnCodPacote, _lnCodVersao, lniColor, 0,
+            lbOK = lbOK And LinhaDeBalanco.UpdatePacotesLinhaDeProducao(loGantt, _lnCodEmpresa, _lnCodObra, _lnCodGrupoLB, _lnCodPacote, _lnCodVersao, lniColor, 0,
                                                DateTimePicker1.Value.ToString("yyyy-MM-dd HH:mm:ss"), Convert.ToInt32(Me.edtPosicao.Value),
                                                Convert.ToDouble(Me.edtDurcaoPacotes.Value),
                                                Convert.ToDouble(Me.edtDuracaoPacoteEst.Value),
@@ -466,7 +466,6 @@ Public Class frmPacote
                                                Convert.ToInt32(Me.edtPontoDePedido.Value), Convert.ToInt32(Me.edtAtrasoEntreEquipes.Value), Convert.ToDouble(Me.edtValorRealizado.Value), Me.edtObservacoes.Text, lnCodLinhaLP, lnBuffer, lnTech, Me.chkNaoAlterarDuracaoPacotes.Checked, lcConstrains)
         End If
 
-        lbOK = True
         If lbOK = False Then
             Throw New Exception("Erro na inclusão da Linha de Produção. Função : InsertLinhaDeProducao")
         End If
@@ -504,7 +503,7 @@ Public Class frmPacote
         Else
             lcColor = cmbboxLPs.Text
         End If
-        If chkLPLink.Checked = True Then
+        If chkLPLink.Checked = True AndAlso Not IsNothing(cmbboxLPs.SelectedItem) Then
             Dim loLP As Geral.ListBoxItem = CType(cmbboxLPs.SelectedItem, Geral.ListBoxItem)
             lnCodLinha = CType(loLP.Value, Integer)
         End If
@@ -996,6 +995,7 @@ Public Class frmPacote
         Dim increment As Integer
         ' A selected row is required, since SelectedRows(0) throws when there is none. The grid is
         ' reloaded only when the delete succeeds.
+        If RadGridEquipe.SelectedRows.Count = 0 Then Exit Sub
         increment = RadGridEquipe.SelectedRows(0).Index
         Dim lnCodigo As String = RadGridEquipe.SelectedRows(0).ViewInfo.Rows(increment).Cells("CODIGO").Value
         If LinhaDeBalanco.DeleteFuncoesObra(lnCodigo) Then

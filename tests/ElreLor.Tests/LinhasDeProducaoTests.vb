@@ -181,11 +181,13 @@ Public Class LinhasDeProducaoTests
             Assert.Contains("<Task>" & loPacotes.Rows(1)("CODIGO") & "</Task>", loPacotes.Rows(2)("PREDECESSORES").ToString)
             Assert.Equal(3, Barras(f.Gantt1, lnLinha).Count)
 
-            ' A fractional weight reaches the SQL with a decimal point under pt-BR.
+            ' A fractional weight reaches the SQL with a decimal point under pt-BR; the link ticked with no line chosen
+            ' saves the line unlinked.
             ObrasProgramacaoTests.Em(d, "frmPacote", Sub(x)
                                                          Dim p = DirectCast(x, frmPacote)
                                                          PreenchePacote(p, "Reboco", 2)
                                                          p.edtPeso.Value = 12.5D
+                                                         p.chkLPLink.Checked = True
                                                          Dialogs.Clica(p.Button2)
                                                          lnLinha = CInt(p.CodPacote)
                                                      End Sub)
@@ -409,7 +411,7 @@ Public Class LinhasDeProducaoTests
 
     ' J17: on one package's labour tab a quantity typed for a trade (FUNCOESOBRA, written by the budget system) is saved
     ' and the open histogram refreshed; "Aplicar para todos" runs the cursor batch that copies it to the line's other
-    ' package; the trade removed (confirmed) leaves the tab without it.
+    ' package; the trade removed (confirmed) leaves the tab without it, where Excluir again, with no row, does nothing.
     <Fact>
     Public Sub J17_EstimativaDeMaoDeObra()
         Using d As New Dialogs(DialogResult.OK, DialogResult.Yes)
@@ -443,6 +445,7 @@ Public Class LinhasDeProducaoTests
                                                         lnOutroDepois = Qtd(lnOutro)
                                                         Dialogs.Clica(p.RadButton2)
                                                         lnRestantes = Enumerable.Range(0, g.Rows.Count).Count(Function(k) g.Rows(k).Cells("CODIGO").Value.ToString = lcFuncao)
+                                                        Dialogs.Clica(p.RadButton2)
                                                         Dialogs.Clica(p.Button1)
                                                     End Sub)
                                   End Sub)
