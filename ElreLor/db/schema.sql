@@ -136,7 +136,7 @@ CREATE TABLE AVERSOESDAPROGRAMACAO (OBRA varchar(20), VERSAO varchar(100), DESCR
   PRIMARY KEY (OBRA, VERSAO));
 
 -- An id computed as MAX(...)+1 over no rows arrives as NULL: read it as 1, what the program means on an empty table
--- (VerificaCadastroDeObraSoldeLix numbers its six locations @id+ID under the tower @id; InsertTabelaDePreco).
+-- (VerificaCadastroDeObraSoldeLix numbers its six locations @id+ID under the tower @id).
 CREATE FUNCTION ALOCAIS_PRIMEIRO() RETURNS trigger LANGUAGE plpgsql AS $$
 BEGIN
   IF NEW.UNIQUEIDLOCAL IS NULL AND NEW.LOCAL IS NULL THEN
@@ -147,12 +147,6 @@ BEGIN
   RETURN NEW;
 END $$;
 CREATE TRIGGER ALOCAIS_PRIMEIRO BEFORE INSERT ON ALOCAIS FOR EACH ROW EXECUTE FUNCTION ALOCAIS_PRIMEIRO();
-CREATE FUNCTION AHTABPRECOSERVICO_PRIMEIRO() RETURNS trigger LANGUAGE plpgsql AS $$
-BEGIN
-  NEW.UNIQUEIDTABPRCSERV := coalesce(NEW.UNIQUEIDTABPRCSERV, 1);
-  RETURN NEW;
-END $$;
-CREATE TRIGGER AHTABPRECOSERVICO_PRIMEIRO BEFORE INSERT ON AHTABPRECOSERVICO FOR EACH ROW EXECUTE FUNCTION AHTABPRECOSERVICO_PRIMEIRO();
 
 -- Canonical spelling of the names that are not all upper case (table or function, column).
 CREATE VIEW GRAFIA_COLUNAS (TABELA, COLUNA) AS VALUES

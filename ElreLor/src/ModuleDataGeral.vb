@@ -140,7 +140,7 @@ Public Module ModuleDataGeral
         Catch ex As Exception
 
             MsgBox(ex.Message, vbCritical, "General Error")
-            Return True
+            Return False
         End Try
 
     End Function
@@ -308,7 +308,7 @@ Public Module ModuleDataGeral
 "                  ATURMA " & _
 "                      " & _
 "               WHERE " & _
-"                  ASUBTURMAS.TURMA = ATURMA.TURMA " & _
+"                  ASUBTURMAS.TURMA = ATURMA.TURMA AND ASUBTURMAS.OBRA = ATURMA.OBRA " & _
 "    AND " & _
 "                  ASUBTURMAS.OBRA = '" + TextoSql(lcObra) + "' " & _
 "                                        "
@@ -1128,7 +1128,7 @@ Public Module ModuleDataGeral
 
     ''' <summary>
     ''' The new UNIQUEIDTABPRCSERV is computed in the same batch as the largest existing id of the
-    ''' obra plus one, e.g. 1, 2 and 5 give 6. It is held as float.
+    ''' obra plus one, e.g. 1, 2 and 5 give 6, and the obra's first table gets 1. It is held as float.
     ''' </summary>
     Public Function InsertTabelaDePreco(lcOBRA As String, lcNOMETABELA As String, lcOBSERVACAO As String)
 
@@ -1142,7 +1142,7 @@ Public Module ModuleDataGeral
  "   " & _
 "DECLARE @OBSERVACAO as VARCHAR(100) = '" + TextoSql(lcOBSERVACAO) + "'                                                   " & _
  " " & _
-" SELECT @NOVOID = MAX(isnull(UNIQUEIDTABPRCSERV,0))+1  from AHTABPRECOSERVICO where obra = @OBRA   " & _
+" SELECT @NOVOID = isnull(MAX(UNIQUEIDTABPRCSERV),0)+1  from AHTABPRECOSERVICO where obra = @OBRA   " & _
  " " & _
 "                    INSERT INTO AHTABPRECOSERVICO                                      " & _
  " (OBRA,                                           " & _

@@ -186,6 +186,9 @@ Public Class ObrasProgramacaoTests
                           "A soma dos fatores deve resultar em 100%.", "Turma Incluida"}, d.Messages)
             Dim loTurma = GetDataTURMAS(gcCodObraSoldeLix, "-1", -1, -1).Select().Single(Function(r) r("TURMA").ToString.Trim = lcTurma)
             Assert.Equal(2, GetDataSUBTURMAS(gcCodObraSoldeLix, lcTurma, "-1", "-1", loTurma("UNIQUEIDTURMA").ToString).Rows.Count)
+            ' Another site's crew with the same code adds no rows to this site's sub-crews.
+            api.api_soldelix_executequery("INSERT INTO ATURMA (OBRA, TURMA, DESCRICAO, UNIQUEIDTURMA) VALUES ('O" & lcTurma & "', '" & loTurma("TURMA").ToString & "', 'Pedreiros', 1)")
+            Assert.Equal(2, GetDataSUBTURMAS(gcCodObraSoldeLix, -1, "-1", "-1", "-1").Select().Count(Function(r) r("TURMA").ToString.Trim = lcTurma))
 
             Dim trv = Ctl(Of TreeView)(t, "trvTurmas")
             trv.SelectedNode = GetNodeByTag(trv, loTurma("UNIQUEIDTURMA"))
