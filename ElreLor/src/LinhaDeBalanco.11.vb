@@ -146,9 +146,9 @@ Partial Public Module LinhaDeBalanco
 
                     ' Column order here must match the select list built in the loop and the final
                     ' INSERT ... SELECT, since rows are inserted by position. Values pass through
-                    ' these column types on the way in, so the Date columns carry no time of day
-                    ' and the Integer columns hold whole numbers only.
-                    lcSql = " declare @TempTable1 table  (EMPRESA Integer, OBRA varchar(20),  LOCAL Integer,  USUARIO Integer, ANOTACOES Varchar(max), DATA_INCLUSAO Date, CODVERSAO Integer, CODIGO Integer, COR Integer, FontColor Integer, Data_Inicial Date, Posicao Integer, Duracao_Pacote Float, Data_Final Date, Peso_Orcamento Integer, LinhaDeProducao Varchar(max), Fator_Dificuldade Integer, Ponto_De_Pedido Integer, Percentual_Realizado Integer, Qtd_Equipes Integer, ASAP bit, VALORREALIZADO money, GRUPO Integer, NIVEL Integer, CODPACOTEMAE Integer, ORDEM_EXECUCAO Integer, PREDECESSORES Varchar(max), Atraso_Entre_Sequencia Integer, Atraso_Entre_Equipes Integer) insert into @TempTable1 "
+                    ' these column types on the way in, so the dates keep their time of day and
+                    ' the weight and percentage their fractions, as in the parent row.
+                    lcSql = " declare @TempTable1 table  (EMPRESA Integer, OBRA varchar(20),  LOCAL Integer,  USUARIO Integer, ANOTACOES Varchar(max), DATA_INCLUSAO DateTime, CODVERSAO Integer, CODIGO Integer, COR Integer, FontColor Integer, Data_Inicial DateTime, Posicao Integer, Duracao_Pacote Float, Data_Final DateTime, Peso_Orcamento Float, LinhaDeProducao Varchar(max), Fator_Dificuldade Integer, Ponto_De_Pedido Integer, Percentual_Realizado Float, Qtd_Equipes Integer, ASAP bit, VALORREALIZADO money, GRUPO Integer, NIVEL Integer, CODPACOTEMAE Integer, ORDEM_EXECUCAO Integer, PREDECESSORES Varchar(max), Atraso_Entre_Sequencia Integer, Atraso_Entre_Equipes Integer) insert into @TempTable1 "
 
 
                     ' The loop adds 1 before each use, so children get consecutive codes starting

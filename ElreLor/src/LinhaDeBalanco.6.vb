@@ -243,10 +243,10 @@ Partial Public Module LinhaDeBalanco
                     & "  Codigo Integer, " _
                     & "  Cor Integer, " _
                     & "  FontColor Integer, " _
-                    & "  Data_Inicial Date, " _
+                    & "  Data_Inicial DateTime, " _
                     & "  Posicao Integer, " _
                     & "  Duracao_Pacote Float, " _
-                    & "  Data_Final Date, " _
+                    & "  Data_Final DateTime, " _
                     & "  LinhaDeProducao Varchar(max), " _
                     & "  PREDECESSORES Varchar(max), " _
                     & "  Fator_Dificuldade Integer, " _

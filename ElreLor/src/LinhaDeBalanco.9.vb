@@ -57,8 +57,8 @@ Partial Module LinhaDeBalanco
                       "Codigo Integer, " & _
                       "Posicao Integer, " & _
                       "Duracao_Pacote Float, " & _
-                      "Data_Final Date, " & _
-                      " Data_Inicial Date)"
+                      "Data_Final DateTime, " & _
+                      " Data_Inicial DateTime)"
             If loGantt.Tasks.Count > 0 Then lcScript &= " insert into @TempTable1 "
 
             For lnContPacotes = 0 To loGantt.Tasks.Count - 1

@@ -15,7 +15,7 @@ Public Class ApiTests
         Dim loLocais = GetDataLOCAIS(1, lcObra, -1, -1, -1, False, False)
         Dim lnTorre As Integer = loLocais.Rows(0)("UNIQUEIDLOCAL")
         Dim lnPavimentos = loLocais.Select("NIVEL = 2").Select(Function(r) CInt(r("UNIQUEIDLOCAL"))).ToArray()
-        InsertLinhaDeProducao3(1, lcObra, lnTorre, 1, 1000, 0, #6/2/2031 8:00:00 AM#, 1, 2, 0, 1, 1, lnPavimentos, 0, "Alvenaria", 0, 0, 0, 0, "", 1, lnTorre, 0, 0, 0)
+        InsertLinhaDeProducao3(1, lcObra, lnTorre, 1, 1000, 0, #6/2/2031 8:00:00 AM#, 1, 2, 12.5, 1, 1, lnPavimentos, 0, "Alvenaria", 0, 0, 0, 0, "", 1, lnTorre, 0, 0, 0)
         Return GetDataLinhasDeProducao(1, lcObra, 1, -1, -1, -1, -1, "CODIGO")
     End Function
 
@@ -48,6 +48,8 @@ Public Class ApiTests
             Assert.Equal(GetType(Double), loPacotes.Columns("Duracao_Pacote").DataType)
             Assert.Equal(2.0, loPacotes.Rows(0)("Duracao_Pacote"))
             Assert.Equal(2.5, loPacotes.Rows(1)("Duracao_Pacote"))
+            ' A child written through the batch's table variable keeps the weight's fraction.
+            Assert.Equal(12.5, CDbl(loPacotes.Rows(2)("Peso_Orcamento")))
             Assert.Empty(d.Messages)
         End Using
     End Sub
@@ -163,14 +165,15 @@ Public Class ApiTests
             Assert.Equal(#7/2/2031#, loPacotes.Rows(1)("Data_Inicial"))
             Assert.Equal(#7/6/2031#, loPacotes.Rows(2)("Data_Final"))
             Assert.Equal(3.0, loPacotes.Rows(2)("Duracao_Pacote"))
-            Assert.Equal(#6/2/2031#, loPacotes.Rows(3)("Data_Inicial"))
+            Assert.Equal(#6/2/2031 8:00:00 AM#, loPacotes.Rows(3)("Data_Inicial"))
             Assert.EndsWith("Alvenaria", loPacotes.Rows(1)("LinhaDeProducao").ToString)
             Assert.Equal(1000, CInt(loPacotes.Rows(1)("Cor")))
             Assert.Empty(d.Messages)
         End Using
     End Sub
 
-    ' A table variable filled by INSERT ... SELECT ... UNION ALL and copied into the table: one package per floor.
+    ' A table variable filled by INSERT ... SELECT ... UNION ALL and copied into the table: one package per floor,
+    ' starting when its line does.
     <Fact>
     Public Sub Interpretador_VariavelDeTabelaEUnionAll()
         Using d As New Dialogs()
@@ -181,7 +184,7 @@ Public Class ApiTests
                 Assert.Equal(CInt(loPacotes.Rows(0)("Codigo")), CInt(loPacotes.Rows(i)("CODPACOTEMAE")))
             Next
             Assert.Equal(#6/2/2031 8:00:00 AM#, loPacotes.Rows(0)("Data_Inicial"))
-            Assert.Equal(#6/2/2031#, loPacotes.Rows(5)("Data_Inicial"))
+            Assert.Equal(#6/2/2031 8:00:00 AM#, loPacotes.Rows(5)("Data_Inicial"))
             Assert.Equal("Pavimento 4 - Alvenaria", loPacotes.Rows(5)("LinhaDeProducao"))
             Assert.Empty(d.Messages)
         End Using
@@ -202,8 +205,8 @@ Public Class ApiTests
             loPacotes = GetDataLinhasDeProducao(1, lcObra, 1, -1, -1, -1, -1, "CODIGO")
             Assert.Equal(#8/4/2031#, loPacotes.Rows(2)("Data_Inicial"))
             Assert.Equal(2.0, loPacotes.Rows(2)("Duracao_Pacote"))
-            Assert.Equal(#6/2/2031#, loPacotes.Rows(1)("Data_Inicial"))
-            Assert.Equal(#6/2/2031#, loPacotes.Rows(3)("Data_Inicial"))
+            Assert.Equal(#6/2/2031 8:00:00 AM#, loPacotes.Rows(1)("Data_Inicial"))
+            Assert.Equal(#6/2/2031 8:00:00 AM#, loPacotes.Rows(3)("Data_Inicial"))
             Assert.Empty(d.Messages)
         End Using
     End Sub
