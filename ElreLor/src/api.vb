@@ -42,13 +42,13 @@ Public Module api
             Return result
         Catch e As System.Net.Http.HttpRequestException
             MsgBox("Error:" & e.Message)
-            Return False
+            Return ""
         Catch e As TaskCanceledException
             MsgBox("Request canceled.")
-            Return False
+            Return ""
         Catch ex As Exception
             MsgBox(ex.Message)
-            Return False
+            Return ""
         Finally
             If responseStream IsNot Nothing Then responseStream.Close()
             If response IsNot Nothing Then response.Close()
@@ -89,13 +89,13 @@ Public Module api
             Return response_json
         Catch e As System.Net.Http.HttpRequestException
             MsgBox("Error:" & e.Message & " Response:" & response_json)
-            Return False
+            Throw
         Catch e As TaskCanceledException
             MsgBox("Request canceled.")
-            Return False
+            Throw
         Catch ex As Exception
             MsgBox(ex.Message & " Response:" & response_json)
-            Return False
+            Throw
         Finally
             If reader IsNot Nothing Then reader.Close()
             If responseStream IsNot Nothing Then responseStream.Close()
