@@ -133,6 +133,7 @@ Public Module api
 
     Private Function sqltextprepare(sqlquery)
 
+        sqlquery = sqlquery.Replace("\", "\\")
         sqlquery = sqlquery.Replace(vbLf, String.Empty)
         sqlquery = sqlquery.Replace(vbCr, String.Empty)
         sqlquery = sqlquery.Replace(vbTab, " ")

@@ -21,17 +21,18 @@ Public Class ApiTests
 
 #Region "Protocolo"
 
-    ' Logged in, rows written and read back; a date without zone comes back as a Date.
+    ' Logged in, rows written and read back; a date without zone comes back as a Date, a backslash as itself.
     <Fact>
     Public Sub Protocolo_GravaELeDatas()
         Using d As New Dialogs()
             Assert.True(api.api_login("admin", "admin"))
             Dim lcObra = RegrasTests.ObraComLocais()
-            AtualizaFeriado(lcObra, -1, #11/15/2031 10:20:30 AM#, "Proclamação")
+            AtualizaFeriado(lcObra, -1, #11/15/2031 10:20:30 AM#, "Proclamação\nacional")
             Dim loDt = GetDataFeriados(lcObra)
             Assert.Single(loDt.Rows)
             Assert.Equal(GetType(Date), loDt.Columns("DATA").DataType)
             Assert.Equal(#11/15/2031 10:20:30 AM#, loDt.Rows(0)("DATA"))
+            Assert.Equal("Proclamação\nacional", loDt.Rows(0)("DESCRICAO"))
             Assert.Empty(d.Messages)
         End Using
     End Sub
