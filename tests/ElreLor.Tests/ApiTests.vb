@@ -117,6 +117,15 @@ Public Class ApiTests
         End Using
     End Sub
 
+    ' A call that reaches no server shows its error and raises it, instead of handing on the text False.
+    <Fact>
+    Public Sub Protocolo_FalhaDeRede()
+        Using d As New Dialogs()
+            Assert.Throws(Of System.Net.WebException)(Function() api.CallApiFunction("http://127.0.0.1:9/api_pcp/users", "{}"))
+            Assert.Single(d.Messages)
+        End Using
+    End Sub
+
 #End Region
 
 #Region "Interpretador"
